@@ -1373,7 +1373,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
                 ' intNumberRows and intNumberCols shrink to the file. The full sizes are kept in
                 ' Prev_intNumberRows and Prev_intNumberCols and restored by the next LoadFile.
                 V_Bar.Visible = False
-                I9 = LongestRow - 1
+                I9 = LongestRow
             Else
                 ' The file fills the grid in this direction, so there is nothing to restore next
                 ' time.

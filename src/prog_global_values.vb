@@ -203,7 +203,7 @@ Module prog_global_values
             If g_clsExcel.ColumnHeadingsCreated Then
                 dataIn = filereader.ReadLine
                 Dim intColumn As Integer
-                If g_clsExcel.ExcelColumnRedim(CInt(dataIn)) = False Then
+                If g_clsExcel.RedimDataTypes(CInt(dataIn)) = False Then
                     For intColumn = 1 To UBound(g_clsExcel.ExcelColumnDataTypes)
                         dataIn = filereader.ReadLine
                         g_clsExcel.ExcelColumnDataTypes(intColumn) = dataIn
@@ -223,7 +223,7 @@ Module prog_global_values
             If g_clsAccess.ColumnHeadingsCreated Then
                 dataIn = filereader.ReadLine
                 Dim intColumn As Integer
-                If g_clsAccess.AccessColumnRedim(CInt(dataIn)) = False Then
+                If g_clsAccess.RedimDataTypes(CInt(dataIn)) = False Then
                     For intColumn = 1 To UBound(g_clsAccess.AccessFieldDataLenght)
                         dataIn = filereader.ReadLine
                         g_clsAccess.AccessFieldDataLenght(intColumn) = CShort(dataIn)

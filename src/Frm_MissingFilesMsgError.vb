@@ -1,0 +1,2 @@
+Public Class Frm_MissingFilesMsgError
+End Class

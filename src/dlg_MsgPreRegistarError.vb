@@ -1,0 +1,2 @@
+Public Class dlg_MsgPreRegistarError
+End Class

@@ -1,0 +1,68 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class dlg_MsgVista
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Friend WithEvents lblMessage As System.Windows.Forms.Label
+    Friend WithEvents btnOK As System.Windows.Forms.Button
+    Friend WithEvents btnHelp As System.Windows.Forms.Button
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.lblMessage = New System.Windows.Forms.Label
+        Me.btnOK = New System.Windows.Forms.Button
+        Me.btnHelp = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        '
+        'lblMessage
+        '
+        Me.lblMessage.Location = New System.Drawing.Point(16, 16)
+        Me.lblMessage.Name = "lblMessage"
+        Me.lblMessage.Size = New System.Drawing.Size(380, 80)
+        Me.lblMessage.TabIndex = 0
+        Me.lblMessage.Text = "The trial could not write the files it needs on this computer, so the program will close." & vbCrLf & vbCrLf & "Click Help to read how to give the program the access it needs."
+        '
+        'btnOK
+        '
+        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.btnOK.Location = New System.Drawing.Point(220, 104)
+        Me.btnOK.Name = "btnOK"
+        Me.btnOK.Size = New System.Drawing.Size(80, 24)
+        Me.btnOK.TabIndex = 1
+        Me.btnOK.Text = "OK"
+        '
+        'btnHelp
+        '
+        Me.btnHelp.DialogResult = System.Windows.Forms.DialogResult.None
+        Me.btnHelp.Location = New System.Drawing.Point(308, 104)
+        Me.btnHelp.Name = "btnHelp"
+        Me.btnHelp.Size = New System.Drawing.Size(80, 24)
+        Me.btnHelp.TabIndex = 2
+        Me.btnHelp.Text = "Help"
+        '
+        'dlg_MsgVista
+        '
+        Me.AcceptButton = Me.btnOK
+        Me.ClientSize = New System.Drawing.Size(420, 140)
+        Me.Controls.Add(Me.btnOK)
+        Me.Controls.Add(Me.btnHelp)
+        Me.Controls.Add(Me.lblMessage)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "dlg_MsgVista"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Files Could Not Be Written"
+        Me.ResumeLayout(False)
+    End Sub
+End Class
