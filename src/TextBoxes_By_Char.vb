@@ -882,9 +882,9 @@ Imports System.Runtime.Serialization.Formatters.Soap
             ReDim Temp_lines(StartPoint)
             ReDim Temp_lines_key(StartPoint)
             ReDim Temp_lines_sorted(StartPoint)
-            Array.Copy(Lines, Temp_lines, StartPoint)
-            Array.Copy(LinesSortKey, Temp_lines_key, StartPoint)
-            Array.Copy(LinesSorted, Temp_lines_sorted, StartPoint)
+            Array.Copy(Lines, Temp_lines, StartPoint + 1)
+            Array.Copy(LinesSortKey, Temp_lines_key, StartPoint + 1)
+            Array.Copy(LinesSorted, Temp_lines_sorted, StartPoint + 1)
 
             ReDim FileChars(FileLenght)
             ReDim Lines(FileLenght)
@@ -914,9 +914,9 @@ Imports System.Runtime.Serialization.Formatters.Soap
                         ReDim Lines(StartPoint)
                         ReDim LinesSortKey(StartPoint)
                         ReDim LinesSorted(StartPoint)
-                        Array.Copy(Temp_lines, Lines, StartPoint)
-                        Array.Copy(Temp_lines_key, LinesSortKey, StartPoint)
-                        Array.Copy(Temp_lines_sorted, LinesSorted, StartPoint)
+                        Array.Copy(Temp_lines, Lines, StartPoint + 1)
+                        Array.Copy(Temp_lines_key, LinesSortKey, StartPoint + 1)
+                        Array.Copy(Temp_lines_sorted, LinesSorted, StartPoint + 1)
                         ThrowOpenFileError = True
                         Exit Sub
                     End If

@@ -1,0 +1,52 @@
+''' <summary>
+''' The main window's File > Open: a report in the character grid.
+''' </summary>
+Public Class MainWindowTests
+    Private Shared s_Main As Form1
+
+    Public Sub New()
+        StartLikeTheProgram()
+        If s_Main Is Nothing Then
+            s_Main = New Form1
+            s_Main.Show()
+        End If
+    End Sub
+
+    Private Const Report As String =
+        "QUARTERLY SALES REPORT                         PAGE 1" & vbLf & vbLf &
+        "REGION     ITEM          QTY      AMOUNT" & vbLf &
+        "North      Widgets        12      144.00" & vbLf &
+        "South      Gadgets         5       62.50" & vbLf &
+        "TOTAL                     17      206.50" & vbLf
+
+    <Fact>
+    Public Sub OpenedReportFillsTheGrid()
+        s_Main.LoadFile(TestFile("report.txt", Report))
+        Assert.Equal(6, g_clstxtboxes.LongestRow)
+        Assert.Equal(54, g_clstxtboxes.LongestColumn)
+        Assert.False(g_clstxtboxes.CSV_Flag)
+        Assert.Equal("N", g_clstxtboxes.Char_TextBox(4, 1).Text)
+        Assert.Equal("2", g_clstxtboxes.Char_TextBox(4, 28).Text)
+        Assert.True(g_clstxtboxes.Char_TextBox(6, 1).Visible)
+        Assert.Equal("T", g_clstxtboxes.Char_TextBox(6, 1).Text)
+        Assert.False(g_clstxtboxes.FrameHideDisplay.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub DelimitedFileIsDetected()
+        s_Main.LoadFile(TestFile("sales.txt", "Region,Item,Qty" & vbLf & "North,Widgets,12" & vbLf & "South,Gadgets,5" & vbLf))
+        Assert.True(g_clstxtboxes.CSV_Flag)
+        Assert.EndsWith("sales.csv", g_clstxtboxes.LoadPathandFilename)
+        Assert.Equal(3, g_clstxtboxes.LongestRow)
+    End Sub
+
+    <Fact>
+    Public Sub FileOverTwoThousandColumnsKeepsThePreviousOne()
+        s_Main.LoadFile(TestFile("report.txt", Report))
+        AnswerNextDialog(DialogResult.OK)
+        s_Main.LoadFile(TestFile("wide.txt", New String("x"c, 2100) & vbLf))
+        Assert.True(g_clstxtboxes.ThrowOpenFileError)
+        Assert.Equal("N", g_clstxtboxes.Char_TextBox(4, 1).Text)
+        Assert.StartsWith("TOTAL", g_clstxtboxes.Lines(6))
+    End Sub
+End Class
