@@ -15,10 +15,44 @@ Partial Class Form1
     Friend WithEvents mnuOpen As System.Windows.Forms.MenuItem
     Friend WithEvents mnuFileSep1 As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExit As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuData As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAutoRows As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAutoColumns As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAutoColumnsRows As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAutoColumnsManual As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAutoRowsColumns As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuManual As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuManualAdd As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuManualExecute As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuManualRemove As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuManualClear As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuWarn As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuWarnings As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuWarningList As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSearch As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFind As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuGoto As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuClear As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuClearAll As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuClearNotManual As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuClearMarks As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuView As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuResults As System.Windows.Forms.MenuItem
+    Friend WithEvents tbbOpen As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tbbAutoRows As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tbbAutoColumns As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tbbAutoRowsColumns As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tbbWarnings As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tbbFind As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tbbResults As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ResultsGrid As System.Windows.Forms.DataGrid
     Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar
     Friend WithEvents StatusRow As System.Windows.Forms.StatusBarPanel
     Friend WithEvents StatusColumn As System.Windows.Forms.StatusBarPanel
     Friend WithEvents StatusChar As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusFields As System.Windows.Forms.StatusBarPanel
     Friend WithEvents StatusFile As System.Windows.Forms.StatusBarPanel
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
@@ -34,22 +68,58 @@ Partial Class Form1
         Me.mnuOpen = New System.Windows.Forms.MenuItem
         Me.mnuFileSep1 = New System.Windows.Forms.MenuItem
         Me.mnuExit = New System.Windows.Forms.MenuItem
+        Me.mnuData = New System.Windows.Forms.MenuItem
+        Me.mnuAutoRows = New System.Windows.Forms.MenuItem
+        Me.mnuAutoColumns = New System.Windows.Forms.MenuItem
+        Me.mnuAutoColumnsRows = New System.Windows.Forms.MenuItem
+        Me.mnuAutoColumnsManual = New System.Windows.Forms.MenuItem
+        Me.mnuAutoRowsColumns = New System.Windows.Forms.MenuItem
+        Me.mnuManual = New System.Windows.Forms.MenuItem
+        Me.mnuManualAdd = New System.Windows.Forms.MenuItem
+        Me.mnuManualExecute = New System.Windows.Forms.MenuItem
+        Me.mnuManualRemove = New System.Windows.Forms.MenuItem
+        Me.mnuManualClear = New System.Windows.Forms.MenuItem
+        Me.mnuWarn = New System.Windows.Forms.MenuItem
+        Me.mnuWarnings = New System.Windows.Forms.MenuItem
+        Me.mnuWarningList = New System.Windows.Forms.MenuItem
+        Me.mnuSearch = New System.Windows.Forms.MenuItem
+        Me.mnuFind = New System.Windows.Forms.MenuItem
+        Me.mnuGoto = New System.Windows.Forms.MenuItem
+        Me.mnuClear = New System.Windows.Forms.MenuItem
+        Me.mnuClearAll = New System.Windows.Forms.MenuItem
+        Me.mnuClearNotManual = New System.Windows.Forms.MenuItem
+        Me.mnuClearMarks = New System.Windows.Forms.MenuItem
+        Me.mnuView = New System.Windows.Forms.MenuItem
+        Me.mnuResults = New System.Windows.Forms.MenuItem
+        Me.tbbOpen = New System.Windows.Forms.ToolBarButton
+        Me.tbbAutoRows = New System.Windows.Forms.ToolBarButton
+        Me.tbbAutoColumns = New System.Windows.Forms.ToolBarButton
+        Me.tbbAutoRowsColumns = New System.Windows.Forms.ToolBarButton
+        Me.tbbWarnings = New System.Windows.Forms.ToolBarButton
+        Me.tbbFind = New System.Windows.Forms.ToolBarButton
+        Me.tbbResults = New System.Windows.Forms.ToolBarButton
+        Me.ToolBar1 = New System.Windows.Forms.ToolBar
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.ResultsGrid = New System.Windows.Forms.DataGrid
         Me.StatusBar1 = New System.Windows.Forms.StatusBar
         Me.StatusRow = New System.Windows.Forms.StatusBarPanel
         Me.StatusColumn = New System.Windows.Forms.StatusBarPanel
         Me.StatusChar = New System.Windows.Forms.StatusBarPanel
+        Me.StatusFields = New System.Windows.Forms.StatusBarPanel
         Me.StatusFile = New System.Windows.Forms.StatusBarPanel
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
+        CType(Me.ResultsGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.StatusRow, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.StatusColumn, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.StatusChar, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.StatusFields, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.StatusFile, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuData, Me.mnuManual, Me.mnuWarn, Me.mnuSearch, Me.mnuClear, Me.mnuView})
         '
         'mnuFile
         '
@@ -73,11 +143,212 @@ Partial Class Form1
         Me.mnuExit.Index = 2
         Me.mnuExit.Text = "E&xit"
         '
+        'mnuData
+        '
+        Me.mnuData.Index = 1
+        Me.mnuData.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuAutoRows, Me.mnuAutoColumns, Me.mnuAutoColumnsRows, Me.mnuAutoColumnsManual, Me.mnuAutoRowsColumns})
+        Me.mnuData.Text = "&Data"
+        '
+        'mnuAutoRows
+        '
+        Me.mnuAutoRows.Index = 0
+        Me.mnuAutoRows.Text = "Automatic &Rows"
+        '
+        'mnuAutoColumns
+        '
+        Me.mnuAutoColumns.Index = 1
+        Me.mnuAutoColumns.Text = "Automatic &Columns"
+        '
+        'mnuAutoColumnsRows
+        '
+        Me.mnuAutoColumnsRows.Index = 2
+        Me.mnuAutoColumnsRows.Text = "Columns for the &Kept Rows"
+        '
+        'mnuAutoColumnsManual
+        '
+        Me.mnuAutoColumnsManual.Index = 3
+        Me.mnuAutoColumnsManual.Text = "Columns from the &Manual Data"
+        '
+        'mnuAutoRowsColumns
+        '
+        Me.mnuAutoRowsColumns.Index = 4
+        Me.mnuAutoRowsColumns.Text = "Automatic Rows &and Columns"
+        '
+        'mnuManual
+        '
+        Me.mnuManual.Index = 2
+        Me.mnuManual.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuManualAdd, Me.mnuManualExecute, Me.mnuManualRemove, Me.mnuManualClear})
+        Me.mnuManual.Text = "&Manual Data"
+        '
+        'mnuManualAdd
+        '
+        Me.mnuManualAdd.Index = 0
+        Me.mnuManualAdd.Shortcut = System.Windows.Forms.Shortcut.F2
+        Me.mnuManualAdd.Text = "&Add the Character under the Cursor"
+        '
+        'mnuManualExecute
+        '
+        Me.mnuManualExecute.Index = 1
+        Me.mnuManualExecute.Text = "&Execute"
+        '
+        'mnuManualRemove
+        '
+        Me.mnuManualRemove.Index = 2
+        Me.mnuManualRemove.Text = "&Remove..."
+        '
+        'mnuManualClear
+        '
+        Me.mnuManualClear.Index = 3
+        Me.mnuManualClear.Text = "&Clear"
+        '
+        'mnuWarn
+        '
+        Me.mnuWarn.Index = 3
+        Me.mnuWarn.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuWarnings, Me.mnuWarningList})
+        Me.mnuWarn.Text = "&Warnings"
+        '
+        'mnuWarnings
+        '
+        Me.mnuWarnings.Index = 0
+        Me.mnuWarnings.Text = "&Warnings On"
+        '
+        'mnuWarningList
+        '
+        Me.mnuWarningList.Index = 1
+        Me.mnuWarningList.Text = "Warning &List..."
+        '
+        'mnuSearch
+        '
+        Me.mnuSearch.Index = 4
+        Me.mnuSearch.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFind, Me.mnuGoto})
+        Me.mnuSearch.Text = "&Search"
+        '
+        'mnuFind
+        '
+        Me.mnuFind.Index = 0
+        Me.mnuFind.Shortcut = System.Windows.Forms.Shortcut.CtrlF
+        Me.mnuFind.Text = "&Find..."
+        '
+        'mnuGoto
+        '
+        Me.mnuGoto.Index = 1
+        Me.mnuGoto.Shortcut = System.Windows.Forms.Shortcut.CtrlG
+        Me.mnuGoto.Text = "&Go to Row and Column..."
+        '
+        'mnuClear
+        '
+        Me.mnuClear.Index = 5
+        Me.mnuClear.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuClearAll, Me.mnuClearNotManual, Me.mnuClearMarks})
+        Me.mnuClear.Text = "&Clear"
+        '
+        'mnuClearAll
+        '
+        Me.mnuClearAll.Index = 0
+        Me.mnuClearAll.Text = "Clear &Everything"
+        '
+        'mnuClearNotManual
+        '
+        Me.mnuClearNotManual.Index = 1
+        Me.mnuClearNotManual.Text = "Clear Everything but the &Manual Data"
+        '
+        'mnuClearMarks
+        '
+        Me.mnuClearMarks.Index = 2
+        Me.mnuClearMarks.Text = "Clear the &Marks"
+        '
+        'mnuView
+        '
+        Me.mnuView.Index = 6
+        Me.mnuView.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuResults})
+        Me.mnuView.Text = "&View"
+        '
+        'mnuResults
+        '
+        Me.mnuResults.Index = 0
+        Me.mnuResults.Shortcut = System.Windows.Forms.Shortcut.F5
+        Me.mnuResults.Text = "&Results"
+        '
+        'ToolBar1
+        '
+        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.tbbOpen, Me.tbbAutoRows, Me.tbbAutoColumns, Me.tbbAutoRowsColumns, Me.tbbWarnings, Me.tbbFind, Me.tbbResults})
+        Me.ToolBar1.ButtonSize = New System.Drawing.Size(24, 24)
+        Me.ToolBar1.ImageList = Me.ImageList1
+        Me.ToolBar1.Name = "ToolBar1"
+        Me.ToolBar1.ShowToolTips = True
+        Me.ToolBar1.Size = New System.Drawing.Size(876, 30)
+        Me.ToolBar1.TabIndex = 2
+        '
+        'tbbOpen
+        '
+        Me.tbbOpen.ImageIndex = 0
+        Me.tbbOpen.Name = "tbbOpen"
+        Me.tbbOpen.Tag = Me.mnuOpen
+        Me.tbbOpen.ToolTipText = "Open"
+        '
+        'tbbAutoRows
+        '
+        Me.tbbAutoRows.ImageIndex = 1
+        Me.tbbAutoRows.Name = "tbbAutoRows"
+        Me.tbbAutoRows.Tag = Me.mnuAutoRows
+        Me.tbbAutoRows.ToolTipText = "Automatic Rows"
+        '
+        'tbbAutoColumns
+        '
+        Me.tbbAutoColumns.ImageIndex = 2
+        Me.tbbAutoColumns.Name = "tbbAutoColumns"
+        Me.tbbAutoColumns.Tag = Me.mnuAutoColumns
+        Me.tbbAutoColumns.ToolTipText = "Automatic Columns"
+        '
+        'tbbAutoRowsColumns
+        '
+        Me.tbbAutoRowsColumns.ImageIndex = 3
+        Me.tbbAutoRowsColumns.Name = "tbbAutoRowsColumns"
+        Me.tbbAutoRowsColumns.Tag = Me.mnuAutoRowsColumns
+        Me.tbbAutoRowsColumns.ToolTipText = "Automatic Rows and Columns"
+        '
+        'tbbWarnings
+        '
+        Me.tbbWarnings.ImageIndex = 4
+        Me.tbbWarnings.Name = "tbbWarnings"
+        Me.tbbWarnings.Tag = Me.mnuWarnings
+        Me.tbbWarnings.ToolTipText = "Warnings"
+        '
+        'tbbFind
+        '
+        Me.tbbFind.ImageIndex = 5
+        Me.tbbFind.Name = "tbbFind"
+        Me.tbbFind.Tag = Me.mnuFind
+        Me.tbbFind.ToolTipText = "Find"
+        '
+        'tbbResults
+        '
+        Me.tbbResults.ImageIndex = 6
+        Me.tbbResults.Name = "tbbResults"
+        Me.tbbResults.Tag = Me.mnuResults
+        Me.tbbResults.ToolTipText = "Results"
+        '
+        'ImageList1
+        '
+        Me.ImageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
+        Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
+        '
+        'ResultsGrid
+        '
+        Me.ResultsGrid.CaptionText = "Results"
+        Me.ResultsGrid.DataMember = ""
+        Me.ResultsGrid.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.ResultsGrid.Location = New System.Drawing.Point(40, 40)
+        Me.ResultsGrid.Name = "ResultsGrid"
+        Me.ResultsGrid.ReadOnly = True
+        Me.ResultsGrid.Size = New System.Drawing.Size(790, 520)
+        Me.ResultsGrid.TabIndex = 3
+        Me.ResultsGrid.Visible = False
+        '
         'StatusBar1
         '
         Me.StatusBar1.Location = New System.Drawing.Point(0, 592)
         Me.StatusBar1.Name = "StatusBar1"
-        Me.StatusBar1.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.StatusRow, Me.StatusColumn, Me.StatusChar, Me.StatusFile})
+        Me.StatusBar1.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.StatusRow, Me.StatusColumn, Me.StatusChar, Me.StatusFields, Me.StatusFile})
         Me.StatusBar1.ShowPanels = True
         Me.StatusBar1.Size = New System.Drawing.Size(876, 22)
         Me.StatusBar1.TabIndex = 0
@@ -85,17 +356,22 @@ Partial Class Form1
         'StatusRow
         '
         Me.StatusRow.Name = "StatusRow"
-        Me.StatusRow.Width = 110
+        Me.StatusRow.Width = 90
         '
         'StatusColumn
         '
         Me.StatusColumn.Name = "StatusColumn"
-        Me.StatusColumn.Width = 110
+        Me.StatusColumn.Width = 100
         '
         'StatusChar
         '
         Me.StatusChar.Name = "StatusChar"
-        Me.StatusChar.Width = 160
+        Me.StatusChar.Width = 150
+        '
+        'StatusFields
+        '
+        Me.StatusFields.Name = "StatusFields"
+        Me.StatusFields.Width = 170
         '
         'StatusFile
         '
@@ -118,16 +394,20 @@ Partial Class Form1
         'Form1
         '
         Me.ClientSize = New System.Drawing.Size(876, 614)
+        Me.Controls.Add(Me.ResultsGrid)
         Me.Controls.Add(Me.ProgressBar1)
+        Me.Controls.Add(Me.ToolBar1)
         Me.Controls.Add(Me.StatusBar1)
         Me.Menu = Me.MainMenu1
         Me.Name = "Form1"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Tag = "Main Form"
         Me.Text = "Import to Export"
+        CType(Me.ResultsGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.StatusRow, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.StatusColumn, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.StatusChar, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.StatusFields, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.StatusFile, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
     End Sub

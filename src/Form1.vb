@@ -1,16 +1,33 @@
 ''' <summary>
-''' The main window: the character grid of the loaded report with its headers and scroll bars.
+''' The main window: the character grid of the loaded report with its headers and scroll bars, the
+''' commands that mark its fields and data rows, and the results grid of the kept rows.
 ''' </summary>
 Public Class Form1
     Private WithEvents TextBoxes As TextBoxes_By_Char = g_clstxtboxes
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        For Each button As ToolBarButton In ToolBar1.Buttons
+            ImageList1.Images.Add(New Icon(g_clsAppInfo.IPR_ICO & button.Name.Substring(3) & ".ico"))
+        Next
+        MainGrid = ResultsGrid
         g_clstxtboxes.Set_TextBoxes_By_Char(ProgressBar1, Me, 33, 45, 12, 12, 160, 75, 2, 2)
         g_clstxtboxes.Add_H_Bar(17)
         g_clstxtboxes.Add_V_Bar(17)
         StatusBar1.BringToFront()
+        ToolBar1.BringToFront()
         ' The grid's boxes take no focus until a file has made their headers.
         Me.ActiveControl = StatusBar1
+        UpdateDisableMenuItems()
+        RefreshToolbar()
+    End Sub
+
+    ''' <summary>
+    ''' The tool strips (Find, Warnings, Remove Manual Data) open along the window's lower edge.
+    ''' </summary>
+    Private Sub Form1_Layout(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move, Me.Resize
+        g_intWarnFormX = Me.Left
+        g_intWarnFormY = Me.Top + Me.Height - 90
+        g_intWarnFormWidth = Me.Width
     End Sub
 
     Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
@@ -21,10 +38,11 @@ Public Class Form1
 
     ''' <summary>
     ''' Loads a report into the grid. The headers are made on the first load and reset on later
-    ''' ones; a rejected file keeps the previous one.
+    ''' ones; a rejected file keeps the previous one. A delimited file gets its fields at once.
     ''' </summary>
     Public Sub LoadFile(ByVal Filename As String)
         Dim FirstLoad As Boolean = IsNothing(g_clstxtboxes.Lines)
+        If Not FirstLoad Then g_clstxtboxes.Reset_Values_LoadFile()
         g_clstxtboxes.LoadFile(Filename)
         If g_clstxtboxes.ThrowOpenFileError Then Exit Sub
         If FirstLoad Then
@@ -33,9 +51,13 @@ Public Class Form1
         Else
             g_clstxtboxes.Reset_Values()
         End If
+        If g_clstxtboxes.CSV_Flag Then g_clstxtboxes.BuildCSVData()
+        mnuWarnings.Checked = False
+        ExecuteData = False
         g_clstxtboxes.FrameHideDisplay.Visible = False
         StatusFile.Text = g_clstxtboxes.LoadPathandFilename
         g_clstxtboxes.CharMainTopPos()
+        RefreshAddRowGrid()
     End Sub
 
     Private Sub TextBoxes_Ev_Event() Handles TextBoxes.Ev_Event
@@ -46,7 +68,273 @@ Public Class Form1
         StatusChar.Text = "Character: " & If(code < 32, " ", ChrW(code)) & "  Code: " & code
     End Sub
 
+    Private Sub TextBoxes_Ev_UpdateBottomStatusBar() Handles TextBoxes.Ev_UpdateBottomStatusBar
+        StatusFields.Text = "Fields: " & If(IsNothing(g_clstxtboxes.Fieldnames), 0, UBound(g_clstxtboxes.Fieldnames))
+    End Sub
+
+    ''' <summary>
+    ''' A column or row mark changed: the results follow it.
+    ''' </summary>
+    Private Sub TextBoxes_MarksChanged() Handles TextBoxes.EV_UpdateForSelectedColumn, TextBoxes.Ev_AddRowGridEvent, TextBoxes.Ev_RemoveRowGridEvent, TextBoxes.Ev_RefreshRowsGrid
+        RefreshAddRowGrid()
+    End Sub
+
+#Region "Commands"
+    Private Sub mnuAutoRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAutoRows.Click
+        g_clstxtboxes.AutoFindRows()
+        g_blnSaveAutoRow = True
+        RefreshAddRowGrid()
+    End Sub
+
+    Private Sub mnuAutoColumns_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAutoColumns.Click
+        g_clstxtboxes.AutoFindColumns()
+        g_blnSaveAutoCol = True
+        RefreshAddRowGrid()
+    End Sub
+
+    Private Sub mnuAutoColumnsRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAutoColumnsRows.Click
+        g_clstxtboxes.AutoFindColumnsAutoRC()
+        g_blnSaveAutoCol = True
+        RefreshAddRowGrid()
+    End Sub
+
+    Private Sub mnuAutoColumnsManual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAutoColumnsManual.Click
+        g_clstxtboxes.AutoFindColumnsManuelData()
+        g_blnSaveAutoCol = True
+        RefreshAddRowGrid()
+    End Sub
+
+    Private Sub mnuAutoRowsColumns_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAutoRowsColumns.Click
+        g_clstxtboxes.ContinueWithAutoRowCols = False
+        ClearKeptRows()
+        g_clstxtboxes.FindSpaces()
+        g_clstxtboxes.BuildManualCharsforAutorowcol()
+        If g_clstxtboxes.ContinueWithAutoRowCols Then
+            g_clstxtboxes.ExecuteDataChar()
+            g_clstxtboxes.AutoFindColumnsAutoRC()
+        Else
+            g_clstxtboxes.BuildManualCharsforAutorowcolFindSpacesonly()
+        End If
+        ExecuteData = True
+        g_blnSaveAutoRow = True
+        g_blnSaveAutoCol = True
+        RefreshAddRowGrid()
+    End Sub
+
+    Private Sub mnuManualAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuManualAdd.Click
+        If g_clstxtboxes.CheckManuelData = MsgBoxResult.Yes Then
+            MsgBox("Column " & g_clstxtboxes.Pos_Y & " already holds a manual data character.", MsgBoxStyle.Information, "Manual Data")
+            Exit Sub
+        End If
+        g_clstxtboxes.AddManualDataChar()
+        UpdateDisableMenuItems()
+    End Sub
+
+    Private Sub mnuManualExecute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuManualExecute.Click
+        ClearKeptRows()
+        g_clstxtboxes.ExecuteDataChar()
+        ExecuteData = True
+        RefreshAddRowGrid()
+    End Sub
+
+    ''' <summary>
+    ''' ExecuteDataChar fills the slots of the rows that pass, so it starts from no kept rows: only
+    ''' the rows that hold every manual data character stay.
+    ''' </summary>
+    Private Sub ClearKeptRows()
+        g_clstxtboxes.LinesData = Nothing
+        g_clstxtboxes.LinesDataSortKey = Nothing
+    End Sub
+
+    Private Sub mnuManualRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuManualRemove.Click
+        Dim remove As New frm_RemoveManData
+        remove.ShowDialog(Me)
+        UpdateDisableMenuItems()
+    End Sub
+
+    Private Sub mnuManualClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuManualClear.Click
+        g_clstxtboxes.Clear_ManuelData()
+        UpdateDisableMenuItems()
+    End Sub
+
+    Private Sub mnuWarnings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuWarnings.Click
+        g_clstxtboxes.FindWarnings()
+        mnuWarnings.Checked = Not mnuWarnings.Checked
+        g_blnSaveAutoWarn = mnuWarnings.Checked
+        UpdateDisableMenuItems()
+        RefreshToolbar()
+    End Sub
+
+    Private Sub mnuWarningList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuWarningList.Click
+        If g_clstxtboxes.WarningCount = 0 Then
+            MsgBox("There are no warnings: every character outside the fields is in a row that is not data, or blank.", MsgBoxStyle.Information, "Warnings")
+            Exit Sub
+        End If
+        Dim warnings As New FrmWarn
+        warnings.Show(Me)
+    End Sub
+
+    Private Sub mnuFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFind.Click
+        Dim find As New FrmFind
+        find.TopMost = True
+        find.Show(Me)
+    End Sub
+
+    Private Sub mnuGoto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGoto.Click
+        Dim answer() As String = Split(InputBox("Row and column, as row,column:", "Go to Row and Column", g_clstxtboxes.Pos_X & "," & g_clstxtboxes.Pos_Y), ",")
+        If UBound(answer) <> 1 OrElse Not IsNumeric(answer(0)) OrElse Not IsNumeric(answer(1)) Then Exit Sub
+        g_intGotoRow = CInt(answer(0))
+        g_intGotoColumn = CInt(answer(1))
+        g_clstxtboxes.GotoRowColumn(g_intGotoRow, g_intGotoColumn)
+    End Sub
+
+    Private Sub mnuClearAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClearAll.Click
+        g_clstxtboxes.Reset_Values_Clear_Fields()
+        mnuWarnings.Checked = False
+        ExecuteData = False
+        RefreshAddRowGrid()
+    End Sub
+
+    Private Sub mnuClearNotManual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClearNotManual.Click
+        g_clstxtboxes.Reset_Values_Clear_Fields_Not_ManualData()
+        RefreshAddRowGrid()
+    End Sub
+
+    Private Sub mnuClearMarks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClearMarks.Click
+        g_clstxtboxes.Reset_Values_Execute_Mode()
+        RefreshAddRowGrid()
+    End Sub
+
+    Private Sub mnuResults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuResults.Click
+        g_blnResultsDisplayed = Not g_blnResultsDisplayed
+        mnuResults.Checked = g_blnResultsDisplayed
+        ResultsGrid.Visible = g_blnResultsDisplayed
+        ResultsGrid.BringToFront()
+        RefreshAddRowGrid()
+    End Sub
+
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub
+
+    Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
+        CType(e.Button.Tag, MenuItem).PerformClick()
+    End Sub
+#End Region
+
+#Region "What the tool windows call"
+    ''' <summary>
+    ''' Enables each command only when what it needs exists, and keeps the states in
+    ''' SaveMenuStatus(menu, item).
+    ''' </summary>
+    Public Sub UpdateDisableMenuItems()
+        Dim FileLoaded As Boolean = Not IsNothing(g_clstxtboxes.Over_Lay_Row_Pos)
+        Dim HasManualData As Boolean = g_clstxtboxes.ManuelIndexCount > 0
+        Dim needs As New Dictionary(Of MenuItem, Boolean) From {
+            {mnuAutoRows, FileLoaded}, {mnuAutoColumns, FileLoaded}, {mnuAutoColumnsRows, FileLoaded},
+            {mnuAutoColumnsManual, HasManualData}, {mnuAutoRowsColumns, FileLoaded},
+            {mnuManualAdd, FileLoaded}, {mnuManualExecute, HasManualData}, {mnuManualRemove, HasManualData},
+            {mnuManualClear, HasManualData}, {mnuWarnings, FileLoaded}, {mnuWarningList, FileLoaded And mnuWarnings.Checked},
+            {mnuFind, FileLoaded}, {mnuGoto, FileLoaded}, {mnuClearAll, FileLoaded}, {mnuClearNotManual, FileLoaded},
+            {mnuClearMarks, FileLoaded}, {mnuResults, FileLoaded}}
+        For Each need As KeyValuePair(Of MenuItem, Boolean) In needs
+            need.Key.Enabled = need.Value
+            SaveMenuStatus(CType(need.Key.Parent, MenuItem).Index, need.Key.Index) = need.Value
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Sets each toolbar button from the state of its command.
+    ''' </summary>
+    Public Sub RefreshToolbar()
+        For Each button As ToolBarButton In ToolBar1.Buttons
+            Dim command As MenuItem = CType(button.Tag, MenuItem)
+            button.Enabled = command Is mnuOpen OrElse SaveMenuStatus(CType(command.Parent, MenuItem).Index, command.Index)
+            button.Pushed = command.Checked
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A trace line of the state flags, where and when.
+    ''' </summary>
+    Public Sub WriteDataFields(ByVal Where As String, ByVal When_ As String)
+        Console.WriteLine("{0} {1}: results {2}, auto rows {3}, auto columns {4}, auto warnings {5}, rows updated {6}, columns updated {7}", When_, Where, g_blnResultsDisplayed, g_blnSaveAutoRow, g_blnSaveAutoCol, g_blnSaveAutoWarn, g_blnDataUpdatedForRows, g_blnDataUpdatedForCols)
+    End Sub
+
+    ''' <summary>
+    ''' Clears the marks and the kept rows before a filter; the fields stay.
+    ''' </summary>
+    Public Sub ResetRowsandColumns()
+        g_clstxtboxes.Reset_Values_Execute_Mode()
+    End Sub
+
+    ''' <summary>
+    ''' The kept rows (LinesData, in sorted order as LoadFile left LinesSorted) follow the row
+    ''' marks, and the results grid follows them.
+    ''' </summary>
+    Public Sub UpdateDataSetRowOnly()
+        Dim kept As New List(Of Integer)
+        For index As Integer = 1 To UBound(g_clstxtboxes.LinesSortKey)
+            If g_clstxtboxes.Over_Lay_Row_Pos(g_clstxtboxes.LinesSortKey(index)) = 0 Then kept.Add(index)
+        Next
+        ReDim g_clstxtboxes.LinesData(kept.Count)
+        ReDim g_clstxtboxes.LinesDataSortKey(kept.Count)
+        For index As Integer = 1 To kept.Count
+            g_clstxtboxes.LinesData(index) = g_clstxtboxes.LinesSorted(kept(index - 1))
+            g_clstxtboxes.LinesDataSortKey(index) = g_clstxtboxes.LinesSortKey(kept(index - 1))
+        Next
+        RefreshAddRowGrid()
+    End Sub
+
+    ''' <summary>
+    ''' Refills the results grid: the kept rows split into the fields, or whole when there are
+    ''' none, keyed and sorted by their row number. With no kept rows yet they follow the row marks.
+    ''' </summary>
+    Public Sub RefreshAddRowGrid()
+        If IsNothing(g_clstxtboxes.Lines) Then Exit Sub
+        If IsNothing(g_clstxtboxes.LinesDataSortKey) Then
+            UpdateDataSetRowOnly()
+            Exit Sub
+        End If
+        Dim fields() As String = g_clstxtboxes.Fieldnames
+        Dim table As New DataTable("Results")
+        table.Columns.Add("Row", GetType(Integer))
+        If IsNothing(fields) Then
+            table.Columns.Add("Line")
+        Else
+            For field As Integer = 1 To UBound(fields)
+                table.Columns.Add(fields(field))
+            Next
+        End If
+        For index As Integer = 1 To UBound(g_clstxtboxes.LinesData)
+            Dim line As String = Remove_CR_and_LF(g_clstxtboxes.LinesData(index) & "")
+            Dim values(table.Columns.Count - 1) As Object
+            values(0) = g_clstxtboxes.LinesDataSortKey(index)
+            If IsNothing(fields) Then
+                values(1) = RTrim(line)
+            Else
+                For field As Integer = 1 To UBound(fields)
+                    values(field) = Mid(line, g_clstxtboxes.Fielddatapos(1, field), g_clstxtboxes.Fielddatapos(2, field) - g_clstxtboxes.Fielddatapos(1, field))
+                Next
+            End If
+            table.Rows.Add(values)
+        Next
+        table.DefaultView.Sort = "Row"
+        Dim style As New DataGridTableStyle
+        style.MappingName = table.TableName
+        For Each column As DataColumn In table.Columns
+            Dim columnStyle As New DataGridTextBoxColumn
+            columnStyle.MappingName = column.ColumnName
+            columnStyle.HeaderText = column.ColumnName
+            columnStyle.Width = If(column.Ordinal = 0, 50, 8 * Math.Max(4, If(IsNothing(fields), g_clstxtboxes.LongestColumn, g_clstxtboxes.Fielddatapos(2, column.Ordinal) - g_clstxtboxes.Fielddatapos(1, column.Ordinal))))
+            style.GridColumnStyles.Add(columnStyle)
+        Next
+        ResultsGrid.TableStyles.Clear()
+        ResultsGrid.TableStyles.Add(style)
+        ResultsGrid.DataSource = table
+        StatusFields.Text = "Fields: " & If(IsNothing(fields), 0, UBound(fields)) & "  Rows: " & table.Rows.Count
+        UpdateDisableMenuItems()
+        RefreshToolbar()
+    End Sub
+#End Region
 End Class

@@ -689,7 +689,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
             Else
                 I1 = I1 + 1
             End If
-        Loop Until I1 >= I4
+        Loop Until I1 > I4
 
         ' Trims both arrays to the compacted length I4.
         ReDim Preserve LinesData(I4)
@@ -1818,7 +1818,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' </summary>
     Public Sub BuildCSVData()
 
-        Dim IHold As Integer
+        Dim IHold As Integer = 1
         Dim I1 As Integer = 1
         Dim [continue] As Boolean
 
@@ -2883,8 +2883,8 @@ Imports System.Runtime.Serialization.Formatters.Soap
                             ' lines before the row is taken out.
                             ReDim Preserve LinesData(UBound(LinesSorted))
                             ReDim Preserve LinesDataSortKey(UBound(LinesSortKey))
-                            Array.Copy(LinesSorted, LinesData, UBound(LinesSorted))
-                            Array.Copy(LinesSortKey, LinesDataSortKey, UBound(LinesSorted))
+                            Array.Copy(LinesSorted, LinesData, UBound(LinesSorted) + 1)
+                            Array.Copy(LinesSortKey, LinesDataSortKey, UBound(LinesSorted) + 1)
                         End If
                         ' The removal below relies on the row's file line number being present in
                         ' LinesDataSortKey.
@@ -3383,13 +3383,13 @@ Imports System.Runtime.Serialization.Formatters.Soap
         If UBound(Over_Lay_Row) < intNumberRows Then
             For I1 = 1 To UBound(Over_Lay_Row)
                 Display_Frm.Controls.Remove(Over_Lay_Row(I1))
-                Over_Lay_Row(I1).Dispose()
+                Over_Lay_Row(I1)?.Dispose()
             Next
             Add_Rows()
         Else
             For I1 = 1 To intNumberRows
                 Display_Frm.Controls.Remove(Over_Lay_Row(I1))
-                Over_Lay_Row(I1).Dispose()
+                Over_Lay_Row(I1)?.Dispose()
             Next
             Add_Rows()
         End If
@@ -3397,13 +3397,13 @@ Imports System.Runtime.Serialization.Formatters.Soap
         If UBound(Over_Lay_Columns) < intNumberCols Then
             For I1 = 1 To UBound(Over_Lay_Columns)
                 Display_Frm.Controls.Remove(Over_Lay_Columns(I1))
-                Over_Lay_Columns(I1).Dispose()
+                Over_Lay_Columns(I1)?.Dispose()
             Next
             Add_Columns()
         Else
             For I1 = 1 To intNumberCols
                 Display_Frm.Controls.Remove(Over_Lay_Columns(I1))
-                Over_Lay_Columns(I1).Dispose()
+                Over_Lay_Columns(I1)?.Dispose()
             Next
             Add_Columns()
         End If

@@ -2,15 +2,7 @@
 ''' The main window's File > Open: a report in the character grid.
 ''' </summary>
 Public Class MainWindowTests
-    Private Shared s_Main As Form1
-
-    Public Sub New()
-        StartLikeTheProgram()
-        If s_Main Is Nothing Then
-            s_Main = New Form1
-            s_Main.Show()
-        End If
-    End Sub
+    Private ReadOnly s_Main As Form1 = MainWindow()
 
     Private Const Report As String =
         "QUARTERLY SALES REPORT                         PAGE 1" & vbLf & vbLf &

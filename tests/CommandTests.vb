@@ -1,0 +1,192 @@
+''' <summary>
+''' The main window's commands over the grid, on a sales register of five pages and on a
+''' delimited file; after each one the results grid holds the kept rows (LinesData).
+''' </summary>
+Public Class CommandTests
+    Private ReadOnly m_Main As Form1 = MainWindow()
+
+    Public Sub New()
+        m_Main.LoadFile(TestFile("register.txt", SalesRegister()))
+    End Sub
+
+    Private Function Results() As DataTable
+        Return CType(MainGrid.DataSource, DataTable)
+    End Function
+
+    Private Function Fields() As String
+        If IsNothing(g_clstxtboxes.Fieldnames) Then Return ""
+        Return String.Join(" ", Enumerable.Range(1, UBound(g_clstxtboxes.Fieldnames)).Select(Function(f) g_clstxtboxes.Fielddatapos(1, f) & "-" & g_clstxtboxes.Fielddatapos(2, f)))
+    End Function
+
+    ''' <summary>
+    ''' The results grid shows each kept row once, under its row number, and LinesData holds the
+    ''' count of rows given.
+    ''' </summary>
+    Private Sub AssertKeptRows(ByVal Count As Integer)
+        Assert.Equal(Count, UBound(g_clstxtboxes.LinesData))
+        Assert.Equal(Count, Results.Rows.Count)
+        For index As Integer = 1 To Count
+            Assert.NotEqual(-1, Results.DefaultView.Find(g_clstxtboxes.LinesDataSortKey(index)))
+        Next
+    End Sub
+
+    Private Sub MarkWithSpace(ByVal Header As TextBox, ByVal KeyDown As KeyEventHandler)
+        KeyDown(Header, New KeyEventArgs(Keys.Space))
+    End Sub
+
+    <Fact>
+    Public Sub AutomaticRowsKeepTheDataLines()
+        m_Main.mnuAutoRows.PerformClick()
+        AssertKeptRows(90)
+        Assert.All(g_clstxtboxes.LinesData.Skip(1), Sub(line) Assert.Matches("^\d\d/\d\d/2008", line))
+    End Sub
+
+    <Fact>
+    Public Sub AutomaticColumnsFindTheFields()
+        m_Main.mnuAutoRows.PerformClick()
+        m_Main.mnuAutoColumns.PerformClick()
+        Assert.Equal("1-11 13-19 34-38 43-50", Fields())
+        Assert.Equal({CObj(5), "02/02/2008", "Baker ", "1001", "  37.25"}, Results.DefaultView(0).Row.ItemArray)
+        m_Main.mnuClearMarks.PerformClick()
+        m_Main.mnuAutoRows.PerformClick()
+        m_Main.mnuAutoColumnsRows.PerformClick()
+        Assert.Equal("1-11 13-19 34-38 43-50", Fields())
+        AssertKeptRows(90)
+    End Sub
+
+    <Fact>
+    Public Sub AutomaticRowsAndColumnsKeepTheDataInItsFields()
+        m_Main.mnuAutoRowsColumns.PerformClick()
+        Assert.Equal("1-11 13-19 34-38 43-50", Fields())
+        AssertKeptRows(90)
+        Assert.DoesNotContain(0, g_clstxtboxes.LinesDataSortKey.Skip(1))
+    End Sub
+
+    <Fact>
+    Public Sub ManualDataKeepsTheRowsThatHoldIt()
+        g_clstxtboxes.Pos_X = 5
+        g_clstxtboxes.Pos_Y = 3
+        m_Main.mnuManualAdd.PerformClick()
+        AnswerNextDialog(DialogResult.OK)
+        m_Main.mnuManualAdd.PerformClick()
+        Assert.Equal(1, g_clstxtboxes.ManuelIndexCount)
+        m_Main.mnuManualExecute.PerformClick()
+        AssertKeptRows(90)
+        m_Main.mnuAutoColumnsManual.PerformClick()
+        Assert.Equal("1-11 13-19 34-38 43-50", Fields())
+
+        WhenDialogOpens(Sub(remove) CType(remove, frm_RemoveManData).btnRemove.PerformClick())
+        m_Main.mnuManualRemove.PerformClick()
+        Assert.Equal(0, g_clstxtboxes.ManuelIndexCount)
+        Assert.False(m_Main.mnuManualExecute.Enabled)
+
+        m_Main.mnuManualAdd.PerformClick()
+        m_Main.mnuManualClear.PerformClick()
+        Assert.Equal(0, g_clstxtboxes.ManuelIndexCount)
+        Assert.False(m_Main.mnuAutoColumnsManual.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub DelimitedFileGetsItsFields()
+        m_Main.LoadFile(TestFile("stock.txt", "Region,Item,Qty" & vbLf & "North,Widgets,12" & vbLf & "South,Gadgets,5" & vbLf))
+        Assert.Equal("1-7 8-15 16-23", Fields())
+        AssertKeptRows(3)
+        Assert.Equal({CObj(2), "North ", "Widgets", "12     "}, Results.DefaultView(1).Row.ItemArray)
+    End Sub
+
+    <Fact>
+    Public Sub MarksByHandMoveRowsAndMakeFields()
+        g_clstxtboxes.Overlay_Row_Pos = 2
+        MarkWithSpace(g_clstxtboxes.Over_Lay_Row(2), AddressOf g_clstxtboxes.OverlayRowKeyDown)
+        AssertKeptRows(114)
+        Assert.Equal(-1, Results.DefaultView.Find(2))
+        g_clstxtboxes.Overlay_Row_Pos = 2
+        MarkWithSpace(g_clstxtboxes.Over_Lay_Row(2), AddressOf g_clstxtboxes.OverlayRowKeyDown)
+        AssertKeptRows(115)
+
+        g_clstxtboxes.Overlay_Col_Pos = 1
+        For column As Integer = 1 To 10
+            MarkWithSpace(g_clstxtboxes.Over_Lay_Columns(column), AddressOf g_clstxtboxes.OverlayColKeyDown)
+        Next
+        Assert.Equal("1-11", Fields())
+        Assert.Equal(2, Results.Columns.Count)
+    End Sub
+
+    <Fact>
+    Public Sub WarningsListTheCharactersOutsideTheFields()
+        m_Main.mnuAutoRows.PerformClick()
+        Assert.False(m_Main.mnuWarningList.Enabled)
+        m_Main.mnuWarnings.PerformClick()
+        Assert.True(g_clstxtboxes.WarningCount > 0)
+        m_Main.mnuWarningList.PerformClick()
+        Dim warnings As FrmWarn = Application.OpenForms.OfType(Of FrmWarn).Single
+        Assert.Equal(g_clstxtboxes.WarningCount, warnings.lstWarnings.Items.Count)
+        warnings.Close()
+
+        m_Main.mnuAutoColumns.PerformClick()
+        m_Main.mnuWarnings.PerformClick()
+        m_Main.mnuWarnings.PerformClick()
+        Assert.Equal(0, g_clstxtboxes.WarningCount)
+        Dim said As String = ""
+        WhenDialogOpens(Sub(message) said = message.Text)
+        m_Main.mnuWarningList.PerformClick()
+        Assert.Equal("Warnings", said)
+        Assert.Empty(Application.OpenForms.OfType(Of FrmWarn))
+        m_Main.mnuWarnings.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub FindCountsAndMarkFilterKeepsTheMatchingRows()
+        m_Main.mnuFind.PerformClick()
+        Dim find As FrmFind = Application.OpenForms.OfType(Of FrmFind).Single
+        find.cboFindText.Text = "Baker"
+        find.btnFind.PerformClick()
+        Assert.Equal(5, CInt(find.lblCount.Text))
+        find.btnMarkFilter.PerformClick()
+        AssertKeptRows(5)
+        Assert.All(g_clstxtboxes.LinesData.Skip(1), Sub(line) Assert.Contains("Baker", line))
+        find.Close()
+    End Sub
+
+    <Fact>
+    Public Sub GoToShowsTheRowAndColumn()
+        WhenDialogOpens(Sub(ask)
+                            ask.Controls.OfType(Of TextBox).First.Text = "50,30"
+                            ask.DialogResult = DialogResult.OK
+                        End Sub)
+        m_Main.mnuGoto.PerformClick()
+        Assert.Equal(50, g_intGotoRow)
+        Assert.Equal("50", g_clstxtboxes.Over_Lay_Row(5).Text)
+    End Sub
+
+    <Fact>
+    Public Sub ClearCommandsKeepWhatTheySay()
+        g_clstxtboxes.Pos_X = 5
+        g_clstxtboxes.Pos_Y = 3
+        m_Main.mnuManualAdd.PerformClick()
+        m_Main.mnuAutoRows.PerformClick()
+        m_Main.mnuAutoColumns.PerformClick()
+
+        m_Main.mnuClearMarks.PerformClick()
+        Assert.Equal("1-11 13-19 34-38 43-50", Fields())
+        Assert.DoesNotContain(CShort(1), g_clstxtboxes.Over_Lay_Row_Pos)
+        AssertKeptRows(115)
+
+        m_Main.mnuClearNotManual.PerformClick()
+        Assert.Equal("", Fields())
+        Assert.Equal(1, g_clstxtboxes.ManuelIndexCount)
+
+        m_Main.mnuClearAll.PerformClick()
+        Assert.Equal(0, g_clstxtboxes.ManuelIndexCount)
+        AssertKeptRows(115)
+    End Sub
+
+    <Fact>
+    Public Sub ResultsSwitchWithTheGrid()
+        m_Main.mnuResults.PerformClick()
+        Assert.True(g_blnResultsDisplayed)
+        Assert.True(m_Main.ResultsGrid.Visible)
+        m_Main.mnuResults.PerformClick()
+        Assert.False(m_Main.ResultsGrid.Visible)
+    End Sub
+End Class
