@@ -13,6 +13,10 @@ Partial Class Form1
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
     Friend WithEvents mnuFile As System.Windows.Forms.MenuItem
     Friend WithEvents mnuOpen As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSaveProfile As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuLoadProfile As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuRecentSep As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuClearRecent As System.Windows.Forms.MenuItem
     Friend WithEvents mnuFileSep1 As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExit As System.Windows.Forms.MenuItem
     Friend WithEvents mnuData As System.Windows.Forms.MenuItem
@@ -66,6 +70,10 @@ Partial Class Form1
         Me.MainMenu1 = New System.Windows.Forms.MainMenu(Me.components)
         Me.mnuFile = New System.Windows.Forms.MenuItem
         Me.mnuOpen = New System.Windows.Forms.MenuItem
+        Me.mnuSaveProfile = New System.Windows.Forms.MenuItem
+        Me.mnuLoadProfile = New System.Windows.Forms.MenuItem
+        Me.mnuRecentSep = New System.Windows.Forms.MenuItem
+        Me.mnuClearRecent = New System.Windows.Forms.MenuItem
         Me.mnuFileSep1 = New System.Windows.Forms.MenuItem
         Me.mnuExit = New System.Windows.Forms.MenuItem
         Me.mnuData = New System.Windows.Forms.MenuItem
@@ -124,7 +132,7 @@ Partial Class Form1
         'mnuFile
         '
         Me.mnuFile.Index = 0
-        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuOpen, Me.mnuFileSep1, Me.mnuExit})
+        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuOpen, Me.mnuSaveProfile, Me.mnuLoadProfile, Me.mnuRecentSep, Me.mnuClearRecent, Me.mnuFileSep1, Me.mnuExit})
         Me.mnuFile.Text = "&File"
         '
         'mnuOpen
@@ -133,14 +141,36 @@ Partial Class Form1
         Me.mnuOpen.Shortcut = System.Windows.Forms.Shortcut.CtrlO
         Me.mnuOpen.Text = "&Open..."
         '
+        'mnuSaveProfile
+        '
+        Me.mnuSaveProfile.Index = 1
+        Me.mnuSaveProfile.Shortcut = System.Windows.Forms.Shortcut.CtrlS
+        Me.mnuSaveProfile.Text = "&Save Profile..."
+        '
+        'mnuLoadProfile
+        '
+        Me.mnuLoadProfile.Index = 2
+        Me.mnuLoadProfile.Shortcut = System.Windows.Forms.Shortcut.CtrlL
+        Me.mnuLoadProfile.Text = "&Load Profile..."
+        '
+        'mnuRecentSep
+        '
+        Me.mnuRecentSep.Index = 3
+        Me.mnuRecentSep.Text = "-"
+        '
+        'mnuClearRecent
+        '
+        Me.mnuClearRecent.Index = 4
+        Me.mnuClearRecent.Text = "&Clear Recent Files"
+        '
         'mnuFileSep1
         '
-        Me.mnuFileSep1.Index = 1
+        Me.mnuFileSep1.Index = 5
         Me.mnuFileSep1.Text = "-"
         '
         'mnuExit
         '
-        Me.mnuExit.Index = 2
+        Me.mnuExit.Index = 6
         Me.mnuExit.Text = "E&xit"
         '
         'mnuData

@@ -4,6 +4,7 @@
 ''' </summary>
 Public Class Form1
     Private WithEvents TextBoxes As TextBoxes_By_Char = g_clstxtboxes
+    Private m_Recent As New List(Of MenuItem)
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         For Each button As ToolBarButton In ToolBar1.Buttons
@@ -17,6 +18,8 @@ Public Class Form1
         ToolBar1.BringToFront()
         ' The grid's boxes take no focus until a file has made their headers.
         Me.ActiveControl = StatusBar1
+        g_Mrus.LoadMRUList()
+        BuildRecentMenu()
         UpdateDisableMenuItems()
         RefreshToolbar()
     End Sub
@@ -31,33 +34,132 @@ Public Class Form1
     End Sub
 
     Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
-        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            LoadFile(OpenFileDialog1.FileName)
+        If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+        LoadFile(OpenFileDialog1.FileName)
+        If Not g_clstxtboxes.ThrowOpenFileError AndAlso Not g_Mrus.AlreadyExists(g_clstxtboxes.LoadPathandFilename) Then
+            g_Mrus.MenuMRUAddEndList(g_clsAppInfo.IPR_ICON & "mopenfile.ico", g_clstxtboxes.LoadPathandFilename)
+            g_Mrus.SaveMruList()
+            BuildRecentMenu()
         End If
     End Sub
 
     ''' <summary>
-    ''' Loads a report into the grid. The headers are made on the first load and reset on later
-    ''' ones; a rejected file keeps the previous one. A delimited file gets its fields at once.
+    ''' Loads a report into the grid; a rejected file keeps the previous one. A delimited file gets
+    ''' its fields at once.
     ''' </summary>
     Public Sub LoadFile(ByVal Filename As String)
-        Dim FirstLoad As Boolean = IsNothing(g_clstxtboxes.Lines)
-        If Not FirstLoad Then g_clstxtboxes.Reset_Values_LoadFile()
+        If Not IsNothing(g_clstxtboxes.Lines) Then g_clstxtboxes.Reset_Values_LoadFile()
         g_clstxtboxes.LoadFile(Filename)
         If g_clstxtboxes.ThrowOpenFileError Then Exit Sub
-        If FirstLoad Then
+        ShowFile()
+        If g_clstxtboxes.CSV_Flag Then g_clstxtboxes.BuildCSVData()
+        mnuWarnings.Checked = False
+        ExecuteData = False
+        RefreshAddRowGrid()
+    End Sub
+
+    ''' <summary>
+    ''' The headers of the file just loaded: made on the first load and reset on later ones. Then
+    ''' the grid is uncovered.
+    ''' </summary>
+    Private Sub ShowFile()
+        If IsNothing(g_clstxtboxes.Over_Lay_Row(1)) Then
             g_clstxtboxes.Add_Rows()
             g_clstxtboxes.Add_Columns()
         Else
             g_clstxtboxes.Reset_Values()
         End If
-        If g_clstxtboxes.CSV_Flag Then g_clstxtboxes.BuildCSVData()
-        mnuWarnings.Checked = False
-        ExecuteData = False
         g_clstxtboxes.FrameHideDisplay.Visible = False
         StatusFile.Text = g_clstxtboxes.LoadPathandFilename
         g_clstxtboxes.CharMainTopPos()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the file that LoadIPR_File loaded, with the profile's marks, fields and kept rows.
+    ''' </summary>
+    Private Sub ShowProfile()
+        Dim columns() As Short = g_clstxtboxes.Over_Lay_Columns_Pos
+        Dim columnChars() As Char = g_clstxtboxes.Over_Lay_Columns_Char
+        Dim rows() As Short = g_clstxtboxes.Over_Lay_Row_Pos
+        Dim rowChars() As Char = g_clstxtboxes.Over_Lay_Row_Char
+        ShowFile()
+        g_clstxtboxes.Over_Lay_Columns_Pos = columns
+        g_clstxtboxes.Over_Lay_Columns_Char = columnChars
+        g_clstxtboxes.Over_Lay_Row_Pos = rows
+        g_clstxtboxes.Over_Lay_Row_Char = rowChars
+        g_clstxtboxes.Refresh_Colors()
+        mnuWarnings.Checked = False
+        ResultsGrid.Visible = g_blnResultsDisplayed
+        mnuResults.Checked = g_blnResultsDisplayed
         RefreshAddRowGrid()
+    End Sub
+
+    ''' <summary>
+    ''' Loads a profile named in files.bin, with the text file its record names.
+    ''' </summary>
+    Private Sub LoadProfile(ByVal ProfileName As String)
+        Dim reader As New cls_ReadRandom
+        reader.randomfilename = g_clsAppInfo.IPR & "files.bin"
+        If Not reader.ReadRecord(ProfileName) Then Exit Sub
+        LoadIPR_File(ProfileName, Trim(reader.record.OrignalPathFileName), ProgressBar1)
+        If Not cancel_it Then ShowProfile()
+    End Sub
+
+    Private Sub mnuSaveProfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveProfile.Click
+        Dim profiles As New frm_ListView
+        profiles.SetSave = "Save"
+        profiles.ShowDialog(Me)
+        UpdateDisableMenuItems()
+    End Sub
+
+    Private Sub mnuLoadProfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLoadProfile.Click
+        g_loadprofile = False
+        Dim profiles As New frm_ListView
+        profiles.SetSave = "Load"
+        profiles.ShowDialog(Me)
+        If g_loadprofile Then ShowProfile()
+        BuildRecentMenu()
+        UpdateDisableMenuItems()
+    End Sub
+
+    ''' <summary>
+    ''' The recent files under the File menu, each with the icon its entry names.
+    ''' </summary>
+    Private Sub BuildRecentMenu()
+        For Each entry As MenuItem In m_Recent
+            mnuFile.MenuItems.Remove(entry)
+        Next
+        m_Recent.Clear()
+        For index As Integer = 0 To g_Mrus.MRULastIndex - 1
+            Dim entry As New IconMenuItem("&" & (index + 1) & " " & g_Mrus.MenuMRU(index), New Icon(g_Mrus.MenuMRUIcon(index)), AddressOf mnuRecent_Click, Shortcut.None)
+            mnuFile.MenuItems.Add(mnuRecentSep.Index + 1 + index, entry)
+            m_Recent.Add(entry)
+        Next
+        mnuClearRecent.Enabled = m_Recent.Count > 0
+    End Sub
+
+    ''' <summary>
+    ''' A recent profile loads, a recent text file opens; an entry whose file is gone is dropped.
+    ''' </summary>
+    Private Sub mnuRecent_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim index As Integer = m_Recent.IndexOf(CType(sender, MenuItem))
+        Dim recent As String = g_Mrus.MRUWholeFileName(index)
+        If Not IO.File.Exists(recent) Then
+            MsgBox("The file " & recent & " is gone, so it is dropped from the recent files.", MsgBoxStyle.Information, "Recent Files")
+            g_Mrus.RemoveFromList(index)
+            g_Mrus.LoadMRUList()
+            BuildRecentMenu()
+        ElseIf recent.EndsWith(".IPR", StringComparison.OrdinalIgnoreCase) Then
+            LoadProfile(Mid(recent, Len(g_clsAppInfo.IPR) + 1))
+        Else
+            LoadFile(recent)
+        End If
+    End Sub
+
+    Private Sub mnuClearRecent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClearRecent.Click
+        g_Mrus.RemoveAll()
+        g_Mrus.LoadMRUList()
+        BuildRecentMenu()
     End Sub
 
     Private Sub TextBoxes_Ev_Event() Handles TextBoxes.Ev_Event
@@ -231,7 +333,7 @@ Public Class Form1
         Dim FileLoaded As Boolean = Not IsNothing(g_clstxtboxes.Over_Lay_Row_Pos)
         Dim HasManualData As Boolean = g_clstxtboxes.ManuelIndexCount > 0
         Dim needs As New Dictionary(Of MenuItem, Boolean) From {
-            {mnuAutoRows, FileLoaded}, {mnuAutoColumns, FileLoaded}, {mnuAutoColumnsRows, FileLoaded},
+            {mnuSaveProfile, FileLoaded}, {mnuLoadProfile, IO.File.Exists(g_clsAppInfo.IPR & "files.bin")}, {mnuAutoRows, FileLoaded}, {mnuAutoColumns, FileLoaded}, {mnuAutoColumnsRows, FileLoaded},
             {mnuAutoColumnsManual, HasManualData}, {mnuAutoRowsColumns, FileLoaded},
             {mnuManualAdd, FileLoaded}, {mnuManualExecute, HasManualData}, {mnuManualRemove, HasManualData},
             {mnuManualClear, HasManualData}, {mnuWarnings, FileLoaded}, {mnuWarningList, FileLoaded And mnuWarnings.Checked},

@@ -98,9 +98,9 @@ Public Class frm_ListView
             ' Records are numbered from 0, so the last one is GetRecords - 1.
             For i = 0 To clsRead.GetRecords - 1
                 clsRead.ReadRecordAt(i)
-                If File.Exists(prog_global_values.g_clsAppInfo.IPR & clsRead.record.FileName) = True Then
-                    Dim Name As New ListViewItem(clsRead.record.FileName)
-                    Dim Files As New FileInfo(clsRead.record.OrignalPathFileName)
+                If File.Exists(prog_global_values.g_clsAppInfo.IPR & Trim(clsRead.record.FileName)) = True Then
+                    Dim Name As New ListViewItem(Trim(clsRead.record.FileName))
+                    Dim Files As New FileInfo(Trim(clsRead.record.OrignalPathFileName))
                     If Files.Exists = True Then
                         lv.Items.Add(Name)
                         ' Subitem order must match the column headers (Name, Loaded, Memo, Text
@@ -108,8 +108,8 @@ Public Class frm_ListView
                         ' comparers and every rewrite loop address subitems by these positions.
                         With Name.SubItems
                             .Add(CStr(clsRead.record.SelectCount))
-                            .Add(clsRead.record.Memo)
-                            .Add(clsRead.record.OrignalPathFileName)
+                            .Add(Trim(clsRead.record.Memo))
+                            .Add(Trim(clsRead.record.OrignalPathFileName))
                             .Add(CStr(Files.CreationTime))
                             .Add(CStr(Files.Length))
                             .Add(CStr(Files.LastWriteTime))
@@ -448,7 +448,7 @@ Public Class frm_ListView
         clswrite.record.SelectCount = CInt(Me.ListView1.Items.Item(Me.ListView1.FocusedItem.Index).SubItems(1).Text)
         clswrite.UpdateRecord(Me.ListView1.FocusedItem.Index)
         ' add file to mru list
-        If g_Mrus.Item(g_clsAppInfo.IPR & FileName) = False Then
+        If g_Mrus.AlreadyExists(g_clsAppInfo.IPR & FileName) = False Then
             g_Mrus.MenuMRUAddEndList(g_clsAppInfo.IPR_ICON & "mloadpro.ico", g_clsAppInfo.IPR & Trim(FileName))
             g_Mrus.SaveMruList()
         End If

@@ -32,12 +32,12 @@ Public Module TestSupport
     End Function
 
     ''' <summary>
-    ''' Runs Answer on the next modal window that opens, then closes it.
+    ''' Runs Answer on the next modal window that opens (the newest), then closes it.
     ''' </summary>
     Public Sub WhenDialogOpens(ByVal Answer As Action(Of Form))
         Dim clock As New Timer With {.Interval = 100}
         AddHandler clock.Tick, Sub()
-                                   For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   For Each open As Form In Application.OpenForms.Cast(Of Form).Reverse().ToArray()
                                        If open.Modal Then
                                            clock.Stop()
                                            Answer(open)
