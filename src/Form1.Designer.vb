@@ -49,6 +49,12 @@ Partial Class Form1
     Friend WithEvents tbbWarnings As System.Windows.Forms.ToolBarButton
     Friend WithEvents tbbFind As System.Windows.Forms.ToolBarButton
     Friend WithEvents tbbResults As System.Windows.Forms.ToolBarButton
+    Friend WithEvents mnuExport As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuDataSettings As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHeadings As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExportSep1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExportSpreadsheet As System.Windows.Forms.MenuItem
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
     Friend WithEvents ResultsGrid As System.Windows.Forms.DataGrid
@@ -106,6 +112,12 @@ Partial Class Form1
         Me.tbbWarnings = New System.Windows.Forms.ToolBarButton
         Me.tbbFind = New System.Windows.Forms.ToolBarButton
         Me.tbbResults = New System.Windows.Forms.ToolBarButton
+        Me.mnuExport = New System.Windows.Forms.MenuItem
+        Me.mnuDataSettings = New System.Windows.Forms.MenuItem
+        Me.mnuHeadings = New System.Windows.Forms.MenuItem
+        Me.mnuExportSep1 = New System.Windows.Forms.MenuItem
+        Me.mnuExportSpreadsheet = New System.Windows.Forms.MenuItem
+        Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
         Me.ToolBar1 = New System.Windows.Forms.ToolBar
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.ResultsGrid = New System.Windows.Forms.DataGrid
@@ -127,7 +139,7 @@ Partial Class Form1
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuData, Me.mnuManual, Me.mnuWarn, Me.mnuSearch, Me.mnuClear, Me.mnuView})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuData, Me.mnuManual, Me.mnuWarn, Me.mnuSearch, Me.mnuClear, Me.mnuView, Me.mnuExport})
         '
         'mnuFile
         '
@@ -297,6 +309,36 @@ Partial Class Form1
         Me.mnuResults.Index = 0
         Me.mnuResults.Shortcut = System.Windows.Forms.Shortcut.F5
         Me.mnuResults.Text = "&Results"
+        '
+        'mnuExport
+        '
+        Me.mnuExport.Index = 7
+        Me.mnuExport.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuDataSettings, Me.mnuHeadings, Me.mnuExportSep1, Me.mnuExportSpreadsheet})
+        Me.mnuExport.Text = "E&xport"
+        '
+        'mnuDataSettings
+        '
+        Me.mnuDataSettings.Index = 0
+        Me.mnuDataSettings.Text = "&Data Settings..."
+        '
+        'mnuHeadings
+        '
+        Me.mnuHeadings.Index = 1
+        Me.mnuHeadings.Text = "&Headings..."
+        '
+        'mnuExportSep1
+        '
+        Me.mnuExportSep1.Index = 2
+        Me.mnuExportSep1.Text = "-"
+        '
+        'mnuExportSpreadsheet
+        '
+        Me.mnuExportSpreadsheet.Index = 3
+        Me.mnuExportSpreadsheet.Text = "Export to a &Spreadsheet..."
+        '
+        'SaveFileDialog1
+        '
+        Me.SaveFileDialog1.Title = "Export"
         '
         'ToolBar1
         '

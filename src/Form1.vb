@@ -20,6 +20,7 @@ Public Class Form1
         Me.ActiveControl = StatusBar1
         g_Mrus.LoadMRUList()
         BuildRecentMenu()
+        g_clsAppInfo.LoadHeading(Me, g_clsExcel)
         UpdateDisableMenuItems()
         RefreshToolbar()
     End Sub
@@ -315,6 +316,69 @@ Public Class Form1
         RefreshAddRowGrid()
     End Sub
 
+    Private Sub mnuDataSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataSettings.Click
+        Dim settings As New frm_DataSettings
+        settings.ShowDialog(Me)
+    End Sub
+
+    Private Sub mnuHeadings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHeadings.Click
+        Dim headings As New frm_Headings
+        headings.ShowDialog(Me)
+        g_clsAppInfo.SaveHeading(Me, g_clsExcel)
+    End Sub
+
+    Private Sub mnuExportSpreadsheet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExportSpreadsheet.Click
+        If ChooseExportFile("EXL", "Excel workbooks (*.xlsx)|*.xlsx") Then ExportToSpreadsheet(SaveFileDialog1.FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Asks for the file to export to, in the profile's Export folder of the kind.
+    ''' </summary>
+    Private Function ChooseExportFile(ByVal Folder As String, ByVal Filter As String) As Boolean
+        SaveFileDialog1.InitialDirectory = (g_clsAppInfo.IPR & "Export\" & Folder).Replace("\"c, IO.Path.DirectorySeparatorChar)
+        SaveFileDialog1.Filter = Filter
+        SaveFileDialog1.FileName = IO.Path.GetFileNameWithoutExtension(g_clstxtboxes.LoadPathandFilename)
+        Return SaveFileDialog1.ShowDialog(Me) = Windows.Forms.DialogResult.OK
+    End Function
+
+    ''' <summary>
+    ''' Writes the kept rows split into the fields through cls_Excel: 65,000 rows a sheet and three
+    ''' sheets a workbook; the workbooks after the first get the letters of AddFileExtensionAdd_ABC.
+    ''' </summary>
+    Public Sub ExportToSpreadsheet(ByVal Filename As String)
+        Const SheetRows As Integer = 65000
+        Dim rows As DataView = CType(ResultsGrid.DataSource, DataTable).DefaultView
+        Dim fields As Integer = rows.Table.Columns.Count - 1
+        Dim widths(fields - 1) As Integer
+        For field As Integer = 1 To fields
+            widths(field - 1) = If(IsNothing(g_clstxtboxes.Fieldnames), g_clstxtboxes.LongestColumn, g_clstxtboxes.Fielddatapos(2, field) - g_clstxtboxes.Fielddatapos(1, field))
+        Next
+        Dim books As Integer = CInt(Math.Ceiling(rows.Count / (SheetRows * 3)))
+        Dim first As Integer = 0
+        For book As Integer = 1 To Math.Max(books, 1)
+            g_clsExcel.NewWorkbook()
+            For sheet As Integer = 1 To 3
+                Dim count As Integer = Math.Min(SheetRows, rows.Count - first)
+                If count <= 0 And sheet > 1 Then Exit For
+                Dim data(Math.Max(count, 1) - 1, fields - 1) As Object
+                For row As Integer = 0 To count - 1
+                    For field As Integer = 1 To fields
+                        data(row, field - 1) = Trim(g_clsExcel.RemoveSpecialCharaters(CStr(rows(first + row)(field))))
+                    Next
+                Next
+                g_clsExcel.MaximumRow = count
+                g_clsExcel.MaximumColumn = fields
+                g_clsExcel.ExpotArrayofObjectsintoSpreadsheet(data, sheet)
+                g_clsExcel.SetColumnWidthandFont(widths, sheet)
+                If g_clsExcel.ColumnHeadingsCreated Then g_clsExcel.InsertColumnHeadings(sheet)
+                If g_clsExcel.MajorHeadingsStyleCreated Then g_clsExcel.InsertMajorHeadings(sheet)
+                g_clsExcel.NameSheet(sheet, IO.Path.GetFileNameWithoutExtension(Filename), True)
+                first += count
+            Next
+            g_clsExcel.SaveSpreasheetandClose(If(books > 1, g_clsAppInfo.AddFileExtensionAdd_ABC(Filename, "xlsx", book), Filename))
+        Next
+    End Sub
+
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub
@@ -338,7 +402,8 @@ Public Class Form1
             {mnuManualAdd, FileLoaded}, {mnuManualExecute, HasManualData}, {mnuManualRemove, HasManualData},
             {mnuManualClear, HasManualData}, {mnuWarnings, FileLoaded}, {mnuWarningList, FileLoaded And mnuWarnings.Checked},
             {mnuFind, FileLoaded}, {mnuGoto, FileLoaded}, {mnuClearAll, FileLoaded}, {mnuClearNotManual, FileLoaded},
-            {mnuClearMarks, FileLoaded}, {mnuResults, FileLoaded}}
+            {mnuClearMarks, FileLoaded}, {mnuResults, FileLoaded},
+            {mnuDataSettings, Not IsNothing(g_clstxtboxes.Fieldnames)}, {mnuExportSpreadsheet, FileLoaded}}
         For Each need As KeyValuePair(Of MenuItem, Boolean) In needs
             need.Key.Enabled = need.Value
             SaveMenuStatus(CType(need.Key.Parent, MenuItem).Index, need.Key.Index) = need.Value

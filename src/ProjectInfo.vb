@@ -117,7 +117,7 @@ Public Class ProjectInfo
         ' This is the drive of the system directory, for example "C:". Every IPR_Profile path
         ' below is built on it.
         HardDrive = Mid(System.Environment.SystemDirectory, 1, 2)
-        m_PathOfGIFS = HardDrive & "\IPR_Profile\GIF\"
+        m_PathOfGIFS = (HardDrive & "\IPR_Profile\GIF\").Replace("\"c, IO.Path.DirectorySeparatorChar)
         m_PathofHelp = HardDrive & "\IPR_Profile\HELPFILES\"
         m_PathofIcon = HardDrive & "\IPR_Profile\ICONDISPLAY\"
         m_PathofIco = HardDrive & "\IPR_Profile\ICO\"
@@ -389,6 +389,15 @@ Public Class ProjectInfo
             Exit Sub
         End If
 
+        ' Mono's registry lists a section's values in no fixed order, so they are read back by
+        ' key, in the order SaveHeading writes them.
+        Dim keys As New List(Of String) From {"MH", "SH"}
+        For lp = 1 To 4
+            keys.AddRange({"FontN", "FontS", "FontB", "FontI", "FontU", "FontA"}.Select(Function(key) key & Trim(Str(lp))))
+        Next lp
+        For x = 0 To keys.Count - 1
+            params(x, 1) = GetSetting(GetAppName(), CStr(frm.Tag) & " Heading", keys(x))
+        Next x
         Head1.MainTextHeading = params(0, 1)
         Head1.SecondTextHeading = params(1, 1)
         ' Values 0 and 1 are MH and SH. Each heading then takes six values starting at x, so

@@ -320,7 +320,7 @@ err_:
 
         If Me.blnrownumbers = False Then
             ' Without row numbers, data type 1 formats column A, because Chr(64 + 1) is "A".
-            For oRange = 1 To Me.intMaximumColumn - 1
+            For oRange = 1 To Me.intMaximumColumn
                 ' Formatting is limited to rows 1 to 65000 when there are more rows than that.
                 If Me.intMaximumRow > 65000 Then
                     osheet(sheet_pos).Range(Chr(64 + oRange) & "1:" & Chr(64 + oRange) & "65000").NumberFormat = GetFormatString(Me.ExcelColumnDataTypes(oRange), Me.ExcelColumnDecimalPlacesTypes(oRange))
@@ -345,19 +345,19 @@ err_:
         oExcel.ActiveCell.EntireRow.Insert()
         For oRange = 0 To Me.intMaximumColumn - 1
             If Me.blnrownumbers = True And oRange = 0 Then
-                osheet(sheet_pos).Range(Chr(65 + oRange) & "2").Value = "Row"
+                osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Value = "Row"
             ElseIf Me.blnrownumbers = True Then
-                osheet(sheet_pos).Range(Chr(65 + oRange) & "2").Value = Me.ExcelColumnHeadings(oRange)
+                osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Value = Me.ExcelColumnHeadings(oRange)
             Else
                 ' Without row numbers, heading 1 goes over column A, matching the shifted data.
-                osheet(sheet_pos).Range(Chr(65 + oRange) & "2").Value = Me.ExcelColumnHeadings(oRange + 1)
+                osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Value = Me.ExcelColumnHeadings(oRange + 1)
             End If
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "2").WrapText = True
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "2").Font.Name = Me.FontNames(3)
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "2").Font.Size = Me.FontSizes(3)
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "2").Font.Bold = Me.FontBold(3)
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "2").Font.Italic = Me.FontItalics(3)
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "2").Font.Underline = Me.FontUnderline(3)
+            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").WrapText = True
+            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Font.Name = Me.FontNames(3)
+            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Font.Size = Me.FontSizes(3)
+            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Font.Bold = Me.FontBold(3)
+            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Font.Italic = Me.FontItalics(3)
+            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Font.Underline = Me.FontUnderline(3)
         Next
     End Sub
     Public Function GetFormatString(ByVal DataTypeString As String, ByVal Decimals As Integer) As String
