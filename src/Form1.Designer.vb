@@ -54,6 +54,9 @@ Partial Class Form1
     Friend WithEvents mnuHeadings As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExportSep1 As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExportSpreadsheet As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFieldSettings As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuTableName As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExportDatabase As System.Windows.Forms.MenuItem
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
@@ -117,6 +120,9 @@ Partial Class Form1
         Me.mnuHeadings = New System.Windows.Forms.MenuItem
         Me.mnuExportSep1 = New System.Windows.Forms.MenuItem
         Me.mnuExportSpreadsheet = New System.Windows.Forms.MenuItem
+        Me.mnuFieldSettings = New System.Windows.Forms.MenuItem
+        Me.mnuTableName = New System.Windows.Forms.MenuItem
+        Me.mnuExportDatabase = New System.Windows.Forms.MenuItem
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
         Me.ToolBar1 = New System.Windows.Forms.ToolBar
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
@@ -313,7 +319,7 @@ Partial Class Form1
         'mnuExport
         '
         Me.mnuExport.Index = 7
-        Me.mnuExport.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuDataSettings, Me.mnuHeadings, Me.mnuExportSep1, Me.mnuExportSpreadsheet})
+        Me.mnuExport.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuDataSettings, Me.mnuHeadings, Me.mnuFieldSettings, Me.mnuTableName, Me.mnuExportSep1, Me.mnuExportSpreadsheet, Me.mnuExportDatabase})
         Me.mnuExport.Text = "E&xport"
         '
         'mnuDataSettings
@@ -328,13 +334,28 @@ Partial Class Form1
         '
         'mnuExportSep1
         '
-        Me.mnuExportSep1.Index = 2
+        Me.mnuExportSep1.Index = 4
         Me.mnuExportSep1.Text = "-"
         '
         'mnuExportSpreadsheet
         '
-        Me.mnuExportSpreadsheet.Index = 3
+        Me.mnuExportSpreadsheet.Index = 5
         Me.mnuExportSpreadsheet.Text = "Export to a &Spreadsheet..."
+        '
+        'mnuFieldSettings
+        '
+        Me.mnuFieldSettings.Index = 2
+        Me.mnuFieldSettings.Text = "&Field Settings..."
+        '
+        'mnuTableName
+        '
+        Me.mnuTableName.Index = 3
+        Me.mnuTableName.Text = "&Table Name..."
+        '
+        'mnuExportDatabase
+        '
+        Me.mnuExportDatabase.Index = 6
+        Me.mnuExportDatabase.Text = "Export to a &Database..."
         '
         'SaveFileDialog1
         '

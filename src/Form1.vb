@@ -379,6 +379,33 @@ Public Class Form1
         Next
     End Sub
 
+    Private Sub mnuFieldSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFieldSettings.Click
+        Dim settings As New Frm_FieldsSettings
+        settings.ShowDialog(Me)
+        UpdateDisableMenuItems()
+    End Sub
+
+    Private Sub mnuTableName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTableName.Click
+        Dim table As New frm_Tablename
+        table.ShowDialog(Me)
+        UpdateDisableMenuItems()
+    End Sub
+
+    Private Sub mnuExportDatabase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExportDatabase.Click
+        If ChooseExportFile("", "Database files (*.mdb)|*.mdb|All files (*.*)|*.*") Then ExportToDatabase(SaveFileDialog1.FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Builds the table of the field settings in the database file and adds the kept rows.
+    ''' </summary>
+    Public Sub ExportToDatabase(ByVal Filename As String)
+        g_clsAccess.DatabaseLocation = Filename
+        g_clsAccess.DBconnect()
+        g_clsAccess.AddColumnstoTable()
+        g_clsAccess.ConnectDataset()
+        g_clsAccess.buildTable()
+    End Sub
+
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub
@@ -403,7 +430,9 @@ Public Class Form1
             {mnuManualClear, HasManualData}, {mnuWarnings, FileLoaded}, {mnuWarningList, FileLoaded And mnuWarnings.Checked},
             {mnuFind, FileLoaded}, {mnuGoto, FileLoaded}, {mnuClearAll, FileLoaded}, {mnuClearNotManual, FileLoaded},
             {mnuClearMarks, FileLoaded}, {mnuResults, FileLoaded},
-            {mnuDataSettings, Not IsNothing(g_clstxtboxes.Fieldnames)}, {mnuExportSpreadsheet, FileLoaded}}
+            {mnuDataSettings, Not IsNothing(g_clstxtboxes.Fieldnames)}, {mnuExportSpreadsheet, FileLoaded},
+            {mnuFieldSettings, Not IsNothing(g_clstxtboxes.Fieldnames)}, {mnuTableName, FileLoaded},
+            {mnuExportDatabase, FileLoaded And g_clsAccess.ColumnHeadingsCreated And g_clsAccess.TableNameCreated}}
         For Each need As KeyValuePair(Of MenuItem, Boolean) In needs
             need.Key.Enabled = need.Value
             SaveMenuStatus(CType(need.Key.Parent, MenuItem).Index, need.Key.Index) = need.Value

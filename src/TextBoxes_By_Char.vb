@@ -305,6 +305,15 @@ Imports System.Runtime.Serialization.Formatters.Soap
     End Property
 
     ''' <summary>
+    ''' The main window's width in twips, 15 to a pixel.
+    ''' </summary>
+    Public ReadOnly Property GetMainFormWidth() As Integer
+        Get
+            GetMainFormWidth = Display_Frm.Width * 15
+        End Get
+    End Property
+
+    ''' <summary>
     ''' Pixel span of NumberBoxes boxes with their gaps: 10 boxes of width 12 with a gap of 2 give
     ''' 140.
     ''' </summary>

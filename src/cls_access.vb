@@ -283,7 +283,7 @@ Public Class cls_Access
         For rowId = 1 To UBound(prog_global_values.g_clstxtboxes.LinesData)
             DatarowInput = dtable.NewRow
             ' Each row's Id comes from LinesDataSortKey at the same index as its line.
-            DatarowInput("Id") = prog_global_values.g_clstxtboxes.LinesDataSortKey(rowId)
+            If blnIdWanted Then DatarowInput("Id") = prog_global_values.g_clstxtboxes.LinesDataSortKey(rowId)
             For k = 1 To UBound(AccessFieldDataTypes)
 
                 If AccessFieldDataTypes(k) = ColumnTypes.doubleType Or AccessFieldDataTypes(k) = ColumnTypes.longType Or AccessFieldDataTypes(k) = ColumnTypes.integerType Or AccessFieldDataTypes(k) = ColumnTypes.singleType Then

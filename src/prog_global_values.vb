@@ -99,6 +99,13 @@ Module prog_global_values
     End Function
 
     ''' <summary>
+    ''' Twips to pixels, 15 twips to a pixel.
+    ''' </summary>
+    Public Function GetPixelFromTwip(ByVal Twips As Integer) As Integer
+        Return Twips \ 15
+    End Function
+
+    ''' <summary>
     ''' Reloads a saved layout profile from the IPR folder into the global objects. The file is
     ''' named by crrfilename, and filename is passed to LoadFile. On success cancel_it ends False;
     ''' if the column overlay cannot be sized it is set True and nothing after the first line is
