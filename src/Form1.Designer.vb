@@ -57,6 +57,11 @@ Partial Class Form1
     Friend WithEvents mnuFieldSettings As System.Windows.Forms.MenuItem
     Friend WithEvents mnuTableName As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExportDatabase As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExportSep2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExportCsv As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExportSemicolon As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExportTab As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExportText As System.Windows.Forms.MenuItem
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
@@ -123,6 +128,11 @@ Partial Class Form1
         Me.mnuFieldSettings = New System.Windows.Forms.MenuItem
         Me.mnuTableName = New System.Windows.Forms.MenuItem
         Me.mnuExportDatabase = New System.Windows.Forms.MenuItem
+        Me.mnuExportSep2 = New System.Windows.Forms.MenuItem
+        Me.mnuExportCsv = New System.Windows.Forms.MenuItem
+        Me.mnuExportSemicolon = New System.Windows.Forms.MenuItem
+        Me.mnuExportTab = New System.Windows.Forms.MenuItem
+        Me.mnuExportText = New System.Windows.Forms.MenuItem
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
         Me.ToolBar1 = New System.Windows.Forms.ToolBar
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
@@ -319,7 +329,7 @@ Partial Class Form1
         'mnuExport
         '
         Me.mnuExport.Index = 7
-        Me.mnuExport.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuDataSettings, Me.mnuHeadings, Me.mnuFieldSettings, Me.mnuTableName, Me.mnuExportSep1, Me.mnuExportSpreadsheet, Me.mnuExportDatabase})
+        Me.mnuExport.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuDataSettings, Me.mnuHeadings, Me.mnuFieldSettings, Me.mnuTableName, Me.mnuExportSep1, Me.mnuExportSpreadsheet, Me.mnuExportDatabase, Me.mnuExportSep2, Me.mnuExportCsv, Me.mnuExportSemicolon, Me.mnuExportTab, Me.mnuExportText})
         Me.mnuExport.Text = "E&xport"
         '
         'mnuDataSettings
@@ -356,6 +366,31 @@ Partial Class Form1
         '
         Me.mnuExportDatabase.Index = 6
         Me.mnuExportDatabase.Text = "Export to a &Database..."
+        '
+        'mnuExportSep2
+        '
+        Me.mnuExportSep2.Index = 7
+        Me.mnuExportSep2.Text = "-"
+        '
+        'mnuExportCsv
+        '
+        Me.mnuExportCsv.Index = 8
+        Me.mnuExportCsv.Text = "Export to &Comma Separated Text..."
+        '
+        'mnuExportSemicolon
+        '
+        Me.mnuExportSemicolon.Index = 9
+        Me.mnuExportSemicolon.Text = "Export to Se&micolon Separated Text..."
+        '
+        'mnuExportTab
+        '
+        Me.mnuExportTab.Index = 10
+        Me.mnuExportTab.Text = "Export to Ta&b Separated Text..."
+        '
+        'mnuExportText
+        '
+        Me.mnuExportText.Index = 11
+        Me.mnuExportText.Text = "Export to &Fixed-Width Text..."
         '
         'SaveFileDialog1
         '

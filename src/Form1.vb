@@ -349,10 +349,7 @@ Public Class Form1
         Const SheetRows As Integer = 65000
         Dim rows As DataView = CType(ResultsGrid.DataSource, DataTable).DefaultView
         Dim fields As Integer = rows.Table.Columns.Count - 1
-        Dim widths(fields - 1) As Integer
-        For field As Integer = 1 To fields
-            widths(field - 1) = If(IsNothing(g_clstxtboxes.Fieldnames), g_clstxtboxes.LongestColumn, g_clstxtboxes.Fielddatapos(2, field) - g_clstxtboxes.Fielddatapos(1, field))
-        Next
+        Dim widths() As Integer = FieldWidths(fields)
         Dim books As Integer = CInt(Math.Ceiling(rows.Count / (SheetRows * 3)))
         Dim first As Integer = 0
         For book As Integer = 1 To Math.Max(books, 1)
@@ -377,6 +374,59 @@ Public Class Form1
             Next
             g_clsExcel.SaveSpreasheetandClose(If(books > 1, g_clsAppInfo.AddFileExtensionAdd_ABC(Filename, "xlsx", book), Filename))
         Next
+    End Sub
+
+    ''' <summary>
+    ''' The width of each field of the results, or of the whole line when there are no fields.
+    ''' </summary>
+    Private Function FieldWidths(ByVal Fields As Integer) As Integer()
+        Dim widths(Fields - 1) As Integer
+        For field As Integer = 1 To Fields
+            widths(field - 1) = If(IsNothing(g_clstxtboxes.Fieldnames), g_clstxtboxes.LongestColumn, g_clstxtboxes.Fielddatapos(2, field) - g_clstxtboxes.Fielddatapos(1, field))
+        Next
+        Return widths
+    End Function
+
+    Private Sub mnuExportCsv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExportCsv.Click
+        If ChooseExportFile("CSV", "Comma separated text (*.csv)|*.csv") Then ExportToText(SaveFileDialog1.FileName, ",")
+    End Sub
+
+    Private Sub mnuExportSemicolon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExportSemicolon.Click
+        If ChooseExportFile("SEMI", "Semicolon separated text (*.csv)|*.csv") Then ExportToText(SaveFileDialog1.FileName, ";")
+    End Sub
+
+    Private Sub mnuExportTab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExportTab.Click
+        If ChooseExportFile("TAB", "Tab separated text (*.tab)|*.tab") Then ExportToText(SaveFileDialog1.FileName, vbTab)
+    End Sub
+
+    Private Sub mnuExportText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExportText.Click
+        If ChooseExportFile("TXT", "Fixed-width text (*.txt)|*.txt") Then ExportToText(SaveFileDialog1.FileName, "")
+    End Sub
+
+    ''' <summary>
+    ''' Writes the kept rows split into the fields, a line a row. With a separator each field is
+    ''' trimmed, and quoted when it holds the separator or a quote; without one each field keeps
+    ''' its width.
+    ''' </summary>
+    Public Sub ExportToText(ByVal Filename As String, ByVal Separator As String)
+        Dim rows As DataView = CType(ResultsGrid.DataSource, DataTable).DefaultView
+        Dim widths() As Integer = FieldWidths(rows.Table.Columns.Count - 1)
+        Using writer As New IO.StreamWriter(Filename)
+            For Each row As DataRowView In rows
+                Dim values As New List(Of String)
+                For field As Integer = 1 To widths.Length
+                    Dim value As String = CStr(row(field))
+                    If Separator = "" Then
+                        value = value.PadRight(widths(field - 1))
+                    Else
+                        value = Trim(value)
+                        If value.Contains(Separator) Or value.Contains("""") Then value = """" & value.Replace("""", """""") & """"
+                    End If
+                    values.Add(value)
+                Next
+                writer.WriteLine(String.Join(Separator, values))
+            Next
+        End Using
     End Sub
 
     Private Sub mnuFieldSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFieldSettings.Click
@@ -432,7 +482,8 @@ Public Class Form1
             {mnuClearMarks, FileLoaded}, {mnuResults, FileLoaded},
             {mnuDataSettings, Not IsNothing(g_clstxtboxes.Fieldnames)}, {mnuExportSpreadsheet, FileLoaded},
             {mnuFieldSettings, Not IsNothing(g_clstxtboxes.Fieldnames)}, {mnuTableName, FileLoaded},
-            {mnuExportDatabase, FileLoaded And g_clsAccess.ColumnHeadingsCreated And g_clsAccess.TableNameCreated}}
+            {mnuExportDatabase, FileLoaded And g_clsAccess.ColumnHeadingsCreated And g_clsAccess.TableNameCreated},
+            {mnuExportCsv, FileLoaded}, {mnuExportSemicolon, FileLoaded}, {mnuExportTab, FileLoaded}, {mnuExportText, FileLoaded}}
         For Each need As KeyValuePair(Of MenuItem, Boolean) In needs
             need.Key.Enabled = need.Value
             SaveMenuStatus(CType(need.Key.Parent, MenuItem).Index, need.Key.Index) = need.Value
