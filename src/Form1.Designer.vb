@@ -15,6 +15,7 @@ Partial Class Form1
     Friend WithEvents mnuOpen As System.Windows.Forms.MenuItem
     Friend WithEvents mnuSaveProfile As System.Windows.Forms.MenuItem
     Friend WithEvents mnuLoadProfile As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPrint As System.Windows.Forms.MenuItem
     Friend WithEvents mnuRecentSep As System.Windows.Forms.MenuItem
     Friend WithEvents mnuClearRecent As System.Windows.Forms.MenuItem
     Friend WithEvents mnuFileSep1 As System.Windows.Forms.MenuItem
@@ -86,6 +87,7 @@ Partial Class Form1
         Me.mnuOpen = New System.Windows.Forms.MenuItem
         Me.mnuSaveProfile = New System.Windows.Forms.MenuItem
         Me.mnuLoadProfile = New System.Windows.Forms.MenuItem
+        Me.mnuPrint = New System.Windows.Forms.MenuItem
         Me.mnuRecentSep = New System.Windows.Forms.MenuItem
         Me.mnuClearRecent = New System.Windows.Forms.MenuItem
         Me.mnuFileSep1 = New System.Windows.Forms.MenuItem
@@ -160,7 +162,7 @@ Partial Class Form1
         'mnuFile
         '
         Me.mnuFile.Index = 0
-        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuOpen, Me.mnuSaveProfile, Me.mnuLoadProfile, Me.mnuRecentSep, Me.mnuClearRecent, Me.mnuFileSep1, Me.mnuExit})
+        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuOpen, Me.mnuSaveProfile, Me.mnuLoadProfile, Me.mnuPrint, Me.mnuRecentSep, Me.mnuClearRecent, Me.mnuFileSep1, Me.mnuExit})
         Me.mnuFile.Text = "&File"
         '
         'mnuOpen
@@ -181,24 +183,30 @@ Partial Class Form1
         Me.mnuLoadProfile.Shortcut = System.Windows.Forms.Shortcut.CtrlL
         Me.mnuLoadProfile.Text = "&Load Profile..."
         '
+        'mnuPrint
+        '
+        Me.mnuPrint.Index = 3
+        Me.mnuPrint.Shortcut = System.Windows.Forms.Shortcut.CtrlP
+        Me.mnuPrint.Text = "&Print..."
+        '
         'mnuRecentSep
         '
-        Me.mnuRecentSep.Index = 3
+        Me.mnuRecentSep.Index = 4
         Me.mnuRecentSep.Text = "-"
         '
         'mnuClearRecent
         '
-        Me.mnuClearRecent.Index = 4
+        Me.mnuClearRecent.Index = 5
         Me.mnuClearRecent.Text = "&Clear Recent Files"
         '
         'mnuFileSep1
         '
-        Me.mnuFileSep1.Index = 5
+        Me.mnuFileSep1.Index = 6
         Me.mnuFileSep1.Text = "-"
         '
         'mnuExit
         '
-        Me.mnuExit.Index = 6
+        Me.mnuExit.Index = 7
         Me.mnuExit.Text = "E&xit"
         '
         'mnuData

@@ -456,6 +456,30 @@ Public Class Form1
         g_clsAccess.buildTable()
     End Sub
 
+    Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
+        Dim printing As New frm_Print
+        printing.ShowDialog(Me)
+        If print_form Then PrintMainForm()
+    End Sub
+
+    ''' <summary>
+    ''' Prints an image of the main window, fitted to the page's margins.
+    ''' </summary>
+    Public Sub PrintMainForm(Optional ByVal Controller As Printing.PrintController = Nothing)
+        Dim image As New Bitmap(Me.Width, Me.Height)
+        Using screen As Graphics = Graphics.FromImage(image)
+            screen.CopyFromScreen(Me.Location, Point.Empty, Me.Size)
+        End Using
+        Dim window As New Printing.PrintDocument
+        window.DocumentName = Me.Text
+        If Not IsNothing(Controller) Then window.PrintController = Controller
+        AddHandler window.PrintPage, Sub(page As Object, e As Printing.PrintPageEventArgs)
+                                         Dim scale As Double = Math.Min(e.MarginBounds.Width / image.Width, e.MarginBounds.Height / image.Height)
+                                         e.Graphics.DrawImage(image, e.MarginBounds.Left, e.MarginBounds.Top, CInt(image.Width * scale), CInt(image.Height * scale))
+                                     End Sub
+        window.Print()
+    End Sub
+
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub
@@ -474,7 +498,7 @@ Public Class Form1
         Dim FileLoaded As Boolean = Not IsNothing(g_clstxtboxes.Over_Lay_Row_Pos)
         Dim HasManualData As Boolean = g_clstxtboxes.ManuelIndexCount > 0
         Dim needs As New Dictionary(Of MenuItem, Boolean) From {
-            {mnuSaveProfile, FileLoaded}, {mnuLoadProfile, IO.File.Exists(g_clsAppInfo.IPR & "files.bin")}, {mnuAutoRows, FileLoaded}, {mnuAutoColumns, FileLoaded}, {mnuAutoColumnsRows, FileLoaded},
+            {mnuSaveProfile, FileLoaded}, {mnuPrint, FileLoaded}, {mnuLoadProfile, IO.File.Exists(g_clsAppInfo.IPR & "files.bin")}, {mnuAutoRows, FileLoaded}, {mnuAutoColumns, FileLoaded}, {mnuAutoColumnsRows, FileLoaded},
             {mnuAutoColumnsManual, HasManualData}, {mnuAutoRowsColumns, FileLoaded},
             {mnuManualAdd, FileLoaded}, {mnuManualExecute, HasManualData}, {mnuManualRemove, HasManualData},
             {mnuManualClear, HasManualData}, {mnuWarnings, FileLoaded}, {mnuWarningList, FileLoaded And mnuWarnings.Checked},

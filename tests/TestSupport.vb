@@ -32,7 +32,8 @@ Public Module TestSupport
     End Function
 
     ''' <summary>
-    ''' Runs Answer on the next modal window that opens (the newest), then closes it.
+    ''' Runs Answer on the next modal window that opens (the newest), then closes it unless
+    ''' Answer did.
     ''' </summary>
     Public Sub WhenDialogOpens(ByVal Answer As Action(Of Form))
         Dim clock As New Timer With {.Interval = 100}
@@ -41,7 +42,8 @@ Public Module TestSupport
                                        If open.Modal Then
                                            clock.Stop()
                                            Answer(open)
-                                           open.Close()
+                                           ' A second Close would end the next modal loop too.
+                                           If open.DialogResult = DialogResult.None Then open.Close()
                                            Exit For
                                        End If
                                    Next
