@@ -279,9 +279,9 @@ Partial Public Class frm_Printsettings
             rang = prtStartrow
             For cang = 1 To 6
                 chartxt = ""
-                ' Line view always reads 60 columns from column 1 and ignores the column settings.
+                ' Line view reads up to 60 columns from column 1 and ignores the column settings.
                 ' That is why Load hides the column controls in this mode.
-                For i = 1 To 60
+                For i = 1 To Math.Min(60, g_clstxtboxes.LongestColumn)
                     If g_clstxtboxes.ASC_Matrix(rang, c) <> 0 Then
                         chartxt = chartxt & Chr(g_clstxtboxes.ASC_Matrix(rang, c))
                     Else
@@ -318,7 +318,7 @@ Partial Public Class frm_Printsettings
             If rang >= g_clstxtboxes.LongestRow - 6 Then rang = g_clstxtboxes.LongestRow - 6
             For cang = 1 To 6
                 chartxt = ""
-                For i = 1 To 60
+                For i = 1 To Math.Min(60, g_clstxtboxes.LongestColumn)
                     If g_clstxtboxes.ASC_Matrix(rang, c) <> 0 Then
                         chartxt = chartxt & Chr(g_clstxtboxes.ASC_Matrix(rang, c))
                     Else
