@@ -63,6 +63,17 @@ Partial Class Form1
     Friend WithEvents mnuExportSemicolon As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExportTab As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExportText As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuOptions As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuColorBackground As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuColorRowHighlight As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuColorColumnHighlight As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuColorGrid As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuColorGridLines As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuColorColumnHeaders As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuColorRowHeaders As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuColorFont As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuColorWarnings As System.Windows.Forms.MenuItem
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
@@ -135,6 +146,17 @@ Partial Class Form1
         Me.mnuExportSemicolon = New System.Windows.Forms.MenuItem
         Me.mnuExportTab = New System.Windows.Forms.MenuItem
         Me.mnuExportText = New System.Windows.Forms.MenuItem
+        Me.mnuOptions = New System.Windows.Forms.MenuItem
+        Me.mnuColorBackground = New System.Windows.Forms.MenuItem
+        Me.mnuColorRowHighlight = New System.Windows.Forms.MenuItem
+        Me.mnuColorColumnHighlight = New System.Windows.Forms.MenuItem
+        Me.mnuColorGrid = New System.Windows.Forms.MenuItem
+        Me.mnuColorGridLines = New System.Windows.Forms.MenuItem
+        Me.mnuColorColumnHeaders = New System.Windows.Forms.MenuItem
+        Me.mnuColorRowHeaders = New System.Windows.Forms.MenuItem
+        Me.mnuColorFont = New System.Windows.Forms.MenuItem
+        Me.mnuColorWarnings = New System.Windows.Forms.MenuItem
+        Me.ColorDialog1 = New System.Windows.Forms.ColorDialog
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
         Me.ToolBar1 = New System.Windows.Forms.ToolBar
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
@@ -157,7 +179,7 @@ Partial Class Form1
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuData, Me.mnuManual, Me.mnuWarn, Me.mnuSearch, Me.mnuClear, Me.mnuView, Me.mnuExport})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuData, Me.mnuManual, Me.mnuWarn, Me.mnuSearch, Me.mnuClear, Me.mnuView, Me.mnuExport, Me.mnuOptions})
         '
         'mnuFile
         '
@@ -399,6 +421,57 @@ Partial Class Form1
         '
         Me.mnuExportText.Index = 11
         Me.mnuExportText.Text = "Export to &Fixed-Width Text..."
+        '
+        'mnuOptions
+        '
+        Me.mnuOptions.Index = 8
+        Me.mnuOptions.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuColorBackground, Me.mnuColorRowHighlight, Me.mnuColorColumnHighlight, Me.mnuColorGrid, Me.mnuColorGridLines, Me.mnuColorColumnHeaders, Me.mnuColorRowHeaders, Me.mnuColorFont, Me.mnuColorWarnings})
+        Me.mnuOptions.Text = "&Options"
+        '
+        'mnuColorBackground
+        '
+        Me.mnuColorBackground.Index = 0
+        Me.mnuColorBackground.Text = "&Background Color..."
+        '
+        'mnuColorRowHighlight
+        '
+        Me.mnuColorRowHighlight.Index = 1
+        Me.mnuColorRowHighlight.Text = "&Row Highlight Color..."
+        '
+        'mnuColorColumnHighlight
+        '
+        Me.mnuColorColumnHighlight.Index = 2
+        Me.mnuColorColumnHighlight.Text = "&Column Highlight Color..."
+        '
+        'mnuColorGrid
+        '
+        Me.mnuColorGrid.Index = 3
+        Me.mnuColorGrid.Text = "&Grid Color..."
+        '
+        'mnuColorGridLines
+        '
+        Me.mnuColorGridLines.Index = 4
+        Me.mnuColorGridLines.Text = "Grid &Lines Color..."
+        '
+        'mnuColorColumnHeaders
+        '
+        Me.mnuColorColumnHeaders.Index = 5
+        Me.mnuColorColumnHeaders.Text = "Column &Headers Color..."
+        '
+        'mnuColorRowHeaders
+        '
+        Me.mnuColorRowHeaders.Index = 6
+        Me.mnuColorRowHeaders.Text = "Row H&eaders Color..."
+        '
+        'mnuColorFont
+        '
+        Me.mnuColorFont.Index = 7
+        Me.mnuColorFont.Text = "&Font Color..."
+        '
+        'mnuColorWarnings
+        '
+        Me.mnuColorWarnings.Index = 8
+        Me.mnuColorWarnings.Text = "&Warnings Color..."
         '
         'SaveFileDialog1
         '

@@ -11,7 +11,9 @@ Public Class Form1
             ImageList1.Images.Add(New Icon(g_clsAppInfo.IPR_ICO & button.Name.Substring(3) & ".ico"))
         Next
         MainGrid = ResultsGrid
+        LoadColorsAndPlace()
         g_clstxtboxes.Set_TextBoxes_By_Char(ProgressBar1, Me, 33, 45, 12, 12, 160, 75, 2, 2)
+        g_clsAppInfo.LoadFormBackgroundColor(Me)
         g_clstxtboxes.Add_H_Bar(17)
         g_clstxtboxes.Add_V_Bar(17)
         StatusBar1.BringToFront()
@@ -478,6 +480,83 @@ Public Class Form1
                                          e.Graphics.DrawImage(image, e.MarginBounds.Left, e.MarginBounds.Top, CInt(image.Width * scale), CInt(image.Height * scale))
                                      End Sub
         window.Print()
+    End Sub
+
+    ''' <summary>
+    ''' The colour of the item chosen, in the order of Get_From_Backgroud and of the Options menu:
+    ''' applied at once and saved.
+    ''' </summary>
+    Private Sub mnuColor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuColorBackground.Click, mnuColorRowHighlight.Click, mnuColorColumnHighlight.Click, mnuColorGrid.Click, mnuColorGridLines.Click, mnuColorColumnHeaders.Click, mnuColorRowHeaders.Click, mnuColorFont.Click, mnuColorWarnings.Click
+        Dim colors(8) As Color
+        g_clstxtboxes.Get_From_Backgroud(colors(0), colors(1), colors(2), colors(3), colors(4), colors(5), colors(6), colors(7), colors(8))
+        Dim index As Integer = CType(sender, MenuItem).Index
+        ColorDialog1.Color = colors(index)
+        If ColorDialog1.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+        colors(index) = ColorDialog1.Color
+        ApplyColors(colors)
+        SaveColorsAndPlace()
+    End Sub
+
+    ''' <summary>
+    ''' The colours in DisplayColors, which make the grid and its headers; once a file has made
+    ''' the headers, they are repainted too.
+    ''' </summary>
+    Private Sub ApplyColors(ByVal colors() As Color)
+        With g_clstxtboxes.DColors
+            .HighlightRow = colors(1)
+            .HighlightCol = colors(2)
+            .MainGrid = colors(3)
+            .MainFont = colors(7)
+            .WarningColor = colors(8)
+        End With
+        g_clstxtboxes.Set_From_Backgroud(colors(0))
+        g_clstxtboxes.Set_Main_Line_Grid_Background_Color(colors(4))
+        If IsNothing(g_clstxtboxes.Over_Lay_Row(1)) Then
+            g_clstxtboxes.DColors.ColGrid = colors(5)
+            g_clstxtboxes.DColors.RowGrid = colors(6)
+        Else
+            g_clstxtboxes.Set_Col_Grid_Background_Color(colors(5))
+            g_clstxtboxes.Set_Row_Grid_Background_Color(colors(6))
+            g_clstxtboxes.Refresh_Colors()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The saved colours, place and size, or the defaults of ProjectInfo's loaders. The grid
+    ''' takes them when it is made; the background goes to the window once it holds the grid.
+    ''' </summary>
+    Private Sub LoadColorsAndPlace()
+        Dim colors(8) As Color
+        colors(0) = Me.BackColor
+        g_clsAppInfo.LoadFormRowHighlightColor(Me, colors(1))
+        g_clsAppInfo.LoadFormColumnHighlightColor(Me, colors(2))
+        g_clsAppInfo.LoadFormMainGridColor(Me, colors(3))
+        g_clsAppInfo.LoadFormMainGridLineFillerColor(Me, colors(4))
+        g_clsAppInfo.LoadFormColumnGridColor(Me, colors(5))
+        g_clsAppInfo.LoadFormRowGridColor(Me, colors(6))
+        g_clsAppInfo.LoadFormFontColor(Me, colors(7))
+        g_clsAppInfo.LoadFormWarningColor(Me, colors(8))
+        ApplyColors(colors)
+        g_clsAppInfo.LoadFormDisplaySettings(Me)
+    End Sub
+
+    Private Sub SaveColorsAndPlace()
+        Dim colors(8) As Color
+        g_clstxtboxes.Get_From_Backgroud(colors(0), colors(1), colors(2), colors(3), colors(4), colors(5), colors(6), colors(7), colors(8))
+        g_clsAppInfo.SaveFormBackGroundColor(Me)
+        g_clsAppInfo.SaveFormRowHighlightColor(Me, colors(1))
+        g_clsAppInfo.SaveFormColumnHighlightColor(Me, colors(2))
+        g_clsAppInfo.SaveFormMainGridColor(Me, colors(3))
+        g_clsAppInfo.SaveFormMainGridLineFillerColor(Me, colors(4))
+        g_clsAppInfo.SaveFormColumnGridColor(Me, colors(5))
+        g_clsAppInfo.SaveFormRowGridColor(Me, colors(6))
+        g_clsAppInfo.SaveFormFontColor(Me, colors(7))
+        g_clsAppInfo.SaveFormWarningColor(Me, colors(8))
+        g_clsAppInfo.SaveFormDisplaySettings(Me)
+    End Sub
+
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        SaveColorsAndPlace()
     End Sub
 
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click

@@ -154,6 +154,14 @@ Public Class ProjectInfo
         CopyValid2 = Mid(System.Environment.SystemDirectory, 1, 3) & "Program Files\"
     End Sub
 
+    ''' <summary>
+    ''' The R, G and B values of a colour section, read by key: Mono's registry lists a section's
+    ''' values in no fixed order.
+    ''' </summary>
+    Private Function SavedColor(ByVal Section As String) As System.Drawing.Color
+        Return System.Drawing.Color.FromArgb(CInt(GetSetting(GetAppName(), Section, "R")), CInt(GetSetting(GetAppName(), Section, "G")), CInt(GetSetting(GetAppName(), Section, "B")))
+    End Function
+
     Public Function CheckForKey(ByVal KeyName As String) As Integer
         ' This returns -1 when the name is not found. The comparison is exact and case-sensitive
         ' against the snapshot taken in New or in the last RebuildKeys call.
@@ -184,9 +192,7 @@ Public Class ProjectInfo
             c = System.Drawing.Color.Red
             Exit Sub
         End If
-        ' Values are read by position rather than by key, so this relies on the section holding R,
-        ' G and B as its first three entries, in that order.
-        c = System.Drawing.Color.FromArgb(CInt(Params(0, 1)), CInt(Params(1, 1)), CInt(Params(2, 1)))
+        c = SavedColor(CStr(frm.Tag) & " Warning Color")
     End Sub
     Public Sub SaveFormFontColor(ByVal frm As System.Windows.Forms.Form, ByRef c As System.Drawing.Color)
         If IsNothing(frm.Tag) Then Exit Sub
@@ -204,7 +210,7 @@ Public Class ProjectInfo
             c = System.Drawing.Color.Black
             Exit Sub
         End If
-        c = System.Drawing.Color.FromArgb(CInt(Params(0, 1)), CInt(Params(1, 1)), CInt(Params(2, 1)))
+        c = SavedColor(CStr(frm.Tag) & " Font Color")
     End Sub
     Public Sub SaveFormColumnGridColor(ByVal frm As System.Windows.Forms.Form, ByRef c As System.Drawing.Color)
         If IsNothing(frm.Tag) Then Exit Sub
@@ -222,7 +228,7 @@ Public Class ProjectInfo
             c = System.Drawing.Color.MintCream
             Exit Sub
         End If
-        c = System.Drawing.Color.FromArgb(CInt(Params(0, 1)), CInt(Params(1, 1)), CInt(Params(2, 1)))
+        c = SavedColor(CStr(frm.Tag) & " Column Grid")
     End Sub
     Public Sub SaveFormRowGridColor(ByVal frm As System.Windows.Forms.Form, ByRef c As System.Drawing.Color)
         If IsNothing(frm.Tag) Then Exit Sub
@@ -240,7 +246,7 @@ Public Class ProjectInfo
             c = System.Drawing.Color.MintCream
             Exit Sub
         End If
-        c = System.Drawing.Color.FromArgb(CInt(Params(0, 1)), CInt(Params(1, 1)), CInt(Params(2, 1)))
+        c = SavedColor(CStr(frm.Tag) & " Row Grid")
     End Sub
 
     Public Sub SaveFormMainGridLineFillerColor(ByVal frm As System.Windows.Forms.Form, ByRef c As System.Drawing.Color)
@@ -259,7 +265,7 @@ Public Class ProjectInfo
             c = System.Drawing.Color.Black
             Exit Sub
         End If
-        c = System.Drawing.Color.FromArgb(CInt(Params(0, 1)), CInt(Params(1, 1)), CInt(Params(2, 1)))
+        c = SavedColor(CStr(frm.Tag) & " Line Filler")
     End Sub
     Public Sub SaveFormMainGridColor(ByVal frm As System.Windows.Forms.Form, ByRef c As System.Drawing.Color)
         If IsNothing(frm.Tag) Then Exit Sub
@@ -277,7 +283,7 @@ Public Class ProjectInfo
             c = System.Drawing.Color.LightYellow
             Exit Sub
         End If
-        c = System.Drawing.Color.FromArgb(CInt(Params(0, 1)), CInt(Params(1, 1)), CInt(Params(2, 1)))
+        c = SavedColor(CStr(frm.Tag) & " Main Grid")
     End Sub
 
     Public Sub SaveFormColumnHighlightColor(ByVal frm As System.Windows.Forms.Form, ByRef c As System.Drawing.Color)
@@ -296,7 +302,7 @@ Public Class ProjectInfo
             c = System.Drawing.Color.PaleGreen
             Exit Sub
         End If
-        c = System.Drawing.Color.FromArgb(CInt(Params(0, 1)), CInt(Params(1, 1)), CInt(Params(2, 1)))
+        c = SavedColor(CStr(frm.Tag) & " Column Highlight")
     End Sub
     Public Sub SaveFormRowHighlightColor(ByVal frm As System.Windows.Forms.Form, ByRef c As System.Drawing.Color)
         If IsNothing(frm.Tag) Then Exit Sub
@@ -314,7 +320,7 @@ Public Class ProjectInfo
             c = System.Drawing.Color.NavajoWhite
             Exit Sub
         End If
-        c = System.Drawing.Color.FromArgb(CInt(Params(0, 1)), CInt(Params(1, 1)), CInt(Params(2, 1)))
+        c = SavedColor(CStr(frm.Tag) & " Row Highlight")
     End Sub
 
 #End Region
@@ -333,7 +339,7 @@ Public Class ProjectInfo
         If IsNothing(Params) Then Exit Sub
         ' The colour is passed on to g_clstxtboxes and is not set on frm.BackColor here. A missing
         ' section leaves everything unchanged.
-        prog_global_values.g_clstxtboxes.Set_From_Backgroud(System.Drawing.Color.FromArgb(CInt(Params(0, 1)), CInt(Params(1, 1)), CInt(Params(2, 1))))
+        prog_global_values.g_clstxtboxes.Set_From_Backgroud(SavedColor(CStr(frm.Tag) & " BackGround Color"))
     End Sub
 
     ''' <summary>
