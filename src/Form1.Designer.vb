@@ -609,7 +609,7 @@ Partial Class Form1
         Me.Controls.Add(Me.StatusBar1)
         Me.Menu = Me.MainMenu1
         Me.Name = "Form1"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Tag = "Main Form"
         Me.Text = "Import to Export"
         CType(Me.ResultsGrid, System.ComponentModel.ISupportInitialize).EndInit()
