@@ -73,6 +73,11 @@ Partial Class Form1
     Friend WithEvents mnuColorRowHeaders As System.Windows.Forms.MenuItem
     Friend WithEvents mnuColorFont As System.Windows.Forms.MenuItem
     Friend WithEvents mnuColorWarnings As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpMenu As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPrintingHelp As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpSep1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAbout As System.Windows.Forms.MenuItem
     Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
@@ -156,6 +161,11 @@ Partial Class Form1
         Me.mnuColorRowHeaders = New System.Windows.Forms.MenuItem
         Me.mnuColorFont = New System.Windows.Forms.MenuItem
         Me.mnuColorWarnings = New System.Windows.Forms.MenuItem
+        Me.mnuHelpMenu = New System.Windows.Forms.MenuItem
+        Me.mnuHelp = New System.Windows.Forms.MenuItem
+        Me.mnuPrintingHelp = New System.Windows.Forms.MenuItem
+        Me.mnuHelpSep1 = New System.Windows.Forms.MenuItem
+        Me.mnuAbout = New System.Windows.Forms.MenuItem
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
         Me.ToolBar1 = New System.Windows.Forms.ToolBar
@@ -179,7 +189,7 @@ Partial Class Form1
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuData, Me.mnuManual, Me.mnuWarn, Me.mnuSearch, Me.mnuClear, Me.mnuView, Me.mnuExport, Me.mnuOptions})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuData, Me.mnuManual, Me.mnuWarn, Me.mnuSearch, Me.mnuClear, Me.mnuView, Me.mnuExport, Me.mnuOptions, Me.mnuHelpMenu})
         '
         'mnuFile
         '
@@ -472,6 +482,32 @@ Partial Class Form1
         '
         Me.mnuColorWarnings.Index = 8
         Me.mnuColorWarnings.Text = "&Warnings Color..."
+        '
+        'mnuHelpMenu
+        '
+        Me.mnuHelpMenu.Index = 9
+        Me.mnuHelpMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelp, Me.mnuPrintingHelp, Me.mnuHelpSep1, Me.mnuAbout})
+        Me.mnuHelpMenu.Text = "&Help"
+        '
+        'mnuHelp
+        '
+        Me.mnuHelp.Index = 0
+        Me.mnuHelp.Text = "&Help..."
+        '
+        'mnuPrintingHelp
+        '
+        Me.mnuPrintingHelp.Index = 1
+        Me.mnuPrintingHelp.Text = "&Printing Help..."
+        '
+        'mnuHelpSep1
+        '
+        Me.mnuHelpSep1.Index = 2
+        Me.mnuHelpSep1.Text = "-"
+        '
+        'mnuAbout
+        '
+        Me.mnuAbout.Index = 3
+        Me.mnuAbout.Text = "&About..."
         '
         'SaveFileDialog1
         '

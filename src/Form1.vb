@@ -559,6 +559,31 @@ Public Class Form1
         SaveColorsAndPlace()
     End Sub
 
+    Private Sub mnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
+        helpprintdisplay = False
+        HelpFigureLocation = 1
+        ShowHelp("Help.htm")
+    End Sub
+
+    Private Sub mnuPrintingHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrintingHelp.Click
+        helpprintdisplay = True
+        ShowHelp("PrintHelp.htm")
+    End Sub
+
+    ''' <summary>
+    ''' FrmHelp on a page of the profile's HELPFILES folder.
+    ''' </summary>
+    Private Sub ShowHelp(ByVal Page As String)
+        Dim help As New FrmHelp
+        help.Show(Me)
+        help.WebBrowser1.Navigate((g_clsAppInfo.IPR_HELP & Page).Replace("\"c, IO.Path.DirectorySeparatorChar))
+    End Sub
+
+    Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
+        Dim about As New frmAbout
+        about.ShowDialog(Me)
+    End Sub
+
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub

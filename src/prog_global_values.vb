@@ -60,6 +60,16 @@ Module prog_global_values
     Public g_DemoPreComp As Boolean
 #End Region
 
+    ''' <summary>
+    ''' The figures of the printing help, numbered as frm_FigureDisplay's slide lists for them.
+    ''' </summary>
+    Public Enum Picture_Include_WB
+        PrintMainForm = 25
+        PrintCharacters = 26
+        PrintASCIIValues = 27
+        PrintLineData = 28
+    End Enum
+
 #Region "program state flags"
     Public cancel_it As Boolean
     Public print_ok As Boolean
