@@ -468,6 +468,7 @@ Public Class Form1
     ''' Prints an image of the main window, fitted to the page's margins.
     ''' </summary>
     Public Sub PrintMainForm(Optional ByVal Controller As Printing.PrintController = Nothing)
+        Me.Refresh()
         Dim image As New Bitmap(Me.Width, Me.Height)
         Using screen As Graphics = Graphics.FromImage(image)
             screen.CopyFromScreen(Me.Location, Point.Empty, Me.Size)
@@ -476,6 +477,8 @@ Public Class Form1
         window.DocumentName = Me.Text
         If Not IsNothing(Controller) Then window.PrintController = Controller
         AddHandler window.PrintPage, Sub(page As Object, e As Printing.PrintPageEventArgs)
+                                         ' Mono's printer graphics take a display unit for a point.
+                                         If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso IsNothing(Controller) Then e.Graphics.ScaleTransform(0.72F, 0.72F)
                                          Dim scale As Double = Math.Min(e.MarginBounds.Width / image.Width, e.MarginBounds.Height / image.Height)
                                          e.Graphics.DrawImage(image, e.MarginBounds.Left, e.MarginBounds.Top, CInt(image.Width * scale), CInt(image.Height * scale))
                                      End Sub

@@ -462,6 +462,9 @@ Public Class frm_Print
     ''' one stopped.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono's printer graphics take a display unit for a point; this scales them back to
+        ' hundredths of an inch, the unit of the page bounds.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not TypeOf PrintDocument1.PrintController Is PreviewPrintController Then e.Graphics.ScaleTransform(0.72F, 0.72F)
 
         Dim myfont1 As New System.Drawing.Font("Arial", 10)
         Dim margintop, xheight As Integer
