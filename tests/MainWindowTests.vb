@@ -33,6 +33,14 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub LargerFileAfterASmallerOneGetsAllItsHeaders()
+        s_Main.LoadFile(TestFile("tiny.txt", "ab" & vbLf & "cd" & vbLf))
+        s_Main.LoadFile(TestFile("register.txt", SalesRegister()))
+        Assert.Equal("33", g_clstxtboxes.Over_Lay_Row(33).Text)
+        Assert.Equal("45", g_clstxtboxes.Over_Lay_Columns(45).Text)
+    End Sub
+
+    <Fact>
     Public Sub FileOverTwoThousandColumnsKeepsThePreviousOne()
         s_Main.LoadFile(TestFile("report.txt", Report))
         AnswerNextDialog(DialogResult.OK)
