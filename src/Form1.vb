@@ -254,6 +254,7 @@ Public Class Form1
     Private Sub mnuManualRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuManualRemove.Click
         Dim remove As New frm_RemoveManData
         remove.ShowDialog(Me)
+        If RemoveMan Then g_clstxtboxes.Refresh_Colors()
         UpdateDisableMenuItems()
     End Sub
 
@@ -469,6 +470,7 @@ Public Class Form1
     ''' </summary>
     Public Sub PrintMainForm(Optional ByVal Controller As Printing.PrintController = Nothing)
         Me.Refresh()
+        Application.DoEvents()
         Dim image As New Bitmap(Me.Width, Me.Height)
         Using screen As Graphics = Graphics.FromImage(image)
             screen.CopyFromScreen(Me.Location, Point.Empty, Me.Size)

@@ -541,7 +541,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
 
         'Set the Hbar Values
         If HValue >= H_Bar.Maximum - 8 And H_Bar.Maximum - 8 <> 0 Then 'if is 81 or higher then
-            H_Bar.Value = H_Bar.Maximum - 8               'move scrollbar to 72
+            H_Bar.Value = H_Bar.Maximum - 9               'move scrollbar to 72
             Overlay_Col_Pos = HValue - (H_Bar.Maximum - 9)   ' 81-72=9 will position on 9 box overlay at bottom
             Over_Lay_Columns(HValue - (H_Bar.Maximum - 9)).Focus() ' move the focus to select box incase user hold down scroll down key  
             'Thus will page down 1 page full like shift pg dn in word
@@ -3506,7 +3506,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
         WarningCount = 0
         If WarningsOn Then
             WarningsOn = False
-            ReDim Warninglistloc(1, 1)
+            ReDim Warninglistloc(2, 1)
         Else
             WarningsOn = True
             For I2 = 1 To LongestRow
@@ -3719,11 +3719,13 @@ Imports System.Runtime.Serialization.Formatters.Soap
         If Not ArrayIndex = -1 Then
             TMPC = PosManualData(ArrayIndex)
 
-            ' The strip starts 10 columns left of the pair, clamped at 0. A pair at column 25
-            ' gives 15, so the strip shows columns 16 onward and the pair's cell is strip column
-            ' 10.
+            ' The strip starts 10 columns left of the pair, clamped at 0 and at LongestColumn -
+            ' intNumberCols. A pair at column 25 gives 15, so the strip shows columns 16 onward and
+            ' the pair's cell is strip column 10.
             If TMPC - 10 < 0 Then
                 TMPR = 0
+            ElseIf TMPC - 10 > LongestColumn - intNumberCols Then
+                TMPR = LongestColumn - intNumberCols
             Else
                 TMPR = TMPC - 10
             End If

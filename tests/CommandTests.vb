@@ -70,14 +70,29 @@ Public Class CommandTests
         AnswerNextDialog(DialogResult.OK)
         m_Main.mnuManualAdd.PerformClick()
         Assert.Equal(1, g_clstxtboxes.ManuelIndexCount)
+        ' The amount's point, in the file's last page of columns.
+        g_clstxtboxes.Pos_Y = 47
+        m_Main.mnuManualAdd.PerformClick()
         m_Main.mnuManualExecute.PerformClick()
         AssertKeptRows(90)
         m_Main.mnuAutoColumnsManual.PerformClick()
         Assert.Equal("1-11 13-19 34-38 43-50", Fields())
 
+        Dim shown As New List(Of String)
+        WhenDialogOpens(Sub(remove)
+                            Dim pairs As frm_RemoveManData = CType(remove, frm_RemoveManData)
+                            pairs.lstManuelData.SelectedIndex = 1
+                            shown.AddRange(g_clstxtboxes.CharManualDataTextBox.Cast(Of TextBox).Where(Function(box) box IsNot Nothing AndAlso box.BackColor = Color.Black).Select(Function(box) box.Text))
+                            pairs.btnRemove.PerformClick()
+                        End Sub)
+        m_Main.mnuManualRemove.PerformClick()
+        Assert.Equal({".", ".", "."}, shown)
+        Assert.Equal(1, g_clstxtboxes.ManuelIndexCount)
+        Assert.Equal(3, g_clstxtboxes.GetManualDataPos(0))
         WhenDialogOpens(Sub(remove) CType(remove, frm_RemoveManData).btnRemove.PerformClick())
         m_Main.mnuManualRemove.PerformClick()
         Assert.Equal(0, g_clstxtboxes.ManuelIndexCount)
+        Assert.NotEqual(Color.Black, g_clstxtboxes.Char_TextBox(5, 3).BackColor)
         Assert.False(m_Main.mnuManualExecute.Enabled)
 
         m_Main.mnuManualAdd.PerformClick()
@@ -121,7 +136,7 @@ Public Class CommandTests
         m_Main.mnuWarningList.PerformClick()
         Dim warnings As FrmWarn = Application.OpenForms.OfType(Of FrmWarn).Single
         Assert.Equal(g_clstxtboxes.WarningCount, warnings.lstWarnings.Items.Count)
-        warnings.Close()
+        GoToLastWarning(warnings)
 
         m_Main.mnuAutoColumns.PerformClick()
         m_Main.mnuWarnings.PerformClick()
@@ -133,6 +148,30 @@ Public Class CommandTests
         Assert.Equal("Warnings", said)
         Assert.Empty(Application.OpenForms.OfType(Of FrmWarn))
         m_Main.mnuWarnings.PerformClick()
+
+        ' A file narrower than the grid.
+        m_Main.LoadFile(TestFile("narrow.txt", String.Join(vbLf, SalesRegister.Split(vbLf).Select(Function(line) Left(line, 40)))))
+        m_Main.mnuAutoRows.PerformClick()
+        m_Main.mnuWarnings.PerformClick()
+        m_Main.mnuWarningList.PerformClick()
+        GoToLastWarning(Application.OpenForms.OfType(Of FrmWarn).Single)
+        m_Main.mnuWarnings.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' GO on the list's last warning shows its row and column at the grid's current cell, then the
+    ''' list closes.
+    ''' </summary>
+    Private Sub GoToLastWarning(ByVal Warnings As FrmWarn)
+        Warnings.lstWarnings.SelectedIndex = Warnings.lstWarnings.Items.Count - 1
+        Dim place() As String = Split(Warnings.lstWarnings.SelectedItem, ",")
+        Warnings.btnGo.PerformClick()
+        With g_clstxtboxes
+            Assert.Equal(place(0), .Over_Lay_Row(.Overlay_Row_Pos).Text)
+            Assert.Equal(place(1), .Over_Lay_Columns(.Overlay_Col_Pos).Text)
+            Assert.Equal(Mid(.Lines(CInt(place(0))), CInt(place(1)), 1), .Char_TextBox(.Overlay_Row_Pos, .Overlay_Col_Pos).Text)
+        End With
+        Warnings.Close()
     End Sub
 
     <Fact>

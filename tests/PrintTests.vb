@@ -53,11 +53,18 @@ Public Class PrintTests
     Public Sub PrintMainFormPrintsTheWindow()
         Dim printing As New frm_Print
         printing.Show(m_Main)
+        ' Over the whole main window, until it closes.
+        printing.Bounds = m_Main.Bounds
+        printing.mnuPrintChars.PerformClick()
         printing.mnuPrintFrm.PerformClick()
         Assert.True(print_form)
         Dim controller As New PreviewPrintController
         m_Main.PrintMainForm(controller)
         Assert.Equal(1, PrintedPages(controller))
+        ' The page shows the main window's row headers, not the closed window's stale picture.
+        Dim page As New Bitmap(controller.GetPreviewPageInfo(0).Image, 200, 260)
+        Dim headers As Color = g_clstxtboxes.Over_Lay_Row(1).BackColor
+        Assert.Contains(Enumerable.Range(0, 200 * 260).Select(Function(pixel) page.GetPixel(pixel Mod 200, pixel \ 200)), Function(colour) Math.Abs(CInt(colour.R) - headers.R) + Math.Abs(CInt(colour.G) - headers.G) + Math.Abs(CInt(colour.B) - headers.B) < 60)
     End Sub
 
     <Fact>
