@@ -8,8 +8,9 @@ Public Module TestSupport
     Private m_Main As Form1
 
     ''' <summary>
-    ''' As the README's start command: from "/" with "/Program Files" made (before the profile
-    ''' paths are read), and the profile folders copied by CheckFolders.
+    ''' As the README's start command: from "/" with "/Program Files" made (the README's test
+    ''' command makes it before the profile paths are read), and the profile folders copied by
+    ''' CheckFolders.
     ''' </summary>
     Public Sub StartLikeTheProgram()
         If m_Ready Then Return
