@@ -13,7 +13,7 @@ Public Class CRandomAccessRecord
     ' constants for size of field types in bytes
     Private Const SIZE_OF_CHAR As Integer = 2
     ''' <summary>
-    ''' SIZE below works out to 4 + 50*2 + 255*2 + 4 = 618 bytes. cls_ReadRandom uses it as the
+    ''' SIZE below works out to 4 + 50*2 + 255*2 + 255*2 + 4 = 1128 bytes. cls_ReadRandom uses it as the
     ''' distance between records.
     ''' </summary>
     Private Const SIZE_OF_INT32 As Integer = 4
@@ -22,7 +22,7 @@ Public Class CRandomAccessRecord
     ' number of bytes in each record
     Public Const SIZE As Integer = _
          SIZE_OF_INT32 + CHAR_ARRAY_LENGTH * SIZE_OF_CHAR +
-           CHAR_ARRAY_LENGTH_MEMO * SIZE_OF_CHAR + SIZE_OF_INT32
+           CHAR_ARRAY_LENGTH_MEMO * SIZE_OF_CHAR + CHAR_ARRAY_LENGTH_PATHFILE * SIZE_OF_CHAR + SIZE_OF_INT32
 
     Dim mRecID As Integer
 

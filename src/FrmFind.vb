@@ -13,6 +13,8 @@ Public Class FrmFind
     Private m_intSaveRow As Integer
     Private FindValue As Boolean
     Private m_intCurrentPos As Integer
+    ' Width of the value last found by a value search, which Go highlights.
+    Private m_intFoundLength As Integer
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
 
@@ -36,7 +38,7 @@ Public Class FrmFind
                 lblCount.Text = Str(m_intTotalFound)
                 rtbLineData.Text = g_clstxtboxes.Lines(m_intRow)
                 If m_intCol = 1 Then
-                    rtbLineData.Select(m_intCol, Len(cboFindText.Text))
+                    rtbLineData.Select(m_intCol - 1, Len(cboFindText.Text))
                 Else
                     ' Columns are 1-based and RichTextBox offsets 0-based, so column 5 starts at
                     ' offset 4.
@@ -80,6 +82,7 @@ Public Class FrmFind
                 strValue = ""
                 ' The length of strValue after the call sets the highlight width.
                 g_clstxtboxes.FindColRowOfValue(m_intRow, m_intCol, cboValue.Text, m_intTotalFound, CboLogic.SelectedIndex, Convert.ToInt32(NoUpDwnFrom.Value), Convert.ToInt32(NoUpDwnTo.Value), strValue)
+                m_intFoundLength = Len(strValue)
 
                 If Not m_intTotalFound = 0 Then
                     lblRow.Text = Str(m_intRow)
@@ -87,7 +90,7 @@ Public Class FrmFind
                     lblCount.Text = Str(m_intTotalFound)
                     rtbLineData.Text = g_clstxtboxes.Lines(m_intRow)
                     If m_intCol = 1 Then
-                        rtbLineData.Select(m_intCol, Len(strValue))
+                        rtbLineData.Select(m_intCol - 1, Len(strValue))
                     Else
                         rtbLineData.Select(m_intCol - 1, Len(strValue))
                     End If
@@ -113,8 +116,8 @@ Public Class FrmFind
                     lblCount.Text = Str(m_intTotalFound)
                     btnGo.Enabled = False
                 End If
-                If cboFindText.Items.IndexOf(cboFindText.Text) = -1 Then
-                    cboFindText.Items.Add(cboFindText.Text)
+                If cboValue.Items.IndexOf(cboValue.Text) = -1 Then
+                    cboValue.Items.Add(cboValue.Text)
                 End If
             End If
         End If
@@ -177,6 +180,7 @@ Public Class FrmFind
                 m_intCurrentPos = 0
             End If
             g_clstxtboxes.FindNextColRowOfValue(m_intRow, m_intCol, cboValue.Text, m_intCurrentPos, CboLogic.SelectedIndex, Convert.ToInt32(NoUpDwnFrom.Value), Convert.ToInt32(NoUpDwnTo.Value), strFoundData)
+            m_intFoundLength = Len(strFoundData)
             lblRow.Text = Str(m_intRow)
             lblCol.Text = Str(m_intCol)
             lblCurrentPos.Text = Str(m_intCurrentPos)
@@ -197,7 +201,7 @@ Public Class FrmFind
     Private Sub btnGo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGo.Click
         Dim dstable As DataTable
         g_clstxtboxes.GotoRowColumn(m_intRow, m_intCol)
-        g_clstxtboxes.HighlightFind(Len(cboFindText.Text))
+        g_clstxtboxes.HighlightFind(If(FindValue, m_intFoundLength, Len(cboFindText.Text)))
         If MainGrid.Visible Then
             MainGrid.UnSelect(MainGrid.CurrentRowIndex)
             ' Once Mark Filter has set g_blnDataUpdatedForRows, the grid row is found through the
@@ -358,6 +362,10 @@ Public Class FrmFind
 
             NoUpDwnFrom.Enabled = False
             NoUpDwnTo.Enabled = False
+            ' The limits of a field chosen before are replaced first, as above.
+            NoUpDwnFrom.Minimum = g_clstxtboxes.Fielddatapos(1, cboFields.SelectedIndex + 1)
+            NoUpDwnFrom.Maximum = g_clstxtboxes.Fielddatapos(2, cboFields.SelectedIndex + 1)
+            NoUpDwnTo.Maximum = g_clstxtboxes.Fielddatapos(2, cboFields.SelectedIndex + 1)
             NoUpDwnFrom.Value = g_clstxtboxes.Fielddatapos(1, cboFields.SelectedIndex + 1)
             NoUpDwnTo.Value = g_clstxtboxes.Fielddatapos(2, cboFields.SelectedIndex + 1)
         End If

@@ -29,28 +29,31 @@ Public Class Frm_Request
                 If SentDataPostBack = False Then
                     If System.IO.File.Exists(g_clsAppInfo.IPR & "Prereg.txt") Then
                         FileOpen(1, g_clsAppInfo.IPR & "Prereg.txt", OpenMode.Input)
-                        While Not EOF(1)
-                            A_Line = LineInput(1)
-                            ' For a 17-character line with %^ at 13, the label is characters 2 to
-                            ' 12 and the value 15 to 16. The first and last characters are not
-                            ' copied.
-                            FirstLen = InStr(A_Line, "%^", CompareMethod.Text)
-                            If FirstLen <> 0 Then
-                                ReDim TempString(FirstLen - 3)
-                                A_Line.CopyTo(1, TempString, 0, FirstLen - 2)
-                                ReDim MoveChar(A_Line.Length - FirstLen - 3)
-                                A_Line.CopyTo(FirstLen + 1, MoveChar, 0, A_Line.Length - FirstLen - 2)
-                                ' Only name and email are filled here; a Phone line is read but
-                                ' not used.
-                                If String.Compare(New String(TempString), "First Name:") = 0 Then Web.Document.Forms(0).DomElement("FirstName").value = New String(MoveChar)
-                                If String.Compare(New String(TempString), "Last Name:") = 0 Then Web.Document.Forms(0).DomElement("LastName").value = New String(MoveChar)
+                        Try
+                            While Not EOF(1)
+                                A_Line = LineInput(1)
+                                ' For a 17-character line with %^ at 13, the label is characters 2 to
+                                ' 12 and the value 15 to 16. The first and last characters are not
+                                ' copied.
+                                FirstLen = InStr(A_Line, "%^", CompareMethod.Text)
+                                If FirstLen <> 0 Then
+                                    ReDim TempString(FirstLen - 3)
+                                    A_Line.CopyTo(1, TempString, 0, FirstLen - 2)
+                                    ReDim MoveChar(A_Line.Length - FirstLen - 3)
+                                    A_Line.CopyTo(FirstLen + 1, MoveChar, 0, A_Line.Length - FirstLen - 2)
+                                    ' Only name and email are filled here; a Phone line is read but
+                                    ' not used.
+                                    If String.Compare(New String(TempString), "First Name:") = 0 Then Web.Document.Forms(0).DomElement("FirstName").value = New String(MoveChar)
+                                    If String.Compare(New String(TempString), "Last Name:") = 0 Then Web.Document.Forms(0).DomElement("LastName").value = New String(MoveChar)
 
-                                If String.Compare(New String(TempString), "Email:") = 0 Then Web.Document.Forms(0).DomElement("txtFrom").value = New String(MoveChar)
+                                    If String.Compare(New String(TempString), "Email:") = 0 Then Web.Document.Forms(0).DomElement("txtFrom").value = New String(MoveChar)
 
 
-                            End If
-                        End While
-                        FileClose(1)
+                                End If
+                            End While
+                        Finally
+                            FileClose(1)
+                        End Try
 
                     End If
                     SentDataPostBack = True

@@ -85,6 +85,8 @@ Public Class IconMenuItem
         End If
 
         e.Graphics.FillRectangle(backBrush, rb)
+        ' Only the gradient is this item's own; the system brushes are shared.
+        If TypeOf backBrush Is Drawing2D.LinearGradientBrush Then backBrush.Dispose()
 
         Dim drawFormat As New StringFormat
         drawFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.Show
@@ -96,6 +98,7 @@ Public Class IconMenuItem
         Else
             e.Graphics.DrawString(GetRealText(), m_Font, backBrush, e.Bounds.Left + 25, e.Bounds.Top + 2, drawFormat)
         End If
+        backBrush.Dispose()
 
     End Sub
 

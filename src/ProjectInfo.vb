@@ -105,7 +105,7 @@ Public Class ProjectInfo
         Get
             Dim s As String
             Dim v As System.Version = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version
-            s = CStr(v.Major) & "." & CStr(v.Minor) & "." & CStr(v.Revision)
+            s = CStr(v.Major) & "." & CStr(v.Minor) & "." & CStr(v.Build)
             v = Nothing
             Return s
         End Get
@@ -490,12 +490,12 @@ Public Class ProjectInfo
 
     Public Function AddFileExtension(ByVal PathFilename As String, ByVal Ext As String) As String
         Dim pdot As Integer
-        ' If Ext appears anywhere in the path, case-insensitively, the path is returned unchanged.
-        If InStr(PathFilename, Ext, CompareMethod.Text) = 0 Then
-            ' This finds the first dot in the whole path, including any dot in a folder name.
+        ' If the path already ends in "." and Ext, case-insensitively, it is returned unchanged.
+        If StrComp(Right(PathFilename, Len(Ext) + 1), "." & Ext, CompareMethod.Text) <> 0 Then
+            ' This finds the first dot in the file name, after the last folder separator.
             ' Everything after it is replaced, so "report.v1.txt" with "xlsx" becomes
             ' "report.xlsx". Ext is expected without a leading dot.
-            pdot = InStr(PathFilename, ".", CompareMethod.Text)
+            pdot = InStr(Math.Max(InStrRev(PathFilename, "\"), InStrRev(PathFilename, "/")) + 1, PathFilename, ".", CompareMethod.Text)
             If pdot = 0 Then
                 PathFilename = PathFilename & "." & Ext
             Else
@@ -509,13 +509,14 @@ Public Class ProjectInfo
     ' This function appends a letter suffix and the file extension to the supplied file name.
     Public Function AddFileExtensionAdd_ABC(ByVal PathFilename As String, ByVal Ext As String, ByVal inc As Integer) As String
         Dim pdot As Integer
-        pdot = InStr(PathFilename, ".", CompareMethod.Text)
+        pdot = InStr(Math.Max(InStrRev(PathFilename, "\"), InStrRev(PathFilename, "/")) + 1, PathFilename, ".", CompareMethod.Text)
         If pdot = 0 Then
             ' inc 1 to 26 maps to the letters A to Z, so "out" with "xls" and 2 gives "out_B.xls".
             ' Values outside that range give other characters.
             PathFilename = PathFilename & "_" & Chr(64 + inc) & "." & Ext
         Else
-            ' The name is cut at its first dot, so "a.b.c" with "xls" and 1 gives "a_A.xls".
+            ' The name is cut at its first dot after the last folder separator, so "a.b.c" with
+            ' "xls" and 1 gives "a_A.xls".
             PathFilename = Mid$(PathFilename, 1, pdot - 1) & "_" & Chr(64 + inc) & "." & Ext
         End If
         Return PathFilename

@@ -418,9 +418,10 @@ Imports System.Runtime.Serialization.Formatters.Soap
             Dim I2 As Integer
             ' Maximum - 9 is the top offset that shows the last row. With 100 lines on a 33-row
             ' grid that offset is 67, so a jump to row 80 pins the bar at 67 and focuses overlay
-            ' row 13. The <> 0 test keeps files that fit on one screen out of this branch.
+            ' row 13. The <> 0 test keeps files that fit on one screen out of this branch, and a
+            ' jump to row 67 itself falls to the branch below, as overlay row 0 holds no box.
             ' vscrollstart must lie between 1 and LongestRow.
-            If vscrollstart >= V_Bar.Maximum - 9 And V_Bar.Maximum - 9 <> 0 Then 'if is 81 or higher then
+            If vscrollstart > V_Bar.Maximum - 9 And V_Bar.Maximum - 9 <> 0 Then 'if is 81 or higher then
                 V_Bar.Value = V_Bar.Maximum - 9               'move scrollbar to 72
                 Overlay_Row_Pos = vscrollstart - (V_Bar.Maximum - 9)   ' 81-72=9 will position on 9 box overlay at bottom
                 Over_Lay_Row(vscrollstart - (V_Bar.Maximum - 9)).Focus() ' move the focus to select box incase user hold down scroll down key  
@@ -513,7 +514,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' </summary>
     Public Sub SetHVScroll(ByVal HValue As Integer, ByVal VValue As Integer)
         Dim I1, I2, I3 As Integer
-        If VValue >= V_Bar.Maximum - 9 And V_Bar.Maximum - 9 <> 0 Then 'if is 81 or higher then
+        If VValue > V_Bar.Maximum - 9 And V_Bar.Maximum - 9 <> 0 Then 'if is 81 or higher then
             V_Bar.Value = V_Bar.Maximum - 9               'move scrollbar to 72
             Overlay_Row_Pos = VValue - (V_Bar.Maximum - 9)   ' 81-72=9 will position on 9 box overlay at bottom
             Over_Lay_Row(VValue - (V_Bar.Maximum - 9)).Focus() ' move the focus to select box incase user hold down scroll down key  
@@ -927,6 +928,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
                         Array.Copy(Temp_lines_key, LinesSortKey, StartPoint + 1)
                         Array.Copy(Temp_lines_sorted, LinesSorted, StartPoint + 1)
                         ThrowOpenFileError = True
+                        MyReader.Close()
                         Exit Sub
                     End If
                 End If
@@ -1014,6 +1016,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
                     If LongestColumn > 2000 Then
                         MsgBox("The File " & Filename & " you are trying to open exceeded the maximum column length of 2,000", MsgBoxStyle.Critical, "Column Length Exceeded 2,000")
                         ThrowOpenFileError = True
+                        MyReader.Close()
                         Exit Sub
                     End If
                 End If
@@ -1056,6 +1059,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
                             StartPageRow = I3
 
                         End If
+                        I6 = I6 + 1
                     End If
                     StringTemp = "" 'Once found copy over to array then flush varible back to null
                     I3 = I3 + 1 'If a new line is read then and this is the longest so far then increment.
@@ -1087,7 +1091,9 @@ Imports System.Runtime.Serialization.Formatters.Soap
         ReDim Preserve LineEndPos(I3)
         ReDim Preserve LinesSorted(I3)
 
-        If I3 = 1 Then
+        ' A file with no line feed at all leaves its one line in StringTemp.
+        If I3 = 0 Then
+            I3 = 1
             ReDim Preserve Lines(I3)
             ReDim Preserve LineEndPos(I3)
             ReDim Preserve LinesSorted(I3)
@@ -1127,8 +1133,8 @@ Imports System.Runtime.Serialization.Formatters.Soap
 
         'Now rebuild the lines for all lines in the document
         If Not I7 = 0 Then
-            ' I6 - 1 is the number of PAGE lines the first read loop counted; the other read loop
-            ' leaves I6 at 1. When I7 is 0 no page length was measured, and -1 is passed instead.
+            ' I6 - 1 is the number of PAGE lines the read loop counted. When I7 is 0 no page length
+            ' was measured, and -1 is passed instead.
             Document.SetDocumentValues(LongestRow, LongestColumn, I6 - 1, I7, Lines)
         Else
             Document.SetDocumentValues(LongestRow, LongestColumn, I6 - 1, -1, Lines)
@@ -2297,9 +2303,10 @@ Imports System.Runtime.Serialization.Formatters.Soap
             Char_TextBox(RowCurr, ColCurr).Focus()
             'Call function to increment to next box
         End If
-        ' In read-only mode every key other than the arrows is marked handled.
+        ' In read-only mode every key other than the arrows is suppressed, so no character
+        ' reaches the box.
         If Read_Only And Not TurnOffMove Then
-            e.Handled = True
+            e.SuppressKeyPress = True
         Else
             e.Handled = False
         End If
@@ -3908,6 +3915,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
                     'Read in str and strip out all charcater fillers and empty chars
                     'also strip out nulls found in line strings
                     TempFound = Trim(Mid(Lines(i3), startcol, endcol - startcol + 1))
+                    i5 = 0
                     Do
                         If Asc(TempFound(i5)) <= 31 Or Asc(TempFound(i5)) >= 128 Then
                             ValTemp = Mid(TempFound, 1, i5) & Mid(TempFound, i5 + 2)
@@ -4001,6 +4009,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
                     'Read in str and strip out all charcater fillers and empty chars
                     'also strip out nulls found in line strings
                     TempFound = Trim(Mid(Lines(i3), startcol, endcol - startcol + 1))
+                    i5 = 0
                     Do
                         If Asc(TempFound(i5)) <= 31 Or Asc(TempFound(i5)) >= 128 Then
                             ValTemp = Mid(TempFound, 1, i5) & Mid(TempFound, i5 + 2)
@@ -4069,6 +4078,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
                     'Read in str and strip out all charcater fillers and empty chars
                     'also strip out nulls found in line strings
                     TempFound = Trim(Mid(Lines(i3), startcol, endcol - startcol + 1))
+                    i5 = 0
                     Do
                         If Asc(TempFound(i5)) <= 31 Or Asc(TempFound(i5)) >= 128 Then
                             ValTemp = Mid(TempFound, 1, i5) & Mid(TempFound, i5 + 2)
@@ -4291,7 +4301,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
 
         ReDim Preserve LinesDataSorted(UBound(LinesDataSortKey))
         ReDim Preserve LinesDataSortedSortKey(UBound(LinesDataSortKey))
-        Array.Copy(LinesDataSortKey, LinesDataSortedSortKey, UBound(LinesDataSortKey))
+        Array.Copy(LinesDataSortKey, LinesDataSortedSortKey, UBound(LinesDataSortKey) + 1)
         System.Array.Sort(LinesDataSortedSortKey)
         For I1 = 1 To UBound(LinesDataSortKey)
             LinesDataSorted(I1) = LinesData(Array.IndexOf(LinesDataSortKey, LinesDataSortedSortKey(I1)))
@@ -4595,7 +4605,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
     Public Function Array_Largest_Value(ByVal ParamArray args() As Integer) As Integer
         'Sort the passes array then return the last number in the array
         Dim argstemp(UBound(args)) As Integer
-        Array.Copy(args, argstemp, UBound(args))
+        Array.Copy(args, argstemp, UBound(args) + 1)
         Array.Sort(argstemp)
         Return argstemp(UBound(args))
     End Function

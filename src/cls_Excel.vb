@@ -128,6 +128,8 @@ Public Class cls_Excel
     Public Sub NewWorkbook()
         Me.WorkBookCloseError = False
         oExcel = New Excel.ApplicationClass
+        ' The three sheets looked up below are asked for whatever Excel's own setting is.
+        oExcel.SheetsInNewWorkbook = 3
         'Creates Workbook and sets variables
         oBook = oExcel.Workbooks.Add()
         Me.osheet(1) = oBook.Worksheets(1)
@@ -202,7 +204,7 @@ Public Class cls_Excel
             If Row_Numbers = True Then
                 For Rowtraverse = 1 To Grid.Rows.Count
                     For ColTraverse = 1 To Grid.Columns.Count
-                        osheet(Sheet_Pos).Cells(Rowtraverse, ColTraverse) = RemoveSpecialCharaters(Grid.Rows(Rowtraverse - 1).ItemArray(ColTraverse - 1))
+                        osheet(Sheet_Pos).Cells(Rowtraverse, ColTraverse) = RemoveSpecialCharaters(Grid.Rows(Rowtraverse - 1).ItemArray(ColTraverse - 1) & "")
                     Next
                     oExcel.StatusBar = "Exporting Row " & Trim(Str(Rowtraverse)) & " of " & Trim(Str(Grid.Rows.Count))
                 Next
@@ -212,7 +214,7 @@ Public Class cls_Excel
                     For ColTraverse = 2 To Grid.Columns.Count
                         ' Grid column 1 is skipped and the rest shift left one place, so grid
                         ' column 2 lands in Excel column A.
-                        osheet(Sheet_Pos).Cells(Rowtraverse, ColTraverse - 1) = RemoveSpecialCharaters(Grid.Rows(Rowtraverse - 1).ItemArray(ColTraverse - 1))
+                        osheet(Sheet_Pos).Cells(Rowtraverse, ColTraverse - 1) = RemoveSpecialCharaters(Grid.Rows(Rowtraverse - 1).ItemArray(ColTraverse - 1) & "")
                     Next
                     oExcel.StatusBar = "Exporting Row " & Trim(Str(Rowtraverse)) & " of " & Trim(Str(Grid.Rows.Count))
                 Next
@@ -241,9 +243,9 @@ Public Class cls_Excel
 
         ' SheetPos changes even when the rename fails.
         Me.SheetPos = sheet_pos
-        ' A letter from the position is added to the name. For example, "Sales" on sheet 2 becomes
-        ' "SalesB".
-        osheet(sheet_pos).Name = sheet_name & Chr(64 + sheet_pos)
+        ' With AddLetter, a letter from the position is added to the name. For example, "Sales"
+        ' on sheet 2 becomes "SalesB".
+        osheet(sheet_pos).Name = sheet_name & If(AddLetter, Chr(64 + sheet_pos), "")
 
         Exit Sub
 err_:
@@ -434,13 +436,18 @@ err_:
         oExcel.Visible = False
         ' Alerts are off so that SaveAs replaces an existing file without a prompt.
         oExcel.DisplayAlerts = False
-        oBook.SaveAs(filename)
-        oExcel.DisplayAlerts = True
-        oExcel.Quit()
-        ' The reference is dropped and a collection forced so the COM objects can be released and
-        ' the Excel process can end.
-        oExcel = Nothing
-        GC.Collect()
+        Try
+            oBook.SaveAs(filename)
+        Finally
+            oExcel.DisplayAlerts = True
+            oExcel.Quit()
+            ' The references are dropped and a collection forced so the COM objects can be
+            ' released and the Excel process can end, even when SaveAs fails.
+            Array.Clear(osheet, 0, osheet.Length)
+            oBook = Nothing
+            oExcel = Nothing
+            GC.Collect()
+        End Try
         Exit Sub
 
     End Sub

@@ -138,6 +138,7 @@ Public Class cls_MRU
         System.Array.Copy(MenuMRUFilenames, incat + 1, MenuMRUFilenames, incat, 4 - incat)
 
         System.Array.Copy(MenuIconString, incat + 1, MenuIconString, incat, 4 - incat)
+        If incat < LastIndex Then LastIndex = LastIndex - 1
 
 
         MenuMRUFilenames(4) = ""
@@ -167,6 +168,7 @@ Public Class cls_MRU
         ' Clears slots 0 to 3 only.
         Array.Clear(MenuMRUFilenames, 0, 4)
         Array.Clear(MenuIconString, 0, 4)
+        LastIndex = 0
 
 
         For inc = 0 To 3

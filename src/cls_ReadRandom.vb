@@ -40,30 +40,32 @@ Public Class cls_ReadRandom
         Dim EOFfileEncounter As Boolean = False
         Dim FoundRecord As Boolean = False
 
-        Do Until (EOFfileEncounter = True Or FoundRecord = True)
-            ' read a record
-            record.RecID = binaryInput.ReadInt32
-            record.FileName = binaryInput.ReadString
-            record.Memo = binaryInput.ReadString
-            record.OrignalPathFileName = binaryInput.ReadString
-            record.SelectCount = binaryInput.ReadInt32
+        Try
+            Do Until (EOFfileEncounter = True Or FoundRecord = True)
+                ' read a record
+                record.RecID = binaryInput.ReadInt32
+                record.FileName = binaryInput.ReadString
+                record.Memo = binaryInput.ReadString
+                record.OrignalPathFileName = binaryInput.ReadString
+                record.SelectCount = binaryInput.ReadInt32
 
 
-            ' CompareMethod.Text makes the match case-insensitive; Trim drops the padding spaces
-            ' that the record setters add.
-            If (StrComp(filename, Trim(record.FileName), CompareMethod.Text) = 0) Then
-                FoundRecord = True
-            End If
+                ' CompareMethod.Text makes the match case-insensitive; Trim drops the padding spaces
+                ' that the record setters add.
+                If (StrComp(filename, Trim(record.FileName), CompareMethod.Text) = 0) Then
+                    FoundRecord = True
+                End If
 
-            'side lines the job of EOF()
-            If binaryInput.BaseStream.Position = binaryInput.BaseStream.Length Then
-                EOFfileEncounter = True
-            End If
+                'side lines the job of EOF()
+                If binaryInput.BaseStream.Position = binaryInput.BaseStream.Length Then
+                    EOFfileEncounter = True
+                End If
 
-        Loop
-
-        fileInput.Close()
-        binaryInput.Close()
+            Loop
+        Finally
+            fileInput.Close()
+            binaryInput.Close()
+        End Try
 
         Return FoundRecord
 
@@ -78,19 +80,20 @@ Public Class cls_ReadRandom
         ' associate binary input stream with file stream
         binaryInput = New BinaryReader(fileInput)
 
-        ' With SIZE at 618 bytes, record 2 starts at byte 1236.
-        fileInput.Seek(RecordNumber * CRandomAccessRecord.SIZE, SeekOrigin.Begin)
+        Try
+            ' With SIZE at 1128 bytes, record 2 starts at byte 2256.
+            fileInput.Seek(RecordNumber * CRandomAccessRecord.SIZE, SeekOrigin.Begin)
 
-        ' read a record
-        record.RecID = binaryInput.ReadInt32
-        record.FileName = binaryInput.ReadString
-        record.Memo = binaryInput.ReadString
-        record.OrignalPathFileName = binaryInput.ReadString
-        record.SelectCount = binaryInput.ReadInt32
-
-
-        fileInput.Close()
-        binaryInput.Close()
+            ' read a record
+            record.RecID = binaryInput.ReadInt32
+            record.FileName = binaryInput.ReadString
+            record.Memo = binaryInput.ReadString
+            record.OrignalPathFileName = binaryInput.ReadString
+            record.SelectCount = binaryInput.ReadInt32
+        Finally
+            fileInput.Close()
+            binaryInput.Close()
+        End Try
 
         ' The result is left in record; this return value is always False.
         Return False
@@ -104,7 +107,7 @@ Public Class cls_ReadRandom
             fileInput = New FileStream(randomfilename, FileMode.Open, FileAccess.Read)
 
             Dim datafilelength As Double = fileInput.Length
-            ' CInt uses banker's rounding: a 1545-byte file gives 2.5, which becomes 2 records.
+            ' CInt uses banker's rounding: a 2820-byte file gives 2.5, which becomes 2 records.
             Dim numberofrecords As Integer = CInt(datafilelength / CRandomAccessRecord.SIZE)
             fileInput.Close()
 
@@ -131,29 +134,31 @@ Public Class cls_ReadRandom
 
         FindRecord = False
 
-        ' With zero records this loop does not run and the result is False. The file must still
-        ' exist, because FileMode.Open throws otherwise.
-        For Inc = 0 To NumberOfRecords - 1
+        Try
+            ' With zero records this loop does not run and the result is False. The file must still
+            ' exist, because FileMode.Open throws otherwise.
+            For Inc = 0 To NumberOfRecords - 1
 
-            fileInput.Seek(Inc * CRandomAccessRecord.SIZE, SeekOrigin.Begin)
+                fileInput.Seek(Inc * CRandomAccessRecord.SIZE, SeekOrigin.Begin)
 
-            record.RecID = binaryInput.ReadInt32
-            record.FileName = binaryInput.ReadString
-            record.Memo = binaryInput.ReadString
-            record.OrignalPathFileName = binaryInput.ReadString
-            record.SelectCount = binaryInput.ReadInt32
+                record.RecID = binaryInput.ReadInt32
+                record.FileName = binaryInput.ReadString
+                record.Memo = binaryInput.ReadString
+                record.OrignalPathFileName = binaryInput.ReadString
+                record.SelectCount = binaryInput.ReadInt32
 
-            'should be 0 if condition met
-            If (String.Compare(Trim(filenametofind), g_clsAppInfo.IPR & Trim(record.FileName)) = 0) Then
-                FindRecord = True
-                Exit For
+                'should be 0 if condition met
+                If (String.Compare(Trim(filenametofind), g_clsAppInfo.IPR & Trim(record.FileName)) = 0) Then
+                    FindRecord = True
+                    Exit For
 
-            End If
+                End If
 
-        Next
-
-        fileInput.Close()
-        binaryInput.Close()
+            Next
+        Finally
+            fileInput.Close()
+            binaryInput.Close()
+        End Try
 
         Return FindRecord
 

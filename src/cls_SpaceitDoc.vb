@@ -49,7 +49,7 @@ Public Class cls_SpaceitDoc
             If MaxRow > 66 Then
 
                 LinesPerPage = 66
-                TotalPages = MaxRow Mod 66
+                TotalPages = CInt(Math.Ceiling(MaxRow / 66))
                 ReDim PageStartIndexPos(TotalPages)
                 ReDim PageEndIndexPos(TotalPages)
 

@@ -171,9 +171,9 @@ Public Class cls_Access
                 Case 3
                     dtable.Columns.Add(RemoveSpaces(AccessFieldHeadings(i)), GetType(Integer))
                     If i = UBound(AccessFieldDataTypes) Then
-                        MyAccessText &= "SHORT"
+                        MyAccessText &= "INTEGER"
                     Else
-                        MyAccessText &= "SHORT" & ", "
+                        MyAccessText &= "INTEGER" & ", "
                     End If
                 Case 4
                     dtable.Columns.Add(RemoveSpaces(AccessFieldHeadings(i)), GetType(Long))
@@ -238,9 +238,9 @@ Public Class cls_Access
             i = 0
             Exists = False
             Do While i < dt.Rows.Count
-                ' Column 2 of an OLE DB tables schema row is TABLE_NAME. Binary here overrides
-                ' Option Compare Text, so the names must also match in case.
-                If StrComp(dtable.TableName, CStr(dt.Rows(i).ItemArray(2)), CompareMethod.Binary) = 0 Then
+                ' Column 2 of an OLE DB tables schema row is TABLE_NAME. Table names match in any
+                ' case, as the database's own names do.
+                If StrComp(dtable.TableName, CStr(dt.Rows(i).ItemArray(2)), CompareMethod.Text) = 0 Then
 
                     Exists = True
 
@@ -268,6 +268,7 @@ Public Class cls_Access
             ans = MsgBoxResult.Yes
         End If
         ' On No, nothing is created and any existing table is left as it was.
+        Try
         If ans = MsgBoxResult.Yes Then
         myCommand.ExecuteNonQuery()
 
@@ -290,7 +291,7 @@ Public Class cls_Access
                     ' Fielddatapos(1, k) is the 1-based start and Fielddatapos(2, k) the position
                     ' just past the field, so start 5 and end 12 take characters 5 to 11. A blank
                     ' numeric field is stored as 0. Text that CDbl cannot read throws before
-                    ' Update, so no row of the run is saved.
+                    ' Update, so no row of the run is saved, and the export says so below.
                     If Len(Trim$(Mid$(prog_global_values.g_clstxtboxes.LinesData(rowId), prog_global_values.g_clstxtboxes.Fielddatapos(1, k), prog_global_values.g_clstxtboxes.Fielddatapos(2, k) - prog_global_values.g_clstxtboxes.Fielddatapos(1, k)))) = 0 Then
                         DatarowInput(RemoveSpaces(AccessFieldHeadings(k))) = 0
                     Else
@@ -310,8 +311,8 @@ Public Class cls_Access
                 If AccessFieldDataTypes(k) = ColumnTypes.booleanType Then
 
                     ' This StrComp follows Option Compare Text, so True in any casing matches. The
-                    ' slice is not trimmed, so a padded "True " is stored as False.
-                    If StrComp(Mid$(prog_global_values.g_clstxtboxes.LinesData(rowId), prog_global_values.g_clstxtboxes.Fielddatapos(1, k), prog_global_values.g_clstxtboxes.Fielddatapos(2, k) - prog_global_values.g_clstxtboxes.Fielddatapos(1, k)), "True") = 0 Then
+                    ' slice is trimmed, so a padded "True " is stored as True.
+                    If StrComp(Trim$(Mid$(prog_global_values.g_clstxtboxes.LinesData(rowId), prog_global_values.g_clstxtboxes.Fielddatapos(1, k), prog_global_values.g_clstxtboxes.Fielddatapos(2, k) - prog_global_values.g_clstxtboxes.Fielddatapos(1, k))), "True") = 0 Then
                         DatarowInput(RemoveSpaces(AccessFieldHeadings(k))) = True
                     Else
                         DatarowInput(RemoveSpaces(AccessFieldHeadings(k))) = False
@@ -342,10 +343,14 @@ Public Class cls_Access
         da.Dispose()
         daLog.Dispose()
         End If
-        Oledbconnection.Close()
-        myCommand.Dispose()
-        createTable.Dispose()
-        droptableCommand.Dispose()
+        Catch ex As Exception
+            MsgBox("The table " & dtable.TableName & " could not be completed:" & vbNewLine & ex.Message, MsgBoxStyle.Exclamation, "Export Error")
+        Finally
+            Oledbconnection.Close()
+            myCommand.Dispose()
+            createTable.Dispose()
+            droptableCommand.Dispose()
+        End Try
     End Sub
 
     Public Sub DBconnect()

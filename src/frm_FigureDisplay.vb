@@ -464,6 +464,7 @@ Public Class frm_FigureDisplay
         MenuItem4.Enabled = False
         Dim backimage As Image
         backimage = System.Drawing.Image.FromFile(g_clsAppInfo.IPR_GIFS & backgroundfilename)
+        If Not IsNothing(Me.BackgroundImage) Then Me.BackgroundImage.Dispose()
         Me.BackgroundImage = backimage
         ' Refresh paints the new background before the overlays are drawn. In the other order, the
         ' pending background paint would cover them.
@@ -477,8 +478,8 @@ Public Class frm_FigureDisplay
             g.FillRectangle(Brushes.White, objRectF)
             g.DrawRectangle(Pens.Red, rectangleX, rectangleY, rectangle_width, rectangle_height)
             ' The text is drawn only inside the box, wrapped to its bounds, so text on a slide
-            ' shows only when its box flag is True.
-            g.DrawString(textstring, nfont, Brushes.Black, objRectF)
+            ' shows only when its box and text flags are True.
+            If textFlag Then g.DrawString(textstring, nfont, Brushes.Black, objRectF)
             nfont.Dispose()
         End If
         If arrowFlag = True Then
@@ -493,10 +494,12 @@ Public Class frm_FigureDisplay
             now1 = Now()
             nowsecond1 = now1.Second
             nowsecond = CInt(nowsecond1.ToString)
-            ' Marks start at index 1. Before drawing a point, the loop sleeps for the gap from
+            ' Marks start at index 0. After drawing a point, the loop sleeps for the gap from
             ' that point's time to the next one. The last point is drawn after the loop with no
             ' wait. With Counter = 1 the loop is skipped and only point 0 is drawn.
-            For count = 1 To Counter - 2
+            For count = 0 To Counter - 2
+                ' Each mark is a 5-pixel-wide stroke from (X, Y) to (X + 5, Y + 5).
+                g.DrawLine(BluePen, CInt(X_Pos(count)), CInt(Y_Pos(count)), CInt(X_Pos(count)) + 5, CInt(Y_Pos(count)) + 5)
                 Waiting = False
                 Do While Not Waiting
                     ' TimesMM holds only the millisecond part of each time, so a smaller next
@@ -512,12 +515,12 @@ Public Class frm_FigureDisplay
                     End If
                     Waiting = True
                 Loop
-                ' Each mark is a 5-pixel-wide stroke from (X, Y) to (X + 5, Y + 5).
-                g.DrawLine(BluePen, CInt(X_Pos(count)), CInt(Y_Pos(count)), CInt(X_Pos(count)) + 5, CInt(Y_Pos(count)) + 5)
             Next
             g.DrawLine(BluePen, CInt(X_Pos(Counter - 1)), CInt(Y_Pos(Counter - 1)), CInt(X_Pos(Counter - 1)) + 5, CInt(Y_Pos(Counter - 1)) + 5)
         End If
         g.Dispose()
+        BluePen.Dispose()
+        arrowPen.Dispose()
         MenuItem4.Enabled = True
 
     End Sub

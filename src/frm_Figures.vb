@@ -107,9 +107,11 @@ Public Class frm_Figures
         'Draw a rectangle
         If TurnRectOn And Dropon Then
             ' Drawing done with CreateGraphics is not kept, so each frame reloads the background
-            ' and refreshes to wipe the old frame before drawing again.
+            ' and refreshes to wipe the old frame before drawing again. The frame's image before it
+            ' is released first.
             Dim backimage As Image
             backimage = Image.FromFile(g_clsAppInfo.IPR_GIFS & backgroundfilename)
+            If Not IsNothing(Me.BackgroundImage) Then Me.BackgroundImage.Dispose()
             Me.BackgroundImage = backimage
             Me.Refresh()
 
@@ -130,6 +132,7 @@ Public Class frm_Figures
         If TurnArrowOn And Dropon Then
             Dim backimage As Image
             backimage = Image.FromFile(g_clsAppInfo.IPR_GIFS & backgroundfilename)
+            If Not IsNothing(Me.BackgroundImage) Then Me.BackgroundImage.Dispose()
             Me.BackgroundImage = backimage
             Me.Refresh()
 
@@ -147,6 +150,8 @@ Public Class frm_Figures
             End If
         End If
         objgraphics.Dispose()
+        ObjPen.Dispose()
+        ArrowPen.Dispose()
     End Sub
 
     Private Sub MnuSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuSave.Click
@@ -219,60 +224,63 @@ Public Class frm_Figures
         Dim DlgResult As System.Windows.Forms.DialogResult = OpenFileDlg.ShowDialog(Me)
         If Not DlgResult = DialogResult.Cancel Then
             Dim sr As New IO.StreamReader(OpenFileDlg.FileName)
-            backgroundfilename = sr.ReadLine
-            Dim templine As String = sr.ReadLine
-            Counter = CInt(templine)
-            ' A count of 0 gives empty arrays here. A non-numeric count line makes CInt throw.
-            ReDim X_Pos(Counter - 1)
-            ReDim Y_Pos(Counter - 1)
-            ReDim TimesMM(Counter - 1)
+            Try
+                backgroundfilename = sr.ReadLine
+                Dim templine As String = sr.ReadLine
+                Counter = CInt(templine)
+                ' A count of 0 gives empty arrays here. A non-numeric count line makes CInt throw.
+                ReDim X_Pos(Counter - 1)
+                ReDim Y_Pos(Counter - 1)
+                ReDim TimesMM(Counter - 1)
 
-            For i As Integer = 0 To Counter - 1
+                For i As Integer = 0 To Counter - 1
+                    templine = sr.ReadLine
+                    TimesMM(i) = CInt(templine)
+                    templine = sr.ReadLine
+                    X_Pos(i) = templine
+                    templine = sr.ReadLine
+                    Y_Pos(i) = templine
+                Next
+                'load rectangle
                 templine = sr.ReadLine
-                TimesMM(i) = CInt(templine)
+                ' WriteLine of a Boolean writes "True" or "False", which CBool reads back.
+                rectFlag = CBool(templine)
+                If rectFlag Then
+                    templine = sr.ReadLine
+                    rectangle_width = CInt(templine)
+                    templine = sr.ReadLine
+                    rectangle_height = CInt(templine)
+                    templine = sr.ReadLine
+                    rectangleX = CInt(templine)
+                    templine = sr.ReadLine
+                    rectangleY = CInt(templine)
+                End If
+                'load the arrow
                 templine = sr.ReadLine
-                X_Pos(i) = templine
+                arrowFlag = CBool(templine)
+                If arrowFlag Then
+                    templine = sr.ReadLine
+                    ArrowX = CInt(templine)
+                    templine = sr.ReadLine
+                    ArrowY = CInt(templine)
+                    templine = sr.ReadLine
+                    ArrowX2 = CInt(templine)
+                    templine = sr.ReadLine
+                    ArrowY2 = CInt(templine)
+                End If
+                'load the text
                 templine = sr.ReadLine
-                Y_Pos(i) = templine
-            Next
-            'load rectangle
-            templine = sr.ReadLine
-            ' WriteLine of a Boolean writes "True" or "False", which CBool reads back.
-            rectFlag = CBool(templine)
-            If rectFlag Then
-                templine = sr.ReadLine
-                rectangle_width = CInt(templine)
-                templine = sr.ReadLine
-                rectangle_height = CInt(templine)
-                templine = sr.ReadLine
-                rectangleX = CInt(templine)
-                templine = sr.ReadLine
-                rectangleY = CInt(templine)
-            End If
-            'load the arrow
-            templine = sr.ReadLine
-            arrowFlag = CBool(templine)
-            If arrowFlag Then
-                templine = sr.ReadLine
-                ArrowX = CInt(templine)
-                templine = sr.ReadLine
-                ArrowY = CInt(templine)
-                templine = sr.ReadLine
-                ArrowX2 = CInt(templine)
-                templine = sr.ReadLine
-                ArrowY2 = CInt(templine)
-            End If
-            'load the text
-            templine = sr.ReadLine
-            textFlag = CBool(templine)
-            If textFlag Then
-                templine = sr.ReadLine
-                ' The caption is read as a single line. KeyPress never appends a line break, so a
-                ' caption typed here always fits.
-                textstring = templine
-            End If
+                textFlag = CBool(templine)
+                If textFlag Then
+                    templine = sr.ReadLine
+                    ' The caption is read as a single line. KeyPress never appends a line break, so a
+                    ' caption typed here always fits.
+                    textstring = templine
+                End If
 
-            sr.Close()
+            Finally
+                sr.Close()
+            End Try
             sr = Nothing
             ' Loading redraws at once, including a timed replay of the outline.
             RunData()
@@ -302,9 +310,9 @@ Public Class frm_Figures
             Dim rect As New RectangleF(rectangleX, rectangleY, rectangle_width, rectangle_height)
             objgraphics.FillRectangle(Brushes.White, rect)
             objgraphics.DrawRectangle(Pens.Red, rectangleX, rectangleY, rectangle_width, rectangle_height)
-            ' In replay the caption is drawn only together with the rectangle, and it wraps inside
-            ' the rectangle's bounds.
-            objgraphics.DrawString(textstring, CoolCT, Brushes.Black, rect)
+            ' In replay the caption is drawn only together with the rectangle, when one was added,
+            ' and it wraps inside the rectangle's bounds.
+            If textFlag Then objgraphics.DrawString(textstring, CoolCT, Brushes.Black, rect)
             DarkRed.Dispose()
             CoolCT.Dispose()
             ColdFX.Dispose()
@@ -320,9 +328,10 @@ Public Class frm_Figures
         If Not Counter = 0 Then
 
             Dim currentTime As Integer = Now.Second.ToString
-            ' Each pass waits the recorded gap to the next sample and then draws point i. The last
+            ' Each pass draws point i and then waits the recorded gap to the next sample. The last
             ' point is drawn after the loop, so a count of 1 draws just that point.
-            For i As Integer = 1 To Counter - 2
+            For i As Integer = 0 To Counter - 2
+                objgraphics.DrawLine(ObjPen, CInt(X_Pos(i)), CInt(Y_Pos(i)), CInt(X_Pos(i)) + 5, CInt(Y_Pos(i)) + 5)
                 Dim Failed As Boolean = False
                 Do
                     If TimesMM(i + 1) < TimesMM(i) Then
@@ -340,8 +349,6 @@ Public Class frm_Figures
                     End If
                     Failed = True
                 Loop Until Failed
-
-                objgraphics.DrawLine(ObjPen, CInt(X_Pos(i)), CInt(Y_Pos(i)), CInt(X_Pos(i)) + 5, CInt(Y_Pos(i)) + 5)
 
             Next
 
@@ -413,15 +420,15 @@ Public Class frm_Figures
             If e.KeyValue = 40 Then
                 rectangle_height += incby
             End If
-            ' A shrink is refused only when the size is exactly 0. For example, 20 with a step of
-            ' 10 stops at 0.
-            If (e.KeyValue = 38) And Not rectangle_height = 0 Then
+            ' A shrink is refused when it would take the size below 0. For example, 20 with a step
+            ' of 10 stops at 0, and 5 with a step of 10 stays at 5.
+            If (e.KeyValue = 38) And rectangle_height >= incby Then
                 rectangle_height -= incby
             End If
             If e.KeyValue = 39 Then
                 rectangle_width += incby
             End If
-            If (e.KeyValue = 37) And Not rectangle_width = 0 Then
+            If (e.KeyValue = 37) And rectangle_width >= incby Then
                 rectangle_width -= incby
             End If
 
@@ -449,13 +456,13 @@ Public Class frm_Figures
             If e.KeyValue = 40 Then
                 ArrowY2 += incby
             End If
-            If (e.KeyValue = 38) And Not rectangle_height = 0 Then
+            If (e.KeyValue = 38) And ArrowY2 >= incby Then
                 ArrowY2 -= incby
             End If
             If e.KeyValue = 39 Then
                 ArrowX2 += incby
             End If
-            If (e.KeyValue = 37) And Not rectangle_width = 0 Then
+            If (e.KeyValue = 37) And ArrowX2 >= incby Then
                 ArrowX2 -= incby
             End If
             Dim backimage As Image
@@ -671,6 +678,8 @@ Public Class frm_Figures
                 objgraphics.DrawString(textstring, coolct, Brushes.Black, rect)
             End If
         End If
+        objgraphics.Dispose()
+        coolct.Dispose()
     End Sub
 
     Private Sub MnuExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)

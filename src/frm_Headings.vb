@@ -679,17 +679,24 @@ Public Class frm_Headings
                 ckbMainHeadBold.Font = FontBold
                 ckbMainHeadBold.BackColor = Me.BackColor
                 ckbMainHeadBold.ForeColor = Color.White
+                FontRegular.Dispose()
             Else
                 ckbMainHeadBold.Font = FontRegular
                 ckbMainHeadBold.BackColor = Color.White
                 ckbMainHeadBold.ForeColor = Color.Black
+                FontBold.Dispose()
             End If
         End If
     End Sub
 
     Private Sub btnAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAccept.Click
-        ' The flag is set before any value is copied. It stays True even if a later conversion in
-        ' this method throws.
+        ' The size combos are editable, so a size that is no number is refused before anything
+        ' is stored, and the form stays open.
+        If Not (IsNumeric(cboMainSize.Text) And IsNumeric(cboSecondMainSize.Text) And IsNumeric(cboColHeadingsSize.Text) And IsNumeric(cboDataSize.Text)) Then
+            MsgBox("Each font size must be a number.", MsgBoxStyle.Exclamation, "Font Size")
+            Exit Sub
+        End If
+        ' The flag is set before any value is copied.
         g_clsExcel.MajorHeadingsStyleCreated = True
         g_clsExcel.MainTextHeading = txtMainHeading.Text
         g_clsExcel.SecondTextHeading = txtSecondHeading.Text
@@ -701,11 +708,9 @@ Public Class frm_Headings
         g_clsExcel.FontNames(3) = cboColHeadings.Text
         g_clsExcel.FontNames(4) = cboData.Text
 
-        ' CInt throws InvalidCastException on empty or non-numeric text. The size combos are
-        ' editable, so any typed text reaches this line. By then the flag, both headings and all
-        ' four font names have already been written, so a failure leaves the shared settings
-        ' partly updated. A fraction rounds to the nearest even number: "10.5" stores 10 and
-        ' "11.5" stores 12. A leading space such as " 8" still parses.
+        ' Every size was checked to be a number above. A fraction rounds to the nearest even
+        ' number: "10.5" stores 10 and "11.5" stores 12. A leading space such as " 8" still
+        ' parses.
         g_clsExcel.FontSizes(1) = CInt(cboMainSize.Text)
         g_clsExcel.FontSizes(2) = CInt(cboSecondMainSize.Text)
         g_clsExcel.FontSizes(3) = CInt(cboColHeadingsSize.Text)

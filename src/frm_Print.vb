@@ -217,6 +217,7 @@ Public Class frm_Print
             Loop
 
             myfont1.Dispose()
+            myfont2.Dispose()
             g.Dispose()
         End If
 
@@ -364,6 +365,8 @@ Public Class frm_Print
                 End If
             Loop
             myfont1.Dispose()
+            myfont2.Dispose()
+            myfont3.Dispose()
             g.Dispose()
 
         End If
@@ -437,6 +440,7 @@ Public Class frm_Print
             Loop
 
             myfont1.Dispose()
+            myfont2.Dispose()
             g.Dispose()
         End If
 
@@ -444,6 +448,10 @@ Public Class frm_Print
         If prog_global_values.clear_display Then
             g.Clear(Color.White)
         End If
+        g.Dispose()
+        myFont.Dispose()
+        fillbrush.Dispose()
+        Fms.Dispose()
     End Sub
 
     Private Sub VScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles VScrollBar1.Scroll
@@ -596,6 +604,7 @@ Public Class frm_Print
                 End If
             Loop While Not pagelimit_reached
             myfont3.Dispose()
+            myfont4.Dispose()
             ' See if you have printed the last page
             ' Need to use Last column and Check the last row that was drawn since when
             ' The Do loop was exited after the last row was drawn the row position was incremented 
@@ -605,11 +614,13 @@ Public Class frm_Print
                 e.HasMorePages = False
             Else
                 e.HasMorePages = True
-                ' printrow always takes xincr. printcol moves on to yincr only when the last row
-                ' printed was the end row; otherwise the next page keeps the same strip of
-                ' columns.
+                ' When the last row printed was the end row, the next page starts the next strip
+                ' of columns at the start row; otherwise it goes on with the same strip from xincr.
                 printrow = xincr
-                If xincr - 1 = prtEndrow Then printcol = yincr
+                If xincr - 1 = prtEndrow Then
+                    printcol = yincr
+                    printrow = prtStartrow
+                End If
                 ' Page limit has been reached
 
             End If
@@ -623,6 +634,8 @@ Public Class frm_Print
             margintop = margintop - 10
             xstartpos = margintop
             xheight = xheight - 20
+            ' Column labels of the first strip go at the top of the page, as in character mode.
+            temp_margintop = 10
             ystartpos = xheight
             xincr = printrow
             pagelimit_reached = False
@@ -767,13 +780,18 @@ Public Class frm_Print
                 End If
             Loop While Not pagelimit_reached
             myFont3.Dispose()
+            myfont4.Dispose()
+            myfont5.Dispose()
             ' See if you have printed the last page
             If xincr - 1 = prtEndrow And yincr = prtEndcol Then
                 e.HasMorePages = False
             Else
                 e.HasMorePages = True
                 printrow = xincr
-                If xincr - 1 = prtEndrow Then printcol = yincr
+                If xincr - 1 = prtEndrow Then
+                    printcol = yincr
+                    printrow = prtStartrow
+                End If
                 ' Page limit has been reached
 
             End If
@@ -903,21 +921,22 @@ Public Class frm_Print
             Loop
 
             myfont3.Dispose()
+            myfont4.Dispose()
 
             ' have we printed all the columns/rows?
 
-            If Not xincr >= prtEndrow Then
+            If Not xincr > prtEndrow Then
 
                 ' No. Use current row/col position as starting point for the next page of printing.
                 e.HasMorePages = True
-                ' Printing ends once xincr has reached prtEndrow. Because xstartpos stays at the
+                ' Printing ends once xincr has passed prtEndrow. Because xstartpos stays at the
                 ' left start, the column loop normally ends with yincr at LongestColumn, so this
-                ' branch is the usual one. The next page then starts at column 1, not at
-                ' prtStartcol.
+                ' branch is the usual one. The next page then starts at prtStartcol, as the first
+                ' did.
                 If yincr = g_clstxtboxes.LongestColumn Then
 
                     printrow = xincr
-                    printcol = 1
+                    printcol = prtStartcol
 
                 Else
                     ' have tp stop in the middle of the longest line of characters so just print rest of line
@@ -929,6 +948,9 @@ Public Class frm_Print
 
             End If
         End If
+        myfont1.Dispose()
+        fillbrush.Dispose()
+        Fms.Dispose()
         current_page = current_page + 1
     End Sub
 
@@ -959,6 +981,7 @@ Public Class frm_Print
             MessageBox.Show(ex.Message)
 
         End Try
+        print_selection.Dispose()
     End Sub
 
     Private Sub MnuPrintASC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuPrintASC.Click

@@ -55,12 +55,15 @@ Partial Public Class frm_Printsettings
             y = vertical
             c = prtStartcol
             ' Keeps 28 cells inside the row. With LongestColumn 100, any start column from 72 up
-            ' begins at 73, drawing columns 73 to 100.
-            If c >= g_clstxtboxes.LongestColumn - 28 Then c = g_clstxtboxes.LongestColumn - 27
+            ' begins at 73, drawing columns 73 to 100. A file narrower or shorter than a window is
+            ' shown whole, from column and row 1.
+            If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
             rang = prtStartrow
+            ' Keeps six rows inside the grid, as the end window below does.
+            If rang >= g_clstxtboxes.LongestRow - 6 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 6)
             ' Six rows of 28 cells each, starting at the chosen start row and column.
-            For cang = 1 To 6
-                For i = 1 To 28
+            For cang = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
+                For i = 1 To Math.Min(28, g_clstxtboxes.LongestColumn)
                     g_clstxtboxes.Return_Color_Info(rang, c, blue, cell_red_color, cell_green_color, TransparentColor)
                     If TransparentColor = False Then
                         ' dimvalue is the alpha. The transparency box limits it to 1..255, so 255
@@ -96,7 +99,7 @@ Partial Public Class frm_Printsettings
                     x = x + realhorzspacing + boxwidth
                 Next i
                 c = prtStartcol
-                If c > (g_clstxtboxes.LongestColumn - 28) Then c = g_clstxtboxes.LongestColumn - 28
+                If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
                 rang = rang + 1
                 y = y + realvertspacing + boxheight
                 x = horizontal
@@ -106,14 +109,14 @@ Partial Public Class frm_Printsettings
             vertical = 301
             y = vertical
             c = prtEndcol
-            If c >= g_clstxtboxes.LongestColumn - 28 Then c = g_clstxtboxes.LongestColumn - 27
+            If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
             rang = prtEndrow
             ' Keeps six rows inside the grid. With LongestRow 50, any end row from 44 up starts
             ' the window at 44, showing rows 44 to 49. Row 49 matches UpDwnEndRow.Maximum of
             ' LongestRow - 1.
-            If rang >= g_clstxtboxes.LongestRow - 6 Then rang = g_clstxtboxes.LongestRow - 6
-            For cang = 1 To 6
-                For i = 1 To 28
+            If rang >= g_clstxtboxes.LongestRow - 6 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 6)
+            For cang = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
+                For i = 1 To Math.Min(28, g_clstxtboxes.LongestColumn)
                     g_clstxtboxes.Return_Color_Info(rang, c, blue, cell_red_color, cell_green_color, TransparentColor)
                     If TransparentColor = False Then
                         cell_background_color = Color.FromArgb(dimvalue, blue, cell_red_color, cell_green_color)
@@ -142,7 +145,7 @@ Partial Public Class frm_Printsettings
                     c = c + 1
                 Next i
                 c = prtEndcol
-                If c >= g_clstxtboxes.LongestColumn - 28 Then c = g_clstxtboxes.LongestColumn - 27
+                If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
                 rang = rang + 1
                 y = y + realvertspacing + boxheight
                 x = horizontal
@@ -160,12 +163,13 @@ Partial Public Class frm_Printsettings
             vertical = 101
             y = vertical
             c = prtStartcol
-            If c >= g_clstxtboxes.LongestColumn - 28 Then c = g_clstxtboxes.LongestColumn - 27
+            If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
             rang = prtStartrow
+            If rang >= g_clstxtboxes.LongestRow - 3 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 3)
             ' Step 2 gives three passes (1, 3, 5). Each row takes two box heights: the character
             ' above and its code below.
-            For cang = 1 To 6 Step 2
-                For i = 1 To 28
+            For cang = 1 To Math.Min(6, 2 * g_clstxtboxes.LongestRow) Step 2
+                For i = 1 To Math.Min(28, g_clstxtboxes.LongestColumn)
                     g_clstxtboxes.Return_Color_Info(rang, c, blue, cell_red_color, cell_green_color, TransparentColor)
                     If TransparentColor = False Then
                         cell_background_color = Color.FromArgb(dimvalue, blue, cell_red_color, cell_green_color)
@@ -203,7 +207,7 @@ Partial Public Class frm_Printsettings
                     x = x + realhorzspacing + boxwidth
                 Next i
                 c = prtStartcol
-                If c > (g_clstxtboxes.LongestColumn - 28) Then c = g_clstxtboxes.LongestColumn - 28
+                If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
                 rang = rang + 1
                 ' Moves past both boxes plus a 4 pixel gap. With boxheight 16 and realvertspacing
                 ' 2, that is 2 * (2 + 16) + 4 = 40 pixels per row.
@@ -216,14 +220,14 @@ Partial Public Class frm_Printsettings
             vertical = 301
             y = vertical
             c = prtEndcol
-            If c >= g_clstxtboxes.LongestColumn - 28 Then c = g_clstxtboxes.LongestColumn - 27
+            If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
             rang = prtEndrow
             ' Code view shows only three rows, so the window is clamped by 3. With LongestRow 50,
             ' it shows rows 47 to 49.
-            If rang >= g_clstxtboxes.LongestRow - 3 Then rang = g_clstxtboxes.LongestRow - 3
+            If rang >= g_clstxtboxes.LongestRow - 3 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 3)
             'For Lower Box row display
-            For cang = 1 To 6 Step 2
-                For i = 1 To 28
+            For cang = 1 To Math.Min(6, 2 * g_clstxtboxes.LongestRow) Step 2
+                For i = 1 To Math.Min(28, g_clstxtboxes.LongestColumn)
                     g_clstxtboxes.Return_Color_Info(rang, c, blue, cell_red_color, cell_green_color, TransparentColor)
                     If TransparentColor = False Then
                         cell_background_color = Color.FromArgb(dimvalue, blue, cell_red_color, cell_green_color)
@@ -259,12 +263,13 @@ Partial Public Class frm_Printsettings
                     c = c + 1
                 Next i
                 c = prtEndcol
-                If c >= g_clstxtboxes.LongestColumn - 28 Then c = g_clstxtboxes.LongestColumn - 27
+                If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
                 rang = rang + 1
                 y = y + realvertspacing + boxheight + realvertspacing + boxheight + 4
                 x = horizontal
             Next cang
             pr_font.Dispose()
+            pr_fontsmall.Dispose()
             g.Dispose()
         End If
         If line_display = True Then
@@ -277,7 +282,8 @@ Partial Public Class frm_Printsettings
             y = vertical
             c = 1
             rang = prtStartrow
-            For cang = 1 To 6
+            If rang >= g_clstxtboxes.LongestRow - 6 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 6)
+            For cang = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
                 chartxt = ""
                 ' Line view reads up to 60 columns from column 1 and ignores the column settings.
                 ' That is why Load hides the column controls in this mode.
@@ -315,8 +321,8 @@ Partial Public Class frm_Printsettings
             c = 1
             rang = prtEndrow
             ' Same six-row clamp as the character view, so the last line shown is LongestRow - 1.
-            If rang >= g_clstxtboxes.LongestRow - 6 Then rang = g_clstxtboxes.LongestRow - 6
-            For cang = 1 To 6
+            If rang >= g_clstxtboxes.LongestRow - 6 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 6)
+            For cang = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
                 chartxt = ""
                 For i = 1 To Math.Min(60, g_clstxtboxes.LongestColumn)
                     If g_clstxtboxes.ASC_Matrix(rang, c) <> 0 Then
@@ -346,6 +352,9 @@ Partial Public Class frm_Printsettings
             pr_font.Dispose()
             g.Dispose()
         End If
+        fnt.Dispose()
+        brshSolid.Dispose()
+        strFormat.Dispose()
 
     End Sub
 

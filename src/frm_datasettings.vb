@@ -77,8 +77,12 @@ Public Class frm_DataSettings
         ' update the text within the txtboxes by fieldwidth
         g_clstxtboxes.UpdateDisplayDataSettings(m_intCurrentColumn, m_intColumnLength)
 
-        ' column data type and heading
+        ' column data type and heading; setting the type raises its change handler, which resets
+        ' the places, so the column's own places are put back after it
+        Dim places As Integer = g_clsExcel.ExcelColumnDecimalPlacesTypes(m_intCurrentColumn)
         cboDataType.Text = g_clsExcel.ExcelColumnDataTypes(m_intCurrentColumn)
+        g_clsExcel.ExcelColumnDecimalPlacesTypes(m_intCurrentColumn) = places
+        NumericUpDown1.Value = places
         txtFieldName.Text = g_clsExcel.ExcelColumnHeadings(m_intCurrentColumn)
 
         ' set column name

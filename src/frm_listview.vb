@@ -163,8 +163,9 @@ Public Class frm_ListView
         End If
         If missing_text_file = True Then
             ' The index is deleted again here, so a rewrite from the block above is replaced
-            ' rather than kept alongside this one.
-            Kill(prog_global_values.g_clsAppInfo.IPR & "files.bin")
+            ' rather than kept alongside this one. The block above has already deleted it when
+            ' no row was left.
+            If File.Exists(prog_global_values.g_clsAppInfo.IPR & "files.bin") Then Kill(prog_global_values.g_clsAppInfo.IPR & "files.bin")
             If Me.ListView1.Items.Count <> 0 Then
                 Dim j2 As Integer = 0
                 Dim clsWrite As New cls_WriteRandom
@@ -423,6 +424,9 @@ Public Class frm_ListView
 
         Dim FileName, Fullfilename As String
         Dim clswrite As New cls_WriteRandom
+        Dim clsread As New cls_ReadRandom
+        ' Loading needs a chosen row: a focused one, whose selection has filled the file name.
+        If Me.ListView1.FocusedItem Is Nothing Or Len(Me.txtFilename.Text) = 0 Then Exit Sub
 #Region "Reset Access dataflags"
         '============================================================================
         cancel_it = False
@@ -434,19 +438,21 @@ Public Class frm_ListView
 #End Region
 
         FileName = Trim(g_clsAppInfo.AddFileExtension(Me.txtFilename.Text, "IPR"))
-        ' This needs a focused row; with none, FocusedItem is Nothing and this line throws.
         Fullfilename = Me.ListView1.Items.Item(Me.ListView1.FocusedItem.Index).SubItems(3).Text
         clswrite.randomfilename = g_clsAppInfo.IPR & "files.bin"
 
         FileName = Trim(g_clsAppInfo.AddFileExtension(Me.txtFilename.Text, "IPR"))
 
-        ' The focused row's list position is used as the record number to overwrite in files.bin.
-        clswrite.record.RecID = Me.ListView1.FocusedItem.Index
+        ' The profile's own record in files.bin is overwritten; after a sort the list position is
+        ' no longer the record number.
+        clsread.randomfilename = clswrite.randomfilename
+        clsread.FindRecord(g_clsAppInfo.IPR & FileName)
+        clswrite.record.RecID = clsread.record.RecID
         clswrite.record.FileName = FileName
         clswrite.record.Memo = Trim(Me.ListView1.Items.Item(Me.ListView1.FocusedItem.Index).SubItems(2).Text)
         clswrite.record.OrignalPathFileName = Trim(Me.ListView1.Items.Item(Me.ListView1.FocusedItem.Index).SubItems(3).Text)
         clswrite.record.SelectCount = CInt(Me.ListView1.Items.Item(Me.ListView1.FocusedItem.Index).SubItems(1).Text)
-        clswrite.UpdateRecord(Me.ListView1.FocusedItem.Index)
+        clswrite.UpdateRecord(clsread.record.RecID)
         ' add file to mru list
         If g_Mrus.AlreadyExists(g_clsAppInfo.IPR & FileName) = False Then
             g_Mrus.MenuMRUAddEndList(g_clsAppInfo.IPR_ICON & "mloadpro.ico", g_clsAppInfo.IPR & Trim(FileName))

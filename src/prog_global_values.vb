@@ -307,6 +307,7 @@ Module prog_global_values
             g_blnSaveAutoRow = False
             g_clstxtboxes.Refresh_Colors()
         Else
+            filereader.Close()
             cancel_it = True
         End If
     End Sub
@@ -450,6 +451,8 @@ Module prog_global_values
         Dim dirFiles() As IO.FileInfo
         Dim tst_file As IO.FileInfo
         Dim New_file As IO.FileInfo
+        ' Read before the export folders below make the profile folder.
+        Dim IPRMissing As Boolean = Not My.Computer.FileSystem.DirectoryExists(g_clsAppInfo.IPR)
 
 
         If Not My.Computer.FileSystem.DirectoryExists(g_clsAppInfo.IPR + "Export\EXL\") Then
@@ -468,7 +471,7 @@ Module prog_global_values
             MkDir(g_clsAppInfo.IPR + "Export\TAB\")
         End If
 
-        If Not My.Computer.FileSystem.DirectoryExists(g_clsAppInfo.IPR) Then
+        If IPRMissing Then
             My.Computer.FileSystem.CopyDirectory(g_clsAppInfo.AppPathInfonoBin + "\IPR\", g_clsAppInfo.IPR)
         Else
             ' When the folder already exists, only its top-level files are compared. A file is

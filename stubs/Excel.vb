@@ -16,6 +16,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Public WindowState As XlWindowState
         Public StatusBar As Object
         Public DisplayAlerts As Boolean = True
+        Public SheetsInNewWorkbook As Integer = 3
         Public ReadOnly Workbooks As Workbooks
         Public ActiveWorkbook As Workbook
 
@@ -52,10 +53,10 @@ Namespace Global.Microsoft.Office.Interop.Excel
             m_App = App
         End Sub
 
-        ''' <summary>A new workbook has three sheets, as Excel's does.</summary>
+        ''' <summary>A new workbook has SheetsInNewWorkbook sheets, three unless set, as Excel's does.</summary>
         Public Function Add() As Workbook
             Dim book As New XLWorkbook
-            For i As Integer = 1 To 3
+            For i As Integer = 1 To m_App.SheetsInNewWorkbook
                 book.AddWorksheet("Sheet" & i)
             Next
             m_App.ActiveWorkbook = New Workbook(book)

@@ -196,6 +196,47 @@ Public Class CommandTests
         m_Main.mnuGoto.PerformClick()
         Assert.Equal(50, g_intGotoRow)
         Assert.Equal("50", g_clstxtboxes.Over_Lay_Row(5).Text)
+
+        ' The top row of the last screen: 115 rows on a grid of 33.
+        WhenDialogOpens(Sub(ask)
+                            ask.Controls.OfType(Of TextBox).First.Text = "82,1"
+                            ask.DialogResult = DialogResult.OK
+                        End Sub)
+        m_Main.mnuGoto.PerformClick()
+        Assert.Equal("82", g_clstxtboxes.Over_Lay_Row(g_clstxtboxes.Overlay_Row_Pos).Text)
+    End Sub
+
+    ''' <summary>
+    ''' Value search over a one-column field chosen after a wider one, and over amounts of which
+    ''' two read as zero.
+    ''' </summary>
+    <Fact>
+    Public Sub ValueSearchCountsAndKeepsTheMatchingRows()
+        m_Main.LoadFile(TestFile("stock.txt", "Item A      0.00 1" & vbLf & "Item B         0 2" & vbLf & "Item C      5.00 3" & vbLf))
+        g_clstxtboxes.Overlay_Col_Pos = 1
+        For column As Integer = 1 To 18
+            Dim key As Keys = If(column = 7 Or column = 17, Keys.Right, Keys.Space)
+            g_clstxtboxes.OverlayColKeyDown(g_clstxtboxes.Over_Lay_Columns(g_clstxtboxes.Overlay_Col_Pos), New KeyEventArgs(key))
+        Next
+        Assert.Equal("1-7 8-17 18-19", Fields())
+        m_Main.mnuFind.PerformClick()
+        Dim find As FrmFind = Application.OpenForms.OfType(Of FrmFind).Single
+        find.BtnValue.PerformClick()
+        find.cboFields.SelectedIndex = 2
+        Assert.Equal(18, find.NoUpDwnFrom.Value)
+        find.cboFields.SelectedIndex = 1
+        find.CboLogic.SelectedIndex = 4
+        find.cboValue.Text = "0"
+        find.btnFind.PerformClick()
+        Assert.Equal(2, CInt(find.lblCount.Text))
+        find.btnMarkFilter.PerformClick()
+        Assert.Equal({1, 2}, g_clstxtboxes.LinesDataSortKey.Skip(1))
+        find.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LargestValueReadsTheWholeArray()
+        Assert.Equal(9, g_clstxtboxes.Array_Largest_Value(1, 5, 9))
     End Sub
 
     <Fact>

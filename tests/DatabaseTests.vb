@@ -96,6 +96,63 @@ Public Class DatabaseTests
                         End Sub)
         m_Main.ExportToDatabase(m_Database)
         Assert.Equal(90, Query("SELECT * FROM Sales").Rows.Count)
+
+        ' The same name in other letters is the same table.
+        NameTable("SALES", False)
+        Dim asked As String = ""
+        WhenDialogOpens(Sub(question)
+                            asked = question.Text
+                            question.DialogResult = DialogResult.Yes
+                            AnswerNextDialog(DialogResult.OK)
+                        End Sub)
+        m_Main.ExportToDatabase(m_Database)
+        Assert.Equal("SALES Already Exists", asked)
+        Assert.Equal(90, Query("SELECT * FROM SALES").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ExportThatFailsSaysSoAndTheNextOneWorks()
+        WhenDialogOpens(Sub(dialog)
+                            Dim settings As Frm_FieldsSettings = CType(dialog, Frm_FieldsSettings)
+                            settings.cboDataType.SelectedIndex = 5
+                            settings.btnExit.PerformClick()
+                        End Sub)
+        m_Main.mnuFieldSettings.PerformClick()
+        NameTable("Broken", False)
+        Dim said As String = ""
+        WhenDialogOpens(Sub(message) said = message.Text)
+        m_Main.ExportToDatabase(m_Database)
+        Assert.Equal("Export Error", said)
+
+        SetFields()
+        NameTable("Sales", False)
+        AnswerNextDialog(DialogResult.OK)
+        m_Main.ExportToDatabase(m_Database)
+        Assert.Equal(90, Query("SELECT * FROM Sales").Rows.Count)
+    End Sub
+
+    ''' <summary>
+    ''' A yes-or-no field wider than its True, padded with spaces.
+    ''' </summary>
+    <Fact>
+    Public Sub PaddedTrueIsStoredAsTrue()
+        m_Main.LoadFile(TestFile("paid.txt", "Adams  True   12" & vbLf & "Baker  False  34" & vbLf))
+        g_clstxtboxes.Overlay_Col_Pos = 1
+        For column As Integer = 1 To 13
+            g_clstxtboxes.OverlayColKeyDown(g_clstxtboxes.Over_Lay_Columns(g_clstxtboxes.Overlay_Col_Pos), New KeyEventArgs(If(column = 6, Keys.Right, Keys.Space)))
+        Next
+        g_clsAccess.ColumnHeadingsCreated = False
+        WhenDialogOpens(Sub(dialog)
+                            Dim settings As Frm_FieldsSettings = CType(dialog, Frm_FieldsSettings)
+                            settings.btnNext.PerformClick()
+                            settings.cboDataType.SelectedIndex = 1
+                            settings.btnExit.PerformClick()
+                        End Sub)
+        m_Main.mnuFieldSettings.PerformClick()
+        NameTable("Paid", False)
+        AnswerNextDialog(DialogResult.OK)
+        m_Main.ExportToDatabase(m_Database)
+        Assert.Equal({True, False}, Query("SELECT * FROM Paid ORDER BY XXX1").Rows.Cast(Of DataRow).Select(Function(row) CBool(row("XXX2"))))
     End Sub
 
     <Fact>

@@ -50,6 +50,22 @@ Public Class HelpTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SlideDrawsEveryRecordedMark()
+        File.WriteAllLines(g_clsAppInfo.IPR_BUF.Replace("\"c, "/"c) & "test_marks.buf", {"Figure25.gif", "2", "100", "40", "40", "110", "200", "120", "False", "False", "False"})
+        Using figure As New frm_FigureDisplay
+            figure.Show()
+            figure.loadfile("test_marks.buf")
+            figure.RunData()
+            Dim shot As New Bitmap(figure.ClientSize.Width, figure.ClientSize.Height)
+            Using screen As Graphics = Graphics.FromImage(shot)
+                screen.CopyFromScreen(figure.PointToScreen(Point.Empty), Point.Empty, figure.ClientSize)
+            End Using
+            Assert.Equal(Color.Red.ToArgb, shot.GetPixel(42, 42).ToArgb)
+            Assert.Equal(Color.Red.ToArgb, shot.GetPixel(202, 122).ToArgb)
+        End Using
+    End Sub
+
     Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
         Return Parent.Controls.Cast(Of Control).SelectMany(Function(child) {child}.Concat(AllControls(child)))
     End Function

@@ -25,6 +25,29 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub FileOfOneLineKeepsItsText()
+        s_Main.LoadFile(TestFile("one.txt", "Only line" & vbLf))
+        Assert.Equal(1, g_clstxtboxes.LongestRow)
+        Assert.Equal("Only line" & vbLf, g_clstxtboxes.Lines(1))
+        Assert.Equal("O", g_clstxtboxes.Char_TextBox(1, 1).Text)
+    End Sub
+
+    ''' <summary>
+    ''' The document summary pages a report by its page lines, on the first load too, and a
+    ''' report without them by 66 lines a page.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportIsPagedByItsPageLines()
+        g_clstxtboxes.Lines = Nothing
+        s_Main.LoadFile(TestFile("register.txt", SalesRegister()))
+        Assert.Equal(5, g_clstxtboxes.Document.TotalPages)
+        Assert.Equal(23, g_clstxtboxes.Document.LinesPerPage)
+        s_Main.LoadFile(TestFile("plain.txt", String.Concat(Enumerable.Range(1, 100).Select(Function(line) "line " & line & vbLf))))
+        Assert.Equal(2, g_clstxtboxes.Document.TotalPages)
+        Assert.Equal(67, g_clstxtboxes.Document.PageStartIndexPos(2))
+    End Sub
+
+    <Fact>
     Public Sub DelimitedFileIsDetected()
         s_Main.LoadFile(TestFile("sales.txt", "Region,Item,Qty" & vbLf & "North,Widgets,12" & vbLf & "South,Gadgets,5" & vbLf))
         Assert.True(g_clstxtboxes.CSV_Flag)

@@ -21,23 +21,35 @@ Public Class PrintTests
     End Function
 
     ''' <summary>
-    ''' Prints the view that View chooses in frm_Print, rows FirstRow to LastRow, and gives the
-    ''' pages printed.
+    ''' Prints the view that View chooses in frm_Print, rows FirstRow to LastRow from column
+    ''' FirstColumn, or the rows that Choose sets, and gives the pages printed; Pages gets them.
     ''' </summary>
-    Private Function PrintView(ByVal View As Func(Of frm_Print, MenuItem), ByVal FirstRow As Integer, ByVal LastRow As Integer) As Integer
+    Private Function PrintView(ByVal View As Func(Of frm_Print, MenuItem), ByVal FirstRow As Integer, ByVal LastRow As Integer, Optional ByVal FirstColumn As Integer = 1, Optional ByVal Pages As List(Of PreviewPageInfo) = Nothing, Optional ByVal Choose As Action(Of frm_Printsettings) = Nothing) As Integer
         Dim controller As New PreviewPrintController
         Dim printing As New frm_Print
         printing.Show(m_Main)
         View(printing).PerformClick()
+        printing.HScrollBar1.Value = FirstColumn
         printing.PrintDocument1.PrintController = controller
+        ' A print that never ends stops at 20 pages.
+        Dim printed As Integer = 0
+        AddHandler printing.PrintDocument1.PrintPage, Sub(sender, e)
+                                                          printed += 1
+                                                          e.Cancel = printed = 20
+                                                      End Sub
         WhenDialogOpens(Sub(settings)
                             Dim range As frm_Printsettings = CType(settings, frm_Printsettings)
-                            range.UpDwnStartRow.Value = FirstRow
-                            range.UpDwnEndRow.Value = LastRow
+                            If Choose Is Nothing Then
+                                range.UpDwnStartRow.Value = FirstRow
+                                range.UpDwnEndRow.Value = LastRow
+                            Else
+                                Choose(range)
+                            End If
                             range.BtnPrint.PerformClick()
                         End Sub)
         printing.MnuPrint.PerformClick()
         printing.Close()
+        If Pages IsNot Nothing Then Pages.AddRange(controller.GetPreviewPageInfo)
         Return PrintedPages(controller)
     End Function
 
@@ -47,6 +59,55 @@ Public Class PrintTests
         Assert.Equal(1, PrintView(Function(printing) printing.mnuPrintChars, 1, 20))
         Assert.Equal(4, PrintView(Function(printing) printing.mnuPrintChars, 1, 114))
         Assert.Equal(3, PrintView(Function(printing) printing.MnuPrintASC, 5, 30))
+    End Sub
+
+    ''' <summary>
+    ''' A page that fills just before the last row, or with the last row while columns are left,
+    ''' is followed by one page more: 60 lines or 60 rows of cells a page, or 22 rows of codes.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintEndsWithTheRowsLeftForTheNextPage()
+        Assert.Equal(2, PrintView(Function(printing) printing.MnuPrintLine, 1, 61))
+        Assert.Equal(2, PrintView(Function(printing) printing.mnuPrintChars, 1, 60))
+        Assert.Equal(2, PrintView(Function(printing) printing.MnuPrintASC, 1, 22))
+    End Sub
+
+    ''' <summary>
+    ''' The last start row the settings offer: one above the end row, or the end row itself once
+    ''' the end row has moved.
+    ''' </summary>
+    <Fact>
+    Public Sub LastStartRowPrintsInEachView()
+        Dim last As Integer = g_clstxtboxes.LongestRow - 1
+        Assert.Equal(1, PrintView(Function(printing) printing.mnuPrintChars, last - 1, last))
+        Assert.Equal(1, PrintView(Function(printing) printing.MnuPrintLine, last - 1, last))
+        Assert.Equal(1, PrintView(Function(printing) printing.MnuPrintASC, 0, 0, Choose:=Sub(range)
+                                                                                          range.UpDwnEndRow.Value = last - 1
+                                                                                          range.UpDwnEndRow.Value = last
+                                                                                          range.UpDwnStartRow.Value = last
+                                                                                      End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub FileSmallerThanThePreviewPrintsInEachView()
+        m_Main.LoadFile(TestFile("tiny.txt", "abc def" & vbLf & "ghi jkl" & vbLf & "mno pqr" & vbLf))
+        For Each view As Func(Of frm_Print, MenuItem) In {Function(printing As frm_Print) printing.mnuPrintChars, Function(printing As frm_Print) printing.MnuPrintASC, Function(printing As frm_Print) printing.MnuPrintLine}
+            Assert.Equal(1, PrintView(view, 1, 2))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The second page of lines from column 20 is the page that rows 61 on print alone.
+    ''' </summary>
+    <Fact>
+    Public Sub LinePagesAllStartAtTheChosenColumn()
+        Dim both As New List(Of PreviewPageInfo)
+        Dim alone As New List(Of PreviewPageInfo)
+        PrintView(Function(printing) printing.MnuPrintLine, 1, 114, 20, both)
+        PrintView(Function(printing) printing.MnuPrintLine, 61, 114, 20, alone)
+        Dim second As New Bitmap(both(1).Image, 200, 260)
+        Dim first As New Bitmap(alone(0).Image, 200, 260)
+        Assert.Equal(Enumerable.Range(0, 200 * 260).Select(Function(pixel) first.GetPixel(pixel Mod 200, pixel \ 200).ToArgb), Enumerable.Range(0, 200 * 260).Select(Function(pixel) second.GetPixel(pixel Mod 200, pixel \ 200).ToArgb))
     End Sub
 
     <Fact>

@@ -97,6 +97,85 @@ Public Class ProfileTests
         Assert.Equal("memo of alpha", Trim(index.record.Memo))
     End Sub
 
+    ''' <summary>
+    ''' Records whose memo takes two bytes a letter, and a load from a sorted list, keep every
+    ''' profile in files.bin.
+    ''' </summary>
+    <Fact>
+    Public Sub ProfileIndexKeepsEachRecord()
+        m_Main.LoadFile(TestFile("register.txt", SalesRegister()))
+        Dim memo As String = String.Concat(Enumerable.Repeat("Relevé été ", 24))
+        For Each name As String In {"zulu", "alpha"}
+            WhenDialogOpens(Sub(dialog)
+                                Dim profiles As frm_ListView = CType(dialog, frm_ListView)
+                                profiles.txtFilename.Text = name
+                                profiles.txtmemo.Text = memo
+                                profiles.btnSave.PerformClick()
+                            End Sub)
+            m_Main.mnuSaveProfile.PerformClick()
+        Next
+        Dim listed As String = ""
+        OnProfileList("alpha.IPR", Sub(profiles)
+                                       listed = String.Join(",", profiles.ListView1.Items.Cast(Of ListViewItem).Select(Function(row) row.Text & " " & row.SubItems(3).Text))
+                                       profiles.cboSort.SelectedIndex = 0
+                                       profiles.btnSort.PerformClick()
+                                       profiles.ListView1.FindItemWithText("alpha.IPR").Focused = True
+                                       profiles.btnLoad.PerformClick()
+                                   End Sub)
+        Assert.Equal("zulu.IPR " & g_clstxtboxes.LoadPathandFilename & ",alpha.IPR " & g_clstxtboxes.LoadPathandFilename, listed)
+        Dim index As New cls_ReadRandom With {.randomfilename = "/IPR_Profile/files.bin"}
+        Assert.Equal({"zulu.IPR", "alpha.IPR"}, Enumerable.Range(0, index.GetRecords).Select(Function(record)
+                                                                                               index.ReadRecordAt(record)
+                                                                                               Return Trim(index.record.FileName)
+                                                                                           End Function))
+        Assert.Equal(Left(memo, 255), index.record.Memo)
+    End Sub
+
+    <Fact>
+    Public Sub ProfileListWithoutAFocusedRowOrWithOnlyLostFilesStaysUp()
+        m_Main.LoadFile(TestFile("register.txt", SalesRegister()))
+        SaveProfile("kept")
+        Dim stillOpen As Boolean
+        WhenDialogOpens(Sub(dialog)
+                            CType(dialog, frm_ListView).btnLoad.PerformClick()
+                            stillOpen = dialog.Visible
+                        End Sub)
+        m_Main.mnuLoadProfile.PerformClick()
+        Assert.True(stillOpen)
+
+        m_Main.LoadFile(TestFile("lost.txt", SalesRegister()))
+        SaveProfile("lost")
+        File.Delete("/IPR_Profile/kept.IPR")
+        File.Delete(TestFile("lost.txt", ""))
+        m_Main.mnuLoadProfile.PerformClick()
+        Assert.False(File.Exists("/IPR_Profile/files.bin"))
+        Assert.True(disable_loadprofile)
+        disable_loadprofile = False
+    End Sub
+
+    <Fact>
+    Public Sub RecentListFillsFromTheTopAfterRemoves()
+        g_Mrus.MenuMRUAddEndList("a.ico", "/a")
+        g_Mrus.MenuMRUAddEndList("b.ico", "/b")
+        g_Mrus.RemoveFromList(0)
+        g_Mrus.MenuMRUAddEndList("c.ico", "/c")
+        Assert.Equal({"/b", "/c", ""}, Enumerable.Range(0, 3).Select(Function(slot) g_Mrus.MRUWholeFileName(slot)))
+        For Each name As String In {"/d", "/e"}
+            g_Mrus.MenuMRUAddEndList("x.ico", name)
+        Next
+        g_Mrus.RemoveAll()
+        g_Mrus.MenuMRUAddEndList("f.ico", "/f")
+        Assert.Equal("/f", g_Mrus.MRUWholeFileName(0))
+        Assert.Equal(1, g_Mrus.MRULastIndex)
+        g_Mrus.RemoveAll()
+    End Sub
+
+    <Fact>
+    Public Sub ExtensionGoesOnTheFileNameNotTheFolder()
+        Assert.Equal("/tmp/my.data/register.IPR", g_clsAppInfo.AddFileExtension("/tmp/my.data/register", "IPR"))
+        Assert.Equal("/tmp/my.data/sales_B.xlsx", g_clsAppInfo.AddFileExtensionAdd_ABC("/tmp/my.data/sales.xlsx", "xlsx", 2))
+    End Sub
+
     <Fact>
     Public Sub RecentFileThatIsGoneIsDropped()
         m_Main.LoadFile(TestFile("register.txt", SalesRegister()))

@@ -70,6 +70,37 @@ Public Class SpreadsheetTests
     End Sub
 
     <Fact>
+    Public Sub ChosenDecimalPlacesOutlastAMoveToAnotherColumn()
+        WhenDialogOpens(Sub(dialog)
+                            Dim settings As frm_DataSettings = CType(dialog, frm_DataSettings)
+                            settings.btnNext.PerformClick()
+                            settings.btnNext.PerformClick()
+                            settings.btnNext.PerformClick()
+                            settings.cboDataType.Text = "Number"
+                            settings.NumericUpDown1.Value = 1
+                            settings.btnPrev.PerformClick()
+                            settings.btnNext.PerformClick()
+                        End Sub)
+        m_Main.mnuDataSettings.PerformClick()
+        Assert.Equal(1, g_clsExcel.ExcelColumnDecimalPlacesTypes(4))
+    End Sub
+
+    <Fact>
+    Public Sub HeadingsWithASizeThatIsNoNumberAreRefused()
+        Dim said As String = ""
+        WhenDialogOpens(Sub(dialog)
+                            Dim headings As frm_Headings = CType(dialog, frm_Headings)
+                            headings.txtMainHeading.Text = "Daily Sales"
+                            headings.cboMainSize.Text = ""
+                            WhenDialogOpens(Sub(message) said = message.Text)
+                            headings.btnAccept.PerformClick()
+                        End Sub)
+        m_Main.mnuHeadings.PerformClick()
+        Assert.Equal("Font Size", said)
+        Assert.False(g_clsExcel.MajorHeadingsStyleCreated)
+    End Sub
+
+    <Fact>
     Public Sub RowsPastSixtyFiveThousandGoOnToTheNextSheet()
         Dim many As New DataTable("Results")
         many.Columns.Add("Row", GetType(Integer))
