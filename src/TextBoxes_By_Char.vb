@@ -1091,9 +1091,10 @@ Imports System.Runtime.Serialization.Formatters.Soap
         ReDim Preserve LineEndPos(I3)
         ReDim Preserve LinesSorted(I3)
 
-        ' A file with no line feed at all leaves its one line in StringTemp.
-        If I3 = 0 Then
-            I3 = 1
+        ' Text after the last line feed, or a whole file with none, is left in StringTemp and
+        ' makes one more line.
+        If Not StringTemp = "" Then
+            I3 = I3 + 1
             ReDim Preserve Lines(I3)
             ReDim Preserve LineEndPos(I3)
             ReDim Preserve LinesSorted(I3)
@@ -1103,7 +1104,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
             Lines(I3) = StringTemp
             LinesSorted(I3) = StringTemp
             LinesSortKey(I3) = I3
-            LongestRow = 1
+            LongestRow = I3
         Else
             LongestRow = I3
         End If

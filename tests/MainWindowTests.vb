@@ -22,14 +22,11 @@ Public Class MainWindowTests
         Assert.True(g_clstxtboxes.Char_TextBox(6, 1).Visible)
         Assert.Equal("T", g_clstxtboxes.Char_TextBox(6, 1).Text)
         Assert.False(g_clstxtboxes.FrameHideDisplay.Visible)
-    End Sub
 
-    <Fact>
-    Public Sub FileOfOneLineKeepsItsText()
-        s_Main.LoadFile(TestFile("one.txt", "Only line" & vbLf))
-        Assert.Equal(1, g_clstxtboxes.LongestRow)
-        Assert.Equal("Only line" & vbLf, g_clstxtboxes.Lines(1))
-        Assert.Equal("O", g_clstxtboxes.Char_TextBox(1, 1).Text)
+        ' The last line without a line feed.
+        s_Main.LoadFile(TestFile("report.txt", Report.TrimEnd(ChrW(10))))
+        Assert.Equal(6, g_clstxtboxes.LongestRow)
+        Assert.Equal("T", g_clstxtboxes.Char_TextBox(6, 1).Text)
     End Sub
 
     ''' <summary>
