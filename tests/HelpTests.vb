@@ -55,11 +55,13 @@ Public Class HelpTests
         File.WriteAllLines(g_clsAppInfo.IPR_BUF.Replace("\"c, "/"c) & "test_marks.buf", {"Figure25.gif", "2", "100", "40", "40", "110", "200", "120", "False", "False", "False"})
         Using figure As New frm_FigureDisplay
             figure.Show()
+            figure.Location = Point.Empty
             figure.loadfile("test_marks.buf")
             figure.RunData()
-            Dim shot As New Bitmap(figure.ClientSize.Width, figure.ClientSize.Height)
+            ' The marks' corner of the window, on the screen.
+            Dim shot As New Bitmap(250, 150)
             Using screen As Graphics = Graphics.FromImage(shot)
-                screen.CopyFromScreen(figure.PointToScreen(Point.Empty), Point.Empty, figure.ClientSize)
+                screen.CopyFromScreen(figure.PointToScreen(Point.Empty), Point.Empty, shot.Size)
             End Using
             Assert.Equal(Color.Red.ToArgb, shot.GetPixel(42, 42).ToArgb)
             Assert.Equal(Color.Red.ToArgb, shot.GetPixel(202, 122).ToArgb)
