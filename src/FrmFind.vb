@@ -37,13 +37,9 @@ Public Class FrmFind
                 lblCol.Text = Str(m_intCol)
                 lblCount.Text = Str(m_intTotalFound)
                 rtbLineData.Text = g_clstxtboxes.Lines(m_intRow)
-                If m_intCol = 1 Then
-                    rtbLineData.Select(m_intCol - 1, Len(cboFindText.Text))
-                Else
-                    ' Columns are 1-based and RichTextBox offsets 0-based, so column 5 starts at
-                    ' offset 4.
-                    rtbLineData.Select(m_intCol - 1, Len(cboFindText.Text))
-                End If
+                ' Columns are 1-based and RichTextBox offsets 0-based, so column 5 starts at
+                ' offset 4.
+                rtbLineData.Select(m_intCol - 1, Len(cboFindText.Text))
                 rtbLineData.SelectionColor = Color.Yellow
                 ' Find stays disabled until ResetForm runs, so a new search needs a changed
                 ' criterion or mode.
@@ -89,11 +85,7 @@ Public Class FrmFind
                     lblCol.Text = Str(m_intCol)
                     lblCount.Text = Str(m_intTotalFound)
                     rtbLineData.Text = g_clstxtboxes.Lines(m_intRow)
-                    If m_intCol = 1 Then
-                        rtbLineData.Select(m_intCol - 1, Len(strValue))
-                    Else
-                        rtbLineData.Select(m_intCol - 1, Len(strValue))
-                    End If
+                    rtbLineData.Select(m_intCol - 1, Len(strValue))
                     rtbLineData.SelectionColor = Color.Yellow
                     btnFind.Enabled = False
                     If m_intTotalFound > 1 Then

@@ -1104,10 +1104,8 @@ Imports System.Runtime.Serialization.Formatters.Soap
             Lines(I3) = StringTemp
             LinesSorted(I3) = StringTemp
             LinesSortKey(I3) = I3
-            LongestRow = I3
-        Else
-            LongestRow = I3
         End If
+        LongestRow = I3
 
         ReDim CommaCount(LongestColumn - 1)
         ReDim CommaRowCount(LongestRow)
