@@ -225,7 +225,6 @@ Public Class FrmFind
     ''' </summary>
     Public Function GetRowNumber(ByVal rowat As Integer, ByVal dsource As DataView) As Integer
 
-        Dim blnFind As Boolean = False
         Dim blnFoundRow As Integer
         Dim I As Integer
 

@@ -59,7 +59,6 @@ Public Class FrmWarn
     End Sub
 
     Private Sub btnGo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGo.Click
-        Dim strA As String = Me.lstWarnings.SelectedItem
         g_clstxtboxes.Turn_On_Go = True
         ' Jumps to the last displayed location, which the selection handler keeps in step with the
         ' list.

@@ -14,7 +14,6 @@ Public Class Frm_Request
     Private Sub Web_ProgressChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserProgressChangedEventArgs) Handles Web.ProgressChanged
         Dim FirstLen As Integer
         Dim A_Line As String
-        Dim FirstUp As Boolean
         Dim TempString() As Char
         Dim MoveChar() As Char
         If CompleteIT Then Exit Sub
@@ -24,7 +23,6 @@ Public Class Frm_Request
             ' The form page is filled once, the Complete page ends all handling, and any other
             ' title shows the error box.
             If StrComp(Web.DocumentTitle, "Request-Email") = 0 Then
-                FirstUp = False
                 ' Set True even without Prereg.txt, so filling is tried once per window.
                 If SentDataPostBack = False Then
                     If System.IO.File.Exists(g_clsAppInfo.IPR & "Prereg.txt") Then

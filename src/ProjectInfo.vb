@@ -106,7 +106,6 @@ Public Class ProjectInfo
             Dim s As String
             Dim v As System.Version = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version
             s = CStr(v.Major) & "." & CStr(v.Minor) & "." & CStr(v.Build)
-            v = Nothing
             Return s
         End Get
     End Property

@@ -231,7 +231,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' </summary>
     Public ReadOnly Property CheckManuelData() As Microsoft.VisualBasic.MsgBoxResult
         Get
-            Dim NoManuelData As Boolean = False
             Dim I2 As Integer
             If indexcount = 0 Then
                 Return MsgBoxResult.No
@@ -642,7 +641,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
         Dim Found As Boolean
         Dim ValidDataMask As Boolean
         Dim indexflag As Integer
-        Dim rowstr As String
 
         ' Start the new array setup used with autorowcols duncitons
 
@@ -727,10 +725,8 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' afterwards. Rename raises an IOException if a file with the new name is already there.
     ''' </summary>
     Public Function CheckFileTypeValidation(ByVal NameOfFile As String) As String
-        Dim MyReader As String = My.Computer.FileSystem.ReadAllText(NameOfFile)
         Dim lineLenght As Integer
         Dim lineLenChecker As Integer = -1
-        Dim lineLenPointer As Integer = 0
         Dim lineLenFail As Boolean = False
         Dim DotPostion As Integer
 
@@ -756,7 +752,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
                     Else
                         If lineLenChecker <> lineLenght Then
                             lineLenFail = True
-                            lineLenPointer += 1
                         End If
                     End If
                 Catch MalFormedException As Microsoft.VisualBasic.FileIO.MalformedLineException
@@ -817,15 +812,9 @@ Imports System.Runtime.Serialization.Formatters.Soap
         Dim I8 As Integer
         Dim I9 As Integer
         Dim I10 As Integer
-        Dim I11, TcommaR As Integer
+        Dim TcommaR As Integer
         Dim I12 As Boolean
         Dim I13 As Integer
-        Dim TotalLength As Integer
-        Dim MatchGlobalVal As Integer
-        Dim LONGESTCOL As Integer
-        Dim I1LONGEST As Integer
-        Dim I2LONGEST As Integer
-        Dim NewRowCount As Integer
         Dim StartPoint As Integer
         Dim TotalPageLen As Integer
         Dim RowFiller As String
@@ -838,17 +827,10 @@ Imports System.Runtime.Serialization.Formatters.Soap
         Dim Temp_lines_sorted() As String
         Dim ProgDiv As Int64 'Set Progress Loading
         Dim Stream_Count As Long
-        Dim NewCue As SizeF
-        Dim MatchChars As String
-        Dim SortStr As String
         Dim ValTemp As Integer
         Dim ValTempB As String
-        Dim FillvarInt As Integer
         Dim InQuotes As Boolean
-        NewCue.Width = 5
-        NewCue.Height = 10
         Dim StringTemp As String = ""
-        Dim findcarnew As Integer
         Dim CsvNewLineOk As Boolean
 
         'Check first if we have a CSV file or a file containing no comma delimited data
@@ -1120,13 +1102,10 @@ Imports System.Runtime.Serialization.Formatters.Soap
         ' character code 0.
         ReDim CHAR_Matrix(LongestRow, LongestColumn)
         ReDim ASC_Matrix(LongestRow, LongestColumn)
-        TotalLength = 0
         I10 = 0
-        MatchGlobalVal = 0
         ' This Stream_Count is the local variable, which shadows the field of the same name. The
         ' matrix phase starts at half the progress budget.
         Stream_Count = ProgDiv / 2
-        I11 = 0
         TcommaR = 0
         InQuotes = False
 
@@ -1139,7 +1118,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
             Document.SetDocumentValues(LongestRow, LongestColumn, I6 - 1, -1, Lines)
         End If
 
-        Dim MyPath As String = My.Application.Info.DirectoryPath
         ' The document summary is written with SoapFormatter to SpaceIT.xml in the IPR folder on
         ' every load. FileMode.Create replaces any earlier file.
         Dim ms As IO.Stream = File.Open(prog_global_values.g_clsAppInfo.IPR & "SpaceIT.xml", FileMode.Create)
@@ -1320,7 +1298,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
                     Else
                         ValTempB = Mid(RowFiller, CommaMatrix(I8, I1 - 1) + 1, CommaMatrix(I8, I1) - 1 - CommaMatrix(I8, I1 - 1))
                     End If
-                    FillvarInt = ValTempB.Length
                     ValTemp = CommaGreatestColPos(I1)
                     ValTempB = ValTempB.PadRight(ValTemp)
                     If I1 = 1 Then StringTemp = StringTemp & ValTempB Else StringTemp = StringTemp & Chr(I6).ToString & ValTempB
@@ -1329,14 +1306,12 @@ Imports System.Runtime.Serialization.Formatters.Soap
                     ' appended as the last field.
                     If I1 = I2 Then
                         ValTempB = Mid(RowFiller, CommaMatrix(I8, I1) + 1)
-                        FillvarInt = ValTempB.Length
                         ValTemp = CommaGreatestColPos(I1)
                         ValTempB = ValTempB.PadRight(ValTemp)
                         StringTemp = StringTemp & Chr(I6).ToString & ValTempB
                     End If
 
 
-                    I11 = I11 + 1
                 Next
                 ' I5 tracks the widest rebuilt row, since padding can make rows longer than any
                 ' original line.
@@ -1544,19 +1519,15 @@ Imports System.Runtime.Serialization.Formatters.Soap
         Dim I1, I2, I3 As Integer
         Dim I4 As Integer
 
-        Dim OverLapTemp(,) As Integer 'real pointer array to hold vals
         Dim indexSpace() As Integer 'Hold locations of all spaces
         Dim indexRealLoc() As Integer 'Hold all
-        Dim MaxOveralVal As Integer
         Dim ShowMe As Boolean
 
         Dim FoundIndex As Integer = -1
         Dim Numer_Columns As Integer = 1
-        Dim ProgressbarTotal As Integer
 
         Dim BreakPt As Boolean
         Dim ColumnMarker As Integer = 1
-        ProgressbarTotal = 1
 
         'Run the find spaces sub to gather all data need for this function
         FindSpaces()
@@ -1662,19 +1633,15 @@ Imports System.Runtime.Serialization.Formatters.Soap
         Dim I1, I2, I3 As Integer
         Dim I4 As Integer
 
-        Dim OverLapTemp(,) As Integer 'real pointer array to hold vals
         Dim indexSpace() As Integer 'Hold locations of all spaces
         Dim indexRealLoc() As Integer 'Hold all
-        Dim MaxOveralVal As Integer
         Dim ShowMe As Boolean
 
         Dim FoundIndex As Integer = -1
         Dim Numer_Columns As Integer = 1
-        Dim ProgressbarTotal As Integer
 
         Dim BreakPt As Boolean
         Dim ColumnMarker As Integer = 1
-        ProgressbarTotal = 1
 
         'Run the find spaces sub to gather all data need for this function
         FindSpaces()
@@ -1763,36 +1730,9 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' </summary>
     Public Sub AutoFindColumnsManuelData()
 
-        Dim I1, I2 As Integer
+        Dim I1 As Integer
 
-        'Setup counter for warnings in case we need them in the future
-        Dim FoundIndex As Integer = -1
-        Dim indexSpace As Integer
-
-        'Variables used in the new finding postion algorim
-        Dim Breakpt As Boolean
-        Dim Breakpt2 As Boolean
-        Dim lastLoc As Integer
-        Dim Flextab As Integer
-        Dim LastPtLoc As Integer
-        Dim FlexFound As Boolean
-        Dim endpoint As Integer
-        Dim maxnum As Integer
-        Dim flexcount As Integer
-        Dim FlexFoundFlag As Integer
-
-        Dim MatchTemp(,) As Integer
-        Dim MaxVal As Integer
-        Dim lookout As Boolean
-        Dim Numer_Columns As Integer
-
-        Dim ColumnMarker As Integer = -1
-        Dim blank_lines As Int64 = 1 'Blank out the over lay for the manual rows and give value of how many rows
-        Dim num_rows As Integer = 1 'Blank out the over lay for the manual rows and give value of how many rows
-        'Setup row postion over lay holder if there is not one yet
-        Dim RowCounter As Integer
         Dim num_blank_rows As Int64 = 0 'Number of rows that contain all blanks
-        Dim temp() As Integer
 
         'Run the find spaces sub to gather all data need for this function
         FindSpaces()
@@ -1943,8 +1883,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
 
         Dim I1, I2 As Integer
         Dim LoopFALSE As Boolean
-        Dim Breakpt As Boolean
-        Dim lastLoc As Integer
 
         I1 = 1
         LoopFALSE = False
@@ -2362,7 +2300,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' Puts V_Bar at the right edge of the grid and makes it as tall as the rows.
     ''' </summary>
     Public Sub Add_V_Bar(ByVal Bar_Width As Integer)
-        Dim Form_Bar_Width As Integer
         Dim Form_Bar_Height As Integer
         'Find the total height of the form based on number of boxes rows * boxheight 
         Form_Bar_Height = ((intHeight + Space_between_boxes_row) * intNumberRows) + Start_Y
@@ -2426,13 +2363,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
         Pos_X = V_Bar.Value + RowCurr
         RaiseEvent Ev_Event() 'Update some info at the bottem of screen
         Refresh_Colors() 'Set up the colors need for the page
-
-    End Sub
-
-    Private Sub Display_Frm_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Display_Frm.MouseHover
-
-        Dim I1 As Integer = 0
-
 
     End Sub
 
@@ -2545,15 +2475,12 @@ Imports System.Runtime.Serialization.Formatters.Soap
     Public Sub Add_Columns()
 
         Dim J_Col As Integer 'Incrments with For Loop one x add different textbox location
-        Dim K_Row As Integer 'increments with For Loop one y
         Dim Pos_Y1 As Integer 'initialized to the start y point.  Incremented by each row
         Dim Pos_X1 As Integer 'initialized to the start x point.  Incremented by each col
-        Dim CSize_this As SizeF
 
         ReDim Over_Lay_Columns_Pos(LongestColumn)
         ReDim Over_Lay_Columns_Char(LongestColumn)
 
-        CSize_this = New SizeF
 
         Dim precios As New Drawing.Font("Arial", 7, FontStyle.Bold)
 
@@ -2770,7 +2697,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
         Dim K_Row As Integer 'increments with For Loop one y
         Dim Pos_Y1 As Integer 'initialized to the start y point.  Incremented by each row
         Dim Pos_X1 As Integer 'initialized to the start x point.  Incremented by each col
-        Dim TotalLine As Integer
 
         ReDim Over_Lay_Row_Pos(LongestRow)
         ReDim Over_Lay_Row_Char(LongestRow)
@@ -2803,10 +2729,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
         Next
         Overlay_Row_Pos = 1
 
-        'start by finding the the length of the total vlaue vertically and then 
-        'find the length number ex: 1=1 99=2 999=3 and so on
-        'Find the total height of the form based on number of boxes rows * boxheight 
-        TotalLine = ((intHeight + Space_between_boxes_row) * intNumberRows) + Start_Y
 
         ' Sets V_Bar to constant pixel bounds. Whichever of this and Add_V_Bar runs last decides
         ' where the bar sits.
@@ -3203,10 +3125,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
         'This was addedd to make sure values were fully reset before we process a file
         'This code was duplicated fromt his subs original code from orignal module
         Dim I1 As Integer
-        Dim I2 As Integer
-        Dim I3 As Integer
-        Dim I4 As Integer
-        Dim I5 As Integer
 
         For I1 = 1 To UBound(Over_Lay_Columns_Pos)
             Over_Lay_Columns_Pos(I1) = 0
@@ -3244,10 +3162,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' </summary>
     Public Sub Reset_Values_Clear_Fields()
         Dim I1 As Integer
-        Dim I2 As Integer
-        Dim I3 As Integer
-        Dim I4 As Integer
-        Dim I5 As Integer
 
         'Reset Over_Lay_Row values
         'This will reset all rows from the original 1 to max value of I2
@@ -3298,10 +3212,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' </summary>
     Public Sub Reset_Values_Clear_Fields_Not_ManualData()
         Dim I1 As Integer
-        Dim I2 As Integer
-        Dim I3 As Integer
-        Dim I4 As Integer
-        Dim I5 As Integer
 
         'Reset Over_Lay_Row values
         'This will reset all rows from the original 1 to max value of I2
@@ -3346,10 +3256,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' </summary>
     Public Sub Reset_Values_Execute_Mode()
         Dim I1 As Integer
-        Dim I2 As Integer
-        Dim I3 As Integer
-        Dim I4 As Integer
-        Dim I5 As Integer
 
         'Reset Over_Lay_Row values
         'This will reset all rows from the original 1 to max value of I2
@@ -3390,10 +3296,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
     Public Sub Reset_Values()
 
         Dim I1 As Integer
-        Dim I2 As Integer
-        Dim I3 As Integer
-        Dim I4 As Integer
-        Dim I5 As Integer
 
         If UBound(Over_Lay_Row) < intNumberRows Then
             For I1 = 1 To UBound(Over_Lay_Row)
@@ -3468,7 +3370,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
         Dim I2 As Integer
         Dim I3 As Integer
         Dim I4 As Integer
-        Dim I5 As Integer
 
         I4 = 1
         WarningCount = 0
@@ -3710,17 +3611,10 @@ Imports System.Runtime.Serialization.Formatters.Soap
 
         ' For pair ArrayIndex, shows the first three rows whose character at the pair's column
         ' equals the pair's character. An ArrayIndex of -1 shows nothing.
-        Dim I1 As Integer
         Dim I2 As Integer = 0
-        Dim rowy As Integer
         Dim I4 As Integer
-        Dim I5 As Integer
-        Dim boolwarnflag As Boolean
-        Dim colrowflag As Boolean
         Dim TMPR, TMPC As Integer
-        Dim J As Integer = 10
         Dim K As Integer = 1
-        Dim I6 As Integer
 
         If Not ArrayIndex = -1 Then
             TMPC = PosManualData(ArrayIndex)
@@ -3764,9 +3658,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' and the warning list.
     ''' </summary>
     Public Sub UpdateDisplayWarning(ByVal RowPos As Integer, ByVal ColPos As Integer)
-        Dim I1, I2, I3, TMPR, TMPC, I6, I7, I8 As Integer
-        Dim J As Integer = 10
-        Dim K As Integer = 1
+        Dim I1, I2, I3, TMPC As Integer
 
         ' The window starts 10 columns left of ColPos, clamped to 0 and to LongestColumn -
         ' intNumberCols so it never runs past the last column.
@@ -3822,10 +3714,8 @@ Imports System.Runtime.Serialization.Formatters.Soap
         ' Searches Lines after row for substring, ignoring case. The first hit sets row and col
         ' (1-based), and totfound counts every hit, including several on one line. With no hit,
         ' row and col are left as they were.
-        Dim i1 As Integer
         Dim i2 As Integer
         Dim i3 As Integer
-        Dim i4 As Integer
         Dim strcount As Integer
 
         strcount = 1
@@ -3889,15 +3779,11 @@ Imports System.Runtime.Serialization.Formatters.Soap
         ' Val(substring); any other value matches nothing. The first hit sets row, col (always
         ' startcol) and foundtext, and totfound counts all hits. endcol must be at least startcol
         ' - 1.
-        Dim i1 As Integer
-        Dim i2 As Integer
         Dim i3 As Integer
         Dim i5 As Integer
-        Dim i4 As Integer
         Dim strcount As Integer
         Dim TempFound As String
         Dim OtherTemp As Double
-        Dim VarReturnConvert As Double
         Dim ValTemp As String
 
         strcount = 1 'Init the found string count to 1
@@ -3988,11 +3874,8 @@ Imports System.Runtime.Serialization.Formatters.Soap
     Public Sub MarkFindColRowOfValue(ByVal substring As String, ByRef totfound As Integer, ByVal CompareLogic As Integer, ByVal startcol As Integer, ByVal endcol As Integer)
         ' Marks every line, then clears the mark on lines whose slice passes the comparison.
         ' Non-numeric slices stay marked, and totfound is the number of matching lines.
-        Dim i1 As Integer
-        Dim i2 As Integer
         Dim i3 As Integer
         Dim i5 As Integer
-        Dim i4 As Integer
         Dim strcount As Integer
         Dim TempFound As String
         Dim OtherTemp As Double
@@ -4062,7 +3945,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
     Public Sub FindNextColRowOfValue(ByRef row As Integer, ByRef col As Integer, ByVal substring As String, ByRef curpos As Integer, ByVal CompareLogic As Integer, ByVal startcol As Integer, ByVal endcol As Integer, ByRef foundtext As String)
         ' Moves to the next matching line after row and adds 1 to curpos. With no further match,
         ' nothing changes.
-        Dim i2 As Integer
         Dim i3 As Integer
         Dim i5 As Integer
         Dim TempFound As String
@@ -4258,17 +4140,8 @@ Imports System.Runtime.Serialization.Formatters.Soap
     Public Sub UpdateDisplayDataSettings(ByVal ColPos As Integer, ByVal ColLength As Integer)
         Dim I1 As Integer
         Dim I2 As Integer = 0
-        Dim I3 As Integer
-        Dim rowy As Integer
-        Dim I4 As Integer
-        Dim I5 As Integer
-        Dim boolwarnflag As Boolean
-        Dim colrowflag As Boolean
-        Dim TMPR, TMPC As Integer
-        Dim J As Integer = 10
-        Dim K As Integer = 1
+        Dim TMPR As Integer
         Dim L As Integer = 1
-        Dim success As Boolean = True
 
         I1 = 1
         L = 1 'Counter
@@ -4366,7 +4239,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
         Dim MaxVal2 As Integer
         Dim MaxVal3 As Integer
         Dim MaxVal4 As Integer
-        Dim BreakFlag As Integer
         Dim ShowMe As Boolean
         Dim ShowMePeriod As Boolean
         Dim ShowMeDateSlash As Boolean
@@ -4625,7 +4497,6 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' Gives the printing code the first box's position, the box size, the gaps and the colours.
     ''' </summary>
     Public Sub Return_Print_Info(ByRef Top As Integer, ByRef Left As Integer, ByRef height As Integer, ByRef widthout As Integer, ByRef BkgColor As Color, ByRef FrgColor As Color, ByRef spaceC As Integer, ByRef spaceR As Integer)
-        Dim I As Integer
 
         Top = Char_TextBox(1, 1).Top
         Left = Char_TextBox(1, 1).Left

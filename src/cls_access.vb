@@ -199,7 +199,6 @@ Public Class cls_Access
                 Case 7
                     dColLast = dtable.Columns.Add(RemoveSpaces(AccessFieldHeadings(i)), GetType(String))
                     dColLast.MaxLength = AccessFieldDataLenght(i)
-                    dColLast = Nothing
                     If i = UBound(AccessFieldDataTypes) Then
                         ' Str puts a blank before a positive number, hence Trim$. A heading "Last
                         ' Name" with length 20 gives "[Last_Name] TEXT (20)".
@@ -226,7 +225,6 @@ Public Class cls_Access
         ' Open. Opening a connection that is already open throws.
         Oledbconnection.Open()
         Dim myCommand As New Data.OleDb.OleDbCommand(CreateTableCommandText, Oledbconnection)
-        Dim createTable As New Data.OleDb.OleDbCommand(SelectCommandText, Oledbconnection)
         Dim droptableCommand As New Data.OleDb.OleDbCommand(DropTableCommandText, Oledbconnection)
         Dim ans As MsgBoxResult
         If dt.Rows.Count > 0 Then
@@ -348,7 +346,6 @@ Public Class cls_Access
         Finally
             Oledbconnection.Close()
             myCommand.Dispose()
-            createTable.Dispose()
             droptableCommand.Dispose()
         End Try
     End Sub

@@ -10,10 +10,6 @@ Partial Public Class FrmHelp
 
     End Sub
 
-    Private Sub FrmHelp_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        Dim Herh As Integer = 0
-
-    End Sub
     Private Sub mnuFigure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFigure.Click
         Dim frm_figurs As New frm_Figures
         frm_figurs.Show()

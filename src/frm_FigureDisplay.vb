@@ -487,13 +487,7 @@ Public Class frm_FigureDisplay
             g.DrawLine(arrowPen, ArrowX, ArrowY, ArrowX2, ArrowY2)
         End If
         If Counter <> 0 Then
-            Dim now1 As Date
-            Dim nowsecond1 As Integer
-            Dim nowsecond As Integer
             Dim compare As Integer
-            now1 = Now()
-            nowsecond1 = now1.Second
-            nowsecond = CInt(nowsecond1.ToString)
             ' Marks start at index 0. After drawing a point, the loop sleeps for the gap from
             ' that point's time to the next one. The last point is drawn after the loop with no
             ' wait. With Counter = 1 the loop is skipped and only point 0 is drawn.

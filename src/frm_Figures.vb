@@ -300,12 +300,7 @@ Public Class frm_Figures
         Me.Refresh()
 
         If rectFlag Then
-            Dim DarkRed As New Font("Arial", 12, GraphicsUnit.Pixel)
             Dim CoolCT As New Font("Arial", 14, FontStyle.Bold)
-            Dim ColdFX As New Font("Arial", 16, FontStyle.Italic Or FontStyle.Underline)
-            Dim NewMM As New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Millimeter)
-            Dim familyFantasy As New FontFamily("Courier New")
-            Dim dice As New Font(familyFantasy, 18, FontStyle.Italic)
 
             Dim rect As New RectangleF(rectangleX, rectangleY, rectangle_width, rectangle_height)
             objgraphics.FillRectangle(Brushes.White, rect)
@@ -313,11 +308,7 @@ Public Class frm_Figures
             ' In replay the caption is drawn only together with the rectangle, when one was added,
             ' and it wraps inside the rectangle's bounds.
             If textFlag Then objgraphics.DrawString(textstring, CoolCT, Brushes.Black, rect)
-            DarkRed.Dispose()
             CoolCT.Dispose()
-            ColdFX.Dispose()
-            NewMM.Dispose()
-            dice.Dispose()
         End If
         If arrowFlag Then
             ArrowPen.StartCap = Drawing2D.LineCap.ArrowAnchor
@@ -327,7 +318,6 @@ Public Class frm_Figures
         'loop through the data
         If Not Counter = 0 Then
 
-            Dim currentTime As Integer = Now.Second.ToString
             ' Each pass draws point i and then waits the recorded gap to the next sample. The last
             ' point is drawn after the loop, so a count of 1 draws just that point.
             For i As Integer = 0 To Counter - 2
@@ -602,7 +592,6 @@ Public Class frm_Figures
 
     Private Sub mnuEnterText_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEnterText.Click
 
-        Dim ObjPen As New Pen(Color.Red, 5)
         Dim objgraphics As Graphics
         objgraphics = Me.CreateGraphics()
         Dim backimage As Image

@@ -29,20 +29,17 @@ Partial Public Class frm_Printsettings
     ''' 296.
     ''' </summary>
     Public Sub RefreshDisplay()
-        Dim g As Graphics, fcolor As Color, fnt As Font, fntsmall As Font, i As Integer, t As String, s As Integer
-        Dim cc As Color, tb As System.Drawing.Rectangle, fffcolor As Color, strFormat As New StringFormat()
-        Dim pr_numshapes As Integer
+        Dim g As Graphics, fcolor As Color, i As Integer
         Dim boxheight As Integer, boxwidth As Integer, realhorzspacing As Integer, realvertspacing As Integer, Fnt_Color As Color
 
-        Dim blue As Integer, green As Integer, TransparentColor As Boolean
-        Dim rang As Integer, cang As Integer, cell_red_color As Integer, cell_blue_color As Integer, cell_green_color As Integer
+        Dim blue As Integer, TransparentColor As Boolean
+        Dim rang As Integer, cang As Integer, cell_red_color As Integer, cell_green_color As Integer
         Dim cell_background_color As Color, brshSolid As New SolidBrush(Color.White)
         Dim chartxt As String, c As Integer, x As Integer, y As Integer, horizontal As Integer, vertical As Integer
-        Dim pr_font As Font, pr_fontsmall As Font, adj_font As Font
+        Dim pr_font As Font, pr_fontsmall As Font
         ' Draws straight onto the form surface, not through a Paint event's Graphics. The picture
         ' is lost whenever the form repaints, so Paint calls this method again.
         g = Me.CreateGraphics()
-        fnt = New Font("Arial", 10)
         If char_display = True Then
             'Character Text for Display
             g_clstxtboxes.Return_Print_Info(horizontal, vertical, boxheight, boxwidth, Fnt_Color, fcolor, realhorzspacing, realvertspacing)
@@ -352,9 +349,7 @@ Partial Public Class frm_Printsettings
             pr_font.Dispose()
             g.Dispose()
         End If
-        fnt.Dispose()
         brshSolid.Dispose()
-        strFormat.Dispose()
 
     End Sub
 

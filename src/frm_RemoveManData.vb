@@ -4,7 +4,6 @@ Public Class frm_RemoveManData
     Inherits System.Windows.Forms.Form
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         Dim i As Integer
-        Dim strTempRemeve As String
 
         ' MyBase.OnLoad raises Load, so frm_RemoveManData_Load clears RemoveMan before the list is
         ' filled.
@@ -25,7 +24,6 @@ Public Class frm_RemoveManData
 
         ' Index 0 needs at least one item, and setting it also raises SelectedIndexChanged.
         lstManuelData.SelectedIndex = 0
-        strTempRemeve = Me.lstManuelData.SelectedItem
         g_clstxtboxes.UpdateDisplayManualData((lstManuelData.SelectedIndex))
     End Sub
 
@@ -38,9 +36,7 @@ Public Class frm_RemoveManData
     End Sub
 
     Private Sub btnRemove_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnRemove.Click
-        Dim str_Remove_Man_Data As String
         If lstManuelData.SelectedIndex = -1 Then Exit Sub
-        str_Remove_Man_Data = lstManuelData.SelectedItem
 
         ' The stored row is removed before the list item, while SelectedIndex still points at it,
         ' so list positions keep matching row numbers.

@@ -22,7 +22,6 @@ Public Class frm_ReportError
     Private Sub Web_ProgressChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserProgressChangedEventArgs) Handles Web.ProgressChanged
         Dim FirstLen As Integer
         Dim A_Line As String
-        Dim FirstUp As Boolean
         Dim TempString() As Char
         Dim MoveChar() As Char
         If CompleteIT Then Exit Sub
@@ -32,7 +31,6 @@ Public Class frm_ReportError
             ' The page title picks the step: the form page is filled once, the Complete page stops
             ' all later handling, and any other title shows the error box.
             If StrComp(Web.DocumentTitle, "Bug-Email") = 0 Then
-                FirstUp = False
                 ' SentDataPostBack turns True even when Prereg.txt is missing, so filling is tried
                 ' at most once per window.
                 If SentDataPostBack = False Then

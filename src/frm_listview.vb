@@ -83,11 +83,10 @@ Public Class frm_ListView
     ''' If any record is dropped, files.bin is rebuilt from the surviving rows.
     ''' </summary>
     Public Sub ShowFilesInListView(ByVal lv As ListView, ByVal path As String)
-        Dim dir As New DirectoryInfo(path)
         Dim clsRead As New cls_ReadRandom()
         Dim misssing_files As Boolean = False
         Dim missing_text_file As Boolean = False
-        Dim i, j As Integer
+        Dim i As Integer
 
 
         lv.BeginUpdate()
@@ -259,14 +258,11 @@ Public Class frm_ListView
 
     Private Sub btnSave_Click(ByVal sender As System.Object, _
                ByVal e As System.EventArgs) Handles btnSave.Click
-        Dim i, j, k, l, m, p, q, w, t As Integer
+        Dim l As Integer
         Dim l_strData As String
         Dim clsWrite As New cls_WriteRandom
         Dim choice As Boolean
         Dim clsread As New cls_ReadRandom
-        Dim s As String = ""
-        Dim checksum As Integer
-        Dim MmBytesOfData As Integer
         Dim str1 As String
         Dim outFile As StreamWriter
 
@@ -481,7 +477,6 @@ Public Class frm_ListView
     End Sub
 
     Private Sub btnRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemove.Click
-        Dim i As Integer
         ' RemovedItem is set only when a profile file was actually deleted. The row and its index
         ' entry are removed either way.
         If File.Exists(g_clsAppInfo.IPR & Me.ListView1.Items(Me.ListView1.FocusedItem.Index).Text) = True Then

@@ -125,12 +125,10 @@ Module prog_global_values
         Dim newfilename As String
         Dim filereader As StreamReader
         Dim dataIn As String
-        Dim MyCryptClass As cls_WriteRandom
         Dim overcount As Integer
         Dim cvtkey As Char
         Dim cvtfilepos As Integer
         'open file
-        MyCryptClass = New cls_WriteRandom
         newfilename = crrfilename
         ' The profile is a plain line-per-value file read strictly in sequence, so every read
         ' below must stay in the same order as the code that writes it. Adding, dropping or
