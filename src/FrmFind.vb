@@ -225,17 +225,17 @@ Public Class FrmFind
     ''' </summary>
     Public Function GetRowNumber(ByVal rowat As Integer, ByVal dsource As DataView) As Integer
 
-        Dim blnFoundRow As Integer
+        Dim FoundRow As Integer
         Dim I As Integer
 
         For I = rowat To g_clstxtboxes.LongestRow
             If dsource.Find(I) <> -1 Then
-                blnFoundRow = dsource.Find(I)
+                FoundRow = dsource.Find(I)
                 Exit For
             End If
         Next
 
-        Return blnFoundRow
+        Return FoundRow
     End Function
 
     Private Sub BtnValue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnValue.Click

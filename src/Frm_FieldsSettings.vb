@@ -11,7 +11,7 @@ Public Class Frm_FieldsSettings
     Private m_intCurrentColumn As Integer = 1
     Private m_intColumnLength As Integer
     Private m_txtBeginFieldName As String
-    Private Sub frm_DataSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Frm_FieldsSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim intcolumn As Integer
         ' On first load, every column defaults to data type 7, the index of "String" in
         ' cboDataType, and its length is taken from its positions.

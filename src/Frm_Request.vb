@@ -14,8 +14,8 @@ Public Class Frm_Request
     Private Sub Web_ProgressChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserProgressChangedEventArgs) Handles Web.ProgressChanged
         Dim FirstLen As Integer
         Dim A_Line As String
-        Dim TempString() As Char
-        Dim MoveChar() As Char
+        Dim LabelChars() As Char
+        Dim ValueChars() As Char
         If CompleteIT Then Exit Sub
         ' ProgressChanged fires many times per load; only a finished page with no progress left is
         ' handled.
@@ -35,16 +35,16 @@ Public Class Frm_Request
                                 ' copied.
                                 FirstLen = InStr(A_Line, "%^", CompareMethod.Text)
                                 If FirstLen <> 0 Then
-                                    ReDim TempString(FirstLen - 3)
-                                    A_Line.CopyTo(1, TempString, 0, FirstLen - 2)
-                                    ReDim MoveChar(A_Line.Length - FirstLen - 3)
-                                    A_Line.CopyTo(FirstLen + 1, MoveChar, 0, A_Line.Length - FirstLen - 2)
+                                    ReDim LabelChars(FirstLen - 3)
+                                    A_Line.CopyTo(1, LabelChars, 0, FirstLen - 2)
+                                    ReDim ValueChars(A_Line.Length - FirstLen - 3)
+                                    A_Line.CopyTo(FirstLen + 1, ValueChars, 0, A_Line.Length - FirstLen - 2)
                                     ' Only name and email are filled here; a Phone line is read but
                                     ' not used.
-                                    If String.Compare(New String(TempString), "First Name:") = 0 Then Web.Document.Forms(0).DomElement("FirstName").value = New String(MoveChar)
-                                    If String.Compare(New String(TempString), "Last Name:") = 0 Then Web.Document.Forms(0).DomElement("LastName").value = New String(MoveChar)
+                                    If String.Compare(New String(LabelChars), "First Name:") = 0 Then Web.Document.Forms(0).DomElement("FirstName").value = New String(ValueChars)
+                                    If String.Compare(New String(LabelChars), "Last Name:") = 0 Then Web.Document.Forms(0).DomElement("LastName").value = New String(ValueChars)
 
-                                    If String.Compare(New String(TempString), "Email:") = 0 Then Web.Document.Forms(0).DomElement("txtFrom").value = New String(MoveChar)
+                                    If String.Compare(New String(LabelChars), "Email:") = 0 Then Web.Document.Forms(0).DomElement("txtFrom").value = New String(ValueChars)
 
 
                                 End If

@@ -2482,7 +2482,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
         ReDim Over_Lay_Columns_Char(LongestColumn)
 
 
-        Dim precios As New Drawing.Font("Arial", 7, FontStyle.Bold)
+        Dim HeaderFont As New Drawing.Font("Arial", 7, FontStyle.Bold)
 
         'Make sure to increment the y value an dreset the line postion pos x1
         Pos_Y1 = Pos_Y1 + (Start_Y - 25)
@@ -2502,7 +2502,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
             Over_Lay_Columns(J_Col).Text = J_Col
             Over_Lay_Columns(J_Col).HideSelection = True
             Pos_X1 = Pos_X1 + Space_between_boxes_col + Width
-            Over_Lay_Columns(J_Col).Font = precios
+            Over_Lay_Columns(J_Col).Font = HeaderFont
             Over_Lay_Columns(J_Col).BorderStyle = BorderStyle.None
             Over_Lay_Columns(J_Col).TextAlign = HorizontalAlignment.Center
             Display_Frm.Controls.Add(Over_Lay_Columns(J_Col))
@@ -2865,11 +2865,11 @@ Imports System.Runtime.Serialization.Formatters.Soap
                         LinesData(UBound(LinesData)) = LinesSorted(I1)
                         ' The line's text is taken from LinesSorted at its position in
                         ' LinesSortKey, appended to LinesData, and LinesData is sorted again.
-                        Dim TEMPER As String
-                        TEMPER = LinesSorted(I1)
+                        Dim AddedLine As String
+                        AddedLine = LinesSorted(I1)
                         System.Array.Sort(LinesData)
                         ' Find the Line just added to reflect the updated sort.
-                        I1 = Array.IndexOf(LinesData, TEMPER)
+                        I1 = Array.IndexOf(LinesData, AddedLine)
                         ' Keys after the new text's position move right by one to open its slot.
                         ' Text and key only stay aligned because LinesData was already sorted
                         ' before the insert. With duplicate line text, IndexOf returns the first

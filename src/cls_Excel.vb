@@ -140,23 +140,23 @@ Public Class cls_Excel
     ''' Writes to the sheet in SheetPos, which must already be 1 to 3. NewWorkbook does not set it.
     ''' </summary>
     Public Sub ExpotDataGridintoSpreadsheet(ByVal Grid As DataTable, ByVal ColStyles As System.Windows.Forms.GridColumnStylesCollection)
-        Dim oRange As Integer
+        Dim intColumn As Integer
         'Make Excel Spreadsheet visible
         oExcel.Visible = True
         'Insert Datagrid into that Spreadsheet
         'First Set Columnwidth
 
-        For oRange = 0 To ColStyles.Count - 1
+        For intColumn = 0 To ColStyles.Count - 1
             ' Grid width is divided by 8 to get Excel's character-based width. For example, 80
             ' gives 10. Chr(65 + n) only reaches single letters, so at most 26 columns can be
             ' addressed this way.
-            osheet(Me.current_sheet_pos).Range(Chr(65 + oRange) & "1").ColumnWidth = ColStyles.Item(oRange).Width / 8
+            osheet(Me.current_sheet_pos).Range(Chr(65 + intColumn) & "1").ColumnWidth = ColStyles.Item(intColumn).Width / 8
             If Me.FontSizes(4) <> 0 Then
                 ' Str puts a leading space before positive numbers and Trim removes it. For 50
                 ' rows this gives "A1:A50".
-                osheet(Me.current_sheet_pos).Range(Chr(65 + oRange) & "1" & ":" & Chr(65 + oRange) & Trim(Str(Grid.Rows.Count))).Font.Size = Me.FontSizes(4)
-                osheet(Me.current_sheet_pos).Range(Chr(65 + oRange) & "1" & ":" & Chr(65 + oRange) & Trim(Str(Grid.Rows.Count))).Font.Name = Me.FontNames(4)
-                osheet(Me.current_sheet_pos).Range(Chr(65 + oRange) & "1" & ":" & Chr(65 + oRange) & Trim(Str(Grid.Rows.Count))).Font.Name = Me.FontNames(4)
+                osheet(Me.current_sheet_pos).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Grid.Rows.Count))).Font.Size = Me.FontSizes(4)
+                osheet(Me.current_sheet_pos).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Grid.Rows.Count))).Font.Name = Me.FontNames(4)
+                osheet(Me.current_sheet_pos).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Grid.Rows.Count))).Font.Name = Me.FontNames(4)
             End If
 
         Next
@@ -172,7 +172,7 @@ Public Class cls_Excel
 
     End Sub
     Public Sub ExpotDataGridintoSpreadsheetNoCRS(ByVal Grid As DataTable, ByVal ColStyles As System.Windows.Forms.GridColumnStylesCollection, ByVal Sheet_Pos As Integer, ByVal Row_Numbers As Boolean)
-        Dim oRange As Integer
+        Dim intColumn As Integer
         Dim Rowtraverse, ColTraverse As Integer
 
         Try
@@ -180,22 +180,22 @@ Public Class cls_Excel
             oExcel.Visible = True
             'first get columnwidth font sizes name etc
             If Row_Numbers = True Then
-                For oRange = 0 To ColStyles.Count - 1
-                    osheet(Sheet_Pos).Range(Chr(65 + oRange) & "1").ColumnWidth = ColStyles.Item(oRange).Width / 8
+                For intColumn = 0 To ColStyles.Count - 1
+                    osheet(Sheet_Pos).Range(Chr(65 + intColumn) & "1").ColumnWidth = ColStyles.Item(intColumn).Width / 8
                     If Me.FontSizes(4) <> 0 Then
-                        osheet(Sheet_Pos).Range(Chr(65 + oRange) & "1" & ":" & Chr(65 + oRange) & Trim(Str(Grid.Rows.Count))).Font.Size = Me.FontSizes(4)
-                        osheet(Sheet_Pos).Range(Chr(65 + oRange) & "1" & ":" & Chr(65 + oRange) & Trim(Str(Grid.Rows.Count))).Font.Name = Me.FontNames(4)
+                        osheet(Sheet_Pos).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Grid.Rows.Count))).Font.Size = Me.FontSizes(4)
+                        osheet(Sheet_Pos).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Grid.Rows.Count))).Font.Name = Me.FontNames(4)
                     End If
 
                 Next
             Else
                 ' Starts at style 1 so that widths line up with the shifted data below: style 1
                 ' sizes column A.
-                For oRange = 1 To ColStyles.Count - 1
-                    osheet(Sheet_Pos).Range(Chr(65 + oRange - 1) & "1").ColumnWidth = ColStyles.Item(oRange).Width / 8
+                For intColumn = 1 To ColStyles.Count - 1
+                    osheet(Sheet_Pos).Range(Chr(65 + intColumn - 1) & "1").ColumnWidth = ColStyles.Item(intColumn).Width / 8
                     If Me.FontSizes(4) <> 0 Then
-                        osheet(Sheet_Pos).Range(Chr(65 + oRange - 1) & "1" & ":" & Chr(65 + oRange - 1) & Trim(Str(Grid.Rows.Count))).Font.Size = Me.FontSizes(4)
-                        osheet(Sheet_Pos).Range(Chr(65 + oRange - 1) & "1" & ":" & Chr(65 + oRange - 1) & Trim(Str(Grid.Rows.Count))).Font.Name = Me.FontNames(4)
+                        osheet(Sheet_Pos).Range(Chr(65 + intColumn - 1) & "1" & ":" & Chr(65 + intColumn - 1) & Trim(Str(Grid.Rows.Count))).Font.Size = Me.FontSizes(4)
+                        osheet(Sheet_Pos).Range(Chr(65 + intColumn - 1) & "1" & ":" & Chr(65 + intColumn - 1) & Trim(Str(Grid.Rows.Count))).Font.Name = Me.FontNames(4)
                     End If
                 Next
             End If
@@ -281,17 +281,17 @@ err_:
 
     End Sub
     Public Sub SetColumnWidthandFont(ByVal ColumnLength() As Integer, ByVal sheet_count As Integer)
-        Dim oRange As Integer
+        Dim intColumn As Integer
         osheet(sheet_count).Select()
         'First Set Columnwidth and Font Sizes and Names
-        For oRange = 0 To Me.intMaximumColumn - 1
-            osheet(sheet_count).Range(Chr(65 + oRange) & "1").ColumnWidth = ColumnLength(oRange) * 1
+        For intColumn = 0 To Me.intMaximumColumn - 1
+            osheet(sheet_count).Range(Chr(65 + intColumn) & "1").ColumnWidth = ColumnLength(intColumn) * 1
             If Me.FontSizes(4) <> 0 Then 'only advanced formating if a font size is in the database from font styles
-                osheet(sheet_count).Range(Chr(65 + oRange) & "1" & ":" & Chr(65 + oRange) & Trim(Str(Me.intMaximumRow))).Font.Size = Me.FontSizes(4)
-                osheet(sheet_count).Range(Chr(65 + oRange) & "1" & ":" & Chr(65 + oRange) & Trim(Str(Me.intMaximumRow))).Font.Name = Me.FontNames(4)
-                osheet(sheet_count).Range(Chr(65 + oRange) & "1" & ":" & Chr(65 + oRange) & Trim(Str(Me.intMaximumRow))).Font.Bold = Me.FontBold(4)
-                osheet(sheet_count).Range(Chr(65 + oRange) & "1" & ":" & Chr(65 + oRange) & Trim(Str(Me.intMaximumRow))).Font.Italic = Me.FontItalics(4)
-                osheet(sheet_count).Range(Chr(65 + oRange) & "1" & ":" & Chr(65 + oRange) & Trim(Str(Me.intMaximumRow))).Font.Underline = Me.FontUnderline(4)
+                osheet(sheet_count).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Me.intMaximumRow))).Font.Size = Me.FontSizes(4)
+                osheet(sheet_count).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Me.intMaximumRow))).Font.Name = Me.FontNames(4)
+                osheet(sheet_count).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Me.intMaximumRow))).Font.Bold = Me.FontBold(4)
+                osheet(sheet_count).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Me.intMaximumRow))).Font.Italic = Me.FontItalics(4)
+                osheet(sheet_count).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Me.intMaximumRow))).Font.Underline = Me.FontUnderline(4)
             End If
         Next
     End Sub
@@ -317,27 +317,27 @@ err_:
         osheet(sheet_pos).Range("A2").Font.Underline = Me.FontUnderline(2)
     End Sub
     Public Sub InsertColumnHeadings(ByVal sheet_pos As Integer)
-        Dim oRange As Integer
+        Dim intColumn As Integer
         osheet(sheet_pos).Select()
 
         If Me.blnrownumbers = False Then
             ' Without row numbers, data type 1 formats column A, because Chr(64 + 1) is "A".
-            For oRange = 1 To Me.intMaximumColumn
+            For intColumn = 1 To Me.intMaximumColumn
                 ' Formatting is limited to rows 1 to 65000 when there are more rows than that.
                 If Me.intMaximumRow > 65000 Then
-                    osheet(sheet_pos).Range(Chr(64 + oRange) & "1:" & Chr(64 + oRange) & "65000").NumberFormat = GetFormatString(Me.ExcelColumnDataTypes(oRange), Me.ExcelColumnDecimalPlacesTypes(oRange))
+                    osheet(sheet_pos).Range(Chr(64 + intColumn) & "1:" & Chr(64 + intColumn) & "65000").NumberFormat = GetFormatString(Me.ExcelColumnDataTypes(intColumn), Me.ExcelColumnDecimalPlacesTypes(intColumn))
                 Else
-                    osheet(sheet_pos).Range(Chr(64 + oRange) & "1" & ":" & Chr(64 + oRange) & Trim(Str(Me.intMaximumRow))).NumberFormat = GetFormatString(Me.ExcelColumnDataTypes(oRange), Me.ExcelColumnDecimalPlacesTypes(oRange))
+                    osheet(sheet_pos).Range(Chr(64 + intColumn) & "1" & ":" & Chr(64 + intColumn) & Trim(Str(Me.intMaximumRow))).NumberFormat = GetFormatString(Me.ExcelColumnDataTypes(intColumn), Me.ExcelColumnDecimalPlacesTypes(intColumn))
                 End If
             Next
         Else
             ' The row-number column is always formatted as text.
             Me.ExcelColumnDataTypes(0) = "Text"
-            For oRange = 0 To Me.intMaximumColumn - 1
+            For intColumn = 0 To Me.intMaximumColumn - 1
                 If Me.intMaximumRow > 65000 Then
-                    osheet(sheet_pos).Range(Chr(65 + oRange) & "1:" & Chr(65 + oRange) & "65000").NumberFormat = GetFormatString(Me.ExcelColumnDataTypes(oRange), Me.ExcelColumnDecimalPlacesTypes(oRange))
+                    osheet(sheet_pos).Range(Chr(65 + intColumn) & "1:" & Chr(65 + intColumn) & "65000").NumberFormat = GetFormatString(Me.ExcelColumnDataTypes(intColumn), Me.ExcelColumnDecimalPlacesTypes(intColumn))
                 Else
-                    osheet(sheet_pos).Range(Chr(65 + oRange) & "1" & ":" & Chr(65 + oRange) & Trim(Str(Me.intMaximumRow))).NumberFormat = GetFormatString(Me.ExcelColumnDataTypes(oRange), Me.ExcelColumnDecimalPlacesTypes(oRange))
+                    osheet(sheet_pos).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Me.intMaximumRow))).NumberFormat = GetFormatString(Me.ExcelColumnDataTypes(intColumn), Me.ExcelColumnDecimalPlacesTypes(intColumn))
                 End If
             Next
         End If
@@ -345,21 +345,21 @@ err_:
         ' Number formats are set before this insert, so they move down one row along with the
         ' data.
         oExcel.ActiveCell.EntireRow.Insert()
-        For oRange = 0 To Me.intMaximumColumn - 1
-            If Me.blnrownumbers = True And oRange = 0 Then
-                osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Value = "Row"
+        For intColumn = 0 To Me.intMaximumColumn - 1
+            If Me.blnrownumbers = True And intColumn = 0 Then
+                osheet(sheet_pos).Range(Chr(65 + intColumn) & "1").Value = "Row"
             ElseIf Me.blnrownumbers = True Then
-                osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Value = Me.ExcelColumnHeadings(oRange)
+                osheet(sheet_pos).Range(Chr(65 + intColumn) & "1").Value = Me.ExcelColumnHeadings(intColumn)
             Else
                 ' Without row numbers, heading 1 goes over column A, matching the shifted data.
-                osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Value = Me.ExcelColumnHeadings(oRange + 1)
+                osheet(sheet_pos).Range(Chr(65 + intColumn) & "1").Value = Me.ExcelColumnHeadings(intColumn + 1)
             End If
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").WrapText = True
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Font.Name = Me.FontNames(3)
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Font.Size = Me.FontSizes(3)
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Font.Bold = Me.FontBold(3)
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Font.Italic = Me.FontItalics(3)
-            osheet(sheet_pos).Range(Chr(65 + oRange) & "1").Font.Underline = Me.FontUnderline(3)
+            osheet(sheet_pos).Range(Chr(65 + intColumn) & "1").WrapText = True
+            osheet(sheet_pos).Range(Chr(65 + intColumn) & "1").Font.Name = Me.FontNames(3)
+            osheet(sheet_pos).Range(Chr(65 + intColumn) & "1").Font.Size = Me.FontSizes(3)
+            osheet(sheet_pos).Range(Chr(65 + intColumn) & "1").Font.Bold = Me.FontBold(3)
+            osheet(sheet_pos).Range(Chr(65 + intColumn) & "1").Font.Italic = Me.FontItalics(3)
+            osheet(sheet_pos).Range(Chr(65 + intColumn) & "1").Font.Underline = Me.FontUnderline(3)
         Next
     End Sub
     Public Function GetFormatString(ByVal DataTypeString As String, ByVal Decimals As Integer) As String

@@ -185,7 +185,7 @@ Public Class cls_MRU
         Dim fname As String
         Dim inc As Integer
         Dim filecount As Integer
-        Dim noexist As Boolean
+        Dim fileexists As Boolean
 
 
         filecount = 0
@@ -197,9 +197,9 @@ Public Class cls_MRU
         Do
             fname = GetSetting("MRU_IMPORT", "MRU List", "FileName" & Format(inc), "")
 
-            noexist = System.IO.File.Exists(fname)
+            fileexists = System.IO.File.Exists(fname)
 
-            If noexist = True Then
+            If fileexists = True Then
 
                 MenuMRUFilenames(filecount) = fname
                 MenuIconString(filecount) = GetSetting("MRU_IMPORT", "MRU List", "IconName" & Format(inc), "")

@@ -271,13 +271,13 @@ Public Class cls_Access
         myCommand.ExecuteNonQuery()
 
         Dim da As New Data.OleDb.OleDbDataAdapter(SelectCommandText, Oledbconnection)
-        Dim daLog As New Data.OleDb.OleDbCommandBuilder(da)
+        Dim commandBuilder As New Data.OleDb.OleDbCommandBuilder(da)
         Dim rowId As Integer
         Dim k As Integer
 
         ' The command builder reads the columns of the SELECT target, so this must follow the
         ' CREATE TABLE that makes it.
-        da.InsertCommand = daLog.GetInsertCommand()
+        da.InsertCommand = commandBuilder.GetInsertCommand()
 
         For rowId = 1 To UBound(prog_global_values.g_clstxtboxes.LinesData)
             DatarowInput = dtable.NewRow
@@ -339,7 +339,7 @@ Public Class cls_Access
         MsgBox("The table " & dtable.TableName & " has been created!" & vbNewLine & "For the database of " & Oledbconnection.DataSource & vbNewLine & "Records Added " & Str(UBound(prog_global_values.g_clstxtboxes.LinesData)), MsgBoxStyle.Information, "Export Complete")
 
         da.Dispose()
-        daLog.Dispose()
+        commandBuilder.Dispose()
         End If
         Catch ex As Exception
             MsgBox("The table " & dtable.TableName & " could not be completed:" & vbNewLine & ex.Message, MsgBoxStyle.Exclamation, "Export Error")

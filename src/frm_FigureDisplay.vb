@@ -455,7 +455,7 @@ Public Class frm_FigureDisplay
         dataFile = Nothing
     End Sub
     Public Sub RunData()
-        Dim BluePen As New System.Drawing.Pen(Color.Red, 5)
+        Dim markPen As New System.Drawing.Pen(Color.Red, 5)
         Dim arrowPen As New System.Drawing.Pen(Color.Yellow, 7)
         ' Drawing goes straight to the screen through CreateGraphics rather than through Paint, so
         ' any repaint of the form erases the box, arrow and marks until RunData runs again.
@@ -493,7 +493,7 @@ Public Class frm_FigureDisplay
             ' wait. With Counter = 1 the loop is skipped and only point 0 is drawn.
             For count = 0 To Counter - 2
                 ' Each mark is a 5-pixel-wide stroke from (X, Y) to (X + 5, Y + 5).
-                g.DrawLine(BluePen, CInt(X_Pos(count)), CInt(Y_Pos(count)), CInt(X_Pos(count)) + 5, CInt(Y_Pos(count)) + 5)
+                g.DrawLine(markPen, CInt(X_Pos(count)), CInt(Y_Pos(count)), CInt(X_Pos(count)) + 5, CInt(Y_Pos(count)) + 5)
                 Waiting = False
                 Do While Not Waiting
                     ' TimesMM holds only the millisecond part of each time, so a smaller next
@@ -510,10 +510,10 @@ Public Class frm_FigureDisplay
                     Waiting = True
                 Loop
             Next
-            g.DrawLine(BluePen, CInt(X_Pos(Counter - 1)), CInt(Y_Pos(Counter - 1)), CInt(X_Pos(Counter - 1)) + 5, CInt(Y_Pos(Counter - 1)) + 5)
+            g.DrawLine(markPen, CInt(X_Pos(Counter - 1)), CInt(Y_Pos(Counter - 1)), CInt(X_Pos(Counter - 1)) + 5, CInt(Y_Pos(Counter - 1)) + 5)
         End If
         g.Dispose()
-        BluePen.Dispose()
+        markPen.Dispose()
         arrowPen.Dispose()
         MenuItem4.Enabled = True
 

@@ -78,7 +78,7 @@ Public Class frm_Figures
         Me.Refresh()
     End Sub
 
-    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub frm_Figures_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
 
         'Draw Rectangle transparent on figure
         Dim ObjPen As New Pen(Color.Red, 5)
@@ -300,15 +300,15 @@ Public Class frm_Figures
         Me.Refresh()
 
         If rectFlag Then
-            Dim CoolCT As New Font("Arial", 14, FontStyle.Bold)
+            Dim captionFont As New Font("Arial", 14, FontStyle.Bold)
 
             Dim rect As New RectangleF(rectangleX, rectangleY, rectangle_width, rectangle_height)
             objgraphics.FillRectangle(Brushes.White, rect)
             objgraphics.DrawRectangle(Pens.Red, rectangleX, rectangleY, rectangle_width, rectangle_height)
             ' In replay the caption is drawn only together with the rectangle, when one was added,
             ' and it wraps inside the rectangle's bounds.
-            If textFlag Then objgraphics.DrawString(textstring, CoolCT, Brushes.Black, rect)
-            CoolCT.Dispose()
+            If textFlag Then objgraphics.DrawString(textstring, captionFont, Brushes.Black, rect)
+            captionFont.Dispose()
         End If
         If arrowFlag Then
             ArrowPen.StartCap = Drawing2D.LineCap.ArrowAnchor
@@ -400,7 +400,7 @@ Public Class frm_Figures
         objgraphics = Me.CreateGraphics()
 
 
-        Dim coolct As New Font("Arial", 14, FontStyle.Bold)
+        Dim captionFont As New Font("Arial", 14, FontStyle.Bold)
         Dim rect As New RectangleF
 
         'Change the rectangle width and height
@@ -438,7 +438,7 @@ Public Class frm_Figures
 
 
             If textFlag Then
-                objgraphics.DrawString(textstring, coolct, Brushes.Black, rect)
+                objgraphics.DrawString(textstring, captionFont, Brushes.Black, rect)
             End If
         End If
         'Change the Arrow postion
@@ -469,10 +469,10 @@ Public Class frm_Figures
             End If
 
             If textFlag Then
-                objgraphics.DrawString(textstring, coolct, Brushes.Black, rect)
+                objgraphics.DrawString(textstring, captionFont, Brushes.Black, rect)
             End If
         End If
-        coolct.Dispose()
+        captionFont.Dispose()
         objgraphics.Dispose()
     End Sub
 
@@ -606,12 +606,12 @@ Public Class frm_Figures
         Else
             TurnTextOn = True
             textFlag = True
-            Dim coolct As New Font("Arial", 14, FontStyle.Bold)
+            Dim captionFont As New Font("Arial", 14, FontStyle.Bold)
             Dim rect As New RectangleF(rectangleX, rectangleY, rectangle_width, rectangle_height)
             objgraphics.FillRectangle(Brushes.White, rect)
-            objgraphics.DrawString(textstring, coolct, Brushes.Black, rect)
+            objgraphics.DrawString(textstring, captionFont, Brushes.Black, rect)
             Dropon = True
-            coolct.Dispose()
+            captionFont.Dispose()
         End If
         objgraphics.Dispose()
     End Sub
@@ -622,7 +622,7 @@ Public Class frm_Figures
         Dim ArrowPen As New Pen(Color.Yellow, 7)
         Dim objgraphics As Graphics
         objgraphics = Me.CreateGraphics()
-        Dim coolct As New Font("Arial", 14, FontStyle.Bold)
+        Dim captionFont As New Font("Arial", 14, FontStyle.Bold)
         Dim rect As New RectangleF
         If TurnTextOn Then
             Dim foundKey As Boolean
@@ -664,11 +664,11 @@ Public Class frm_Figures
                     objgraphics.FillRectangle(Brushes.White, rect)
                     objgraphics.DrawRectangle(ObjPen, rectangleX, rectangleY, rectangle_width, rectangle_height)
                 End If
-                objgraphics.DrawString(textstring, coolct, Brushes.Black, rect)
+                objgraphics.DrawString(textstring, captionFont, Brushes.Black, rect)
             End If
         End If
         objgraphics.Dispose()
-        coolct.Dispose()
+        captionFont.Dispose()
     End Sub
 
     Private Sub MnuExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -945,9 +945,9 @@ Public Class frm_Headings
     Private Sub ckbMainHeadUnderline_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckbMainHeadUnderline.CheckedChanged
         If TurnOff = False Then
             Dim FontRegular As New Font("Arial", 8.25, FontStyle.Regular)
-            Dim FontBold As New Font("Arial", 8.25, FontStyle.Underline)
+            Dim FontUnderline As New Font("Arial", 8.25, FontStyle.Underline)
             If ckbMainHeadUnderline.CheckState = CheckState.Checked Then
-                ckbMainHeadUnderline.Font = FontBold
+                ckbMainHeadUnderline.Font = FontUnderline
                 ckbMainHeadUnderline.BackColor = Me.BackColor
                 ckbMainHeadUnderline.ForeColor = Color.White
             Else
@@ -961,9 +961,9 @@ Public Class frm_Headings
     Private Sub ckbSecondHeadUnderline_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckbSecondHeadUnderline.CheckedChanged
         If TurnOff = False Then
             Dim FontRegular As New Font("Arial", 8.25, FontStyle.Regular)
-            Dim FontBold As New Font("Arial", 8.25, FontStyle.Underline)
+            Dim FontUnderline As New Font("Arial", 8.25, FontStyle.Underline)
             If ckbSecondHeadUnderline.CheckState = CheckState.Checked Then
-                ckbSecondHeadUnderline.Font = FontBold
+                ckbSecondHeadUnderline.Font = FontUnderline
                 ckbSecondHeadUnderline.BackColor = Me.BackColor
                 ckbSecondHeadUnderline.ForeColor = Color.White
             Else
@@ -977,9 +977,9 @@ Public Class frm_Headings
     Private Sub ckbColHeadingsUnderline_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckbColHeadingsUnderline.CheckedChanged
         If TurnOff = False Then
             Dim FontRegular As New Font("Arial", 8.25, FontStyle.Regular)
-            Dim FontBold As New Font("Arial", 8.25, FontStyle.Underline)
+            Dim FontUnderline As New Font("Arial", 8.25, FontStyle.Underline)
             If ckbColHeadingsUnderline.CheckState = CheckState.Checked Then
-                ckbColHeadingsUnderline.Font = FontBold
+                ckbColHeadingsUnderline.Font = FontUnderline
                 ckbColHeadingsUnderline.BackColor = Me.BackColor
                 ckbColHeadingsUnderline.ForeColor = Color.White
             Else
@@ -993,9 +993,9 @@ Public Class frm_Headings
     Private Sub ckbDataUnderline_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckbDataUnderline.CheckedChanged
         If TurnOff = False Then
             Dim FontRegular As New Font("Arial", 8.25, FontStyle.Regular)
-            Dim FontBold As New Font("Arial", 8.25, FontStyle.Underline)
+            Dim FontUnderline As New Font("Arial", 8.25, FontStyle.Underline)
             If ckbDataUnderline.CheckState = CheckState.Checked Then
-                ckbDataUnderline.Font = FontBold
+                ckbDataUnderline.Font = FontUnderline
                 ckbDataUnderline.BackColor = Me.BackColor
                 ckbDataUnderline.ForeColor = Color.White
             Else

@@ -32,8 +32,8 @@ Partial Public Class frm_Printsettings
         Dim g As Graphics, fcolor As Color, i As Integer
         Dim boxheight As Integer, boxwidth As Integer, realhorzspacing As Integer, realvertspacing As Integer, Fnt_Color As Color
 
-        Dim blue As Integer, TransparentColor As Boolean
-        Dim rang As Integer, cang As Integer, cell_red_color As Integer, cell_green_color As Integer
+        Dim cell_red_color As Integer, TransparentColor As Boolean
+        Dim gridrow As Integer, windowrow As Integer, cell_green_color As Integer, cell_blue_color As Integer
         Dim cell_background_color As Color, brshSolid As New SolidBrush(Color.White)
         Dim chartxt As String, c As Integer, x As Integer, y As Integer, horizontal As Integer, vertical As Integer
         Dim pr_font As Font, pr_fontsmall As Font
@@ -55,23 +55,23 @@ Partial Public Class frm_Printsettings
             ' begins at 73, drawing columns 73 to 100. A file narrower or shorter than a window is
             ' shown whole, from column and row 1.
             If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
-            rang = prtStartrow
+            gridrow = prtStartrow
             ' Keeps six rows inside the grid, as the end window below does.
-            If rang >= g_clstxtboxes.LongestRow - 6 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 6)
+            If gridrow >= g_clstxtboxes.LongestRow - 6 Then gridrow = Math.Max(1, g_clstxtboxes.LongestRow - 6)
             ' Six rows of 28 cells each, starting at the chosen start row and column.
-            For cang = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
+            For windowrow = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
                 For i = 1 To Math.Min(28, g_clstxtboxes.LongestColumn)
-                    g_clstxtboxes.Return_Color_Info(rang, c, blue, cell_red_color, cell_green_color, TransparentColor)
+                    g_clstxtboxes.Return_Color_Info(gridrow, c, cell_red_color, cell_green_color, cell_blue_color, TransparentColor)
                     If TransparentColor = False Then
                         ' dimvalue is the alpha. The transparency box limits it to 1..255, so 255
                         ' is opaque.
-                        cell_background_color = Color.FromArgb(dimvalue, blue, cell_red_color, cell_green_color)
+                        cell_background_color = Color.FromArgb(dimvalue, cell_red_color, cell_green_color, cell_blue_color)
                     Else
                         ' Transparent cells are shown as black, faded by the same alpha.
                         cell_background_color = Color.FromArgb(dimvalue, 0, 0, 0)
                     End If
                     'If Cell Current then same color as FColor or Current Cntrl is it's back color change border
-                    If prtStartcol = c And rang = prtStartrow Then
+                    If prtStartcol = c And gridrow = prtStartrow Then
                         ' The cell at the chosen start position is marked with a grey fill.
                         cell_background_color = Color.FromArgb(dimvalue, 128, 128, 128)
                     End If
@@ -80,14 +80,14 @@ Partial Public Class frm_Printsettings
                     'Set border to black
                     g.DrawRectangle(Pens.Black, New Rectangle(x, y, boxwidth, boxheight))
                     ' A zero code is an empty cell and is drawn as a blank.
-                    If g_clstxtboxes.ASC_Matrix(rang, c) <> 0 Then
+                    If g_clstxtboxes.ASC_Matrix(gridrow, c) <> 0 Then
                         ' And binds tighter than Or in VB, so this reads as TransparentColor Or
                         ' (this is the start cell). Both cases get white text to stay readable on
                         ' the black or grey fill.
-                        If TransparentColor = True Or prtStartcol = c And rang = prtStartrow Then
-                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(rang, c)), pr_font, Brushes.White, x + 2, y)
+                        If TransparentColor = True Or prtStartcol = c And gridrow = prtStartrow Then
+                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_font, Brushes.White, x + 2, y)
                         Else
-                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(rang, c)), pr_font, Brushes.Black, x + 2, y)
+                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_font, Brushes.Black, x + 2, y)
                         End If
                     Else
                         g.DrawString(" ", pr_font, Brushes.Black, x + 2, y)
@@ -97,42 +97,42 @@ Partial Public Class frm_Printsettings
                 Next i
                 c = prtStartcol
                 If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
-                rang = rang + 1
+                gridrow = gridrow + 1
                 y = y + realvertspacing + boxheight
                 x = horizontal
-            Next cang
+            Next windowrow
             horizontal = 24
             x = horizontal
             vertical = 301
             y = vertical
             c = prtEndcol
             If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
-            rang = prtEndrow
+            gridrow = prtEndrow
             ' Keeps six rows inside the grid. With LongestRow 50, any end row from 44 up starts
             ' the window at 44, showing rows 44 to 49. Row 49 matches UpDwnEndRow.Maximum of
             ' LongestRow - 1.
-            If rang >= g_clstxtboxes.LongestRow - 6 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 6)
-            For cang = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
+            If gridrow >= g_clstxtboxes.LongestRow - 6 Then gridrow = Math.Max(1, g_clstxtboxes.LongestRow - 6)
+            For windowrow = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
                 For i = 1 To Math.Min(28, g_clstxtboxes.LongestColumn)
-                    g_clstxtboxes.Return_Color_Info(rang, c, blue, cell_red_color, cell_green_color, TransparentColor)
+                    g_clstxtboxes.Return_Color_Info(gridrow, c, cell_red_color, cell_green_color, cell_blue_color, TransparentColor)
                     If TransparentColor = False Then
-                        cell_background_color = Color.FromArgb(dimvalue, blue, cell_red_color, cell_green_color)
+                        cell_background_color = Color.FromArgb(dimvalue, cell_red_color, cell_green_color, cell_blue_color)
                     Else
                         cell_background_color = Color.FromArgb(dimvalue, 0, 0, 0)
                     End If
                     'If Cell Current then same color as FColor or Current Cntrl is it's back color change border
-                    If prtEndcol = c And rang = prtEndrow Then
+                    If prtEndcol = c And gridrow = prtEndrow Then
                         cell_background_color = Color.FromArgb(dimvalue, 128, 128, 128)
                     End If
                     brshSolid.Color = cell_background_color
                     g.FillRectangle(brshSolid, x, y, boxwidth, boxheight)
                     'Set border to black
                     g.DrawRectangle(Pens.Black, New Rectangle(x, y, boxwidth, boxheight))
-                    If g_clstxtboxes.ASC_Matrix(rang, c) <> 0 Then
-                        If TransparentColor = True Or prtEndcol = c And rang = prtEndrow Then
-                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(rang, c)), pr_font, Brushes.White, x + 2, y)
+                    If g_clstxtboxes.ASC_Matrix(gridrow, c) <> 0 Then
+                        If TransparentColor = True Or prtEndcol = c And gridrow = prtEndrow Then
+                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_font, Brushes.White, x + 2, y)
                         Else
-                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(rang, c)), pr_font, Brushes.Black, x + 2, y)
+                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_font, Brushes.Black, x + 2, y)
                         End If
                     Else
                         g.DrawString(" ", pr_font, Brushes.Black, x + 2, y)
@@ -143,10 +143,10 @@ Partial Public Class frm_Printsettings
                 Next i
                 c = prtEndcol
                 If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
-                rang = rang + 1
+                gridrow = gridrow + 1
                 y = y + realvertspacing + boxheight
                 x = horizontal
-            Next cang
+            Next windowrow
             pr_font.Dispose()
             g.Dispose()
         End If
@@ -161,20 +161,20 @@ Partial Public Class frm_Printsettings
             y = vertical
             c = prtStartcol
             If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
-            rang = prtStartrow
-            If rang >= g_clstxtboxes.LongestRow - 3 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 3)
+            gridrow = prtStartrow
+            If gridrow >= g_clstxtboxes.LongestRow - 3 Then gridrow = Math.Max(1, g_clstxtboxes.LongestRow - 3)
             ' Step 2 gives three passes (1, 3, 5). Each row takes two box heights: the character
             ' above and its code below.
-            For cang = 1 To Math.Min(6, 2 * g_clstxtboxes.LongestRow) Step 2
+            For windowrow = 1 To Math.Min(6, 2 * g_clstxtboxes.LongestRow) Step 2
                 For i = 1 To Math.Min(28, g_clstxtboxes.LongestColumn)
-                    g_clstxtboxes.Return_Color_Info(rang, c, blue, cell_red_color, cell_green_color, TransparentColor)
+                    g_clstxtboxes.Return_Color_Info(gridrow, c, cell_red_color, cell_green_color, cell_blue_color, TransparentColor)
                     If TransparentColor = False Then
-                        cell_background_color = Color.FromArgb(dimvalue, blue, cell_red_color, cell_green_color)
+                        cell_background_color = Color.FromArgb(dimvalue, cell_red_color, cell_green_color, cell_blue_color)
                     Else
                         cell_background_color = Color.FromArgb(dimvalue, 0, 0, 0)
                     End If
                     'If Cell Current then same color as FColor or Current Cntrl is it's back color change border
-                    If prtStartcol = c And rang = prtStartrow Then
+                    If prtStartcol = c And gridrow = prtStartrow Then
                         cell_background_color = Color.FromArgb(dimvalue, 128, 128, 128)
                     End If
                     brshSolid.Color = cell_background_color
@@ -183,34 +183,34 @@ Partial Public Class frm_Printsettings
                     'Set border to black
                     g.DrawRectangle(Pens.Black, New Rectangle(x, y, boxwidth, boxheight))
                     g.DrawRectangle(Pens.Black, New Rectangle(x, y + boxheight, boxwidth, boxheight))
-                    If g_clstxtboxes.ASC_Matrix(rang, c) <> 0 Then
-                        If TransparentColor = True Or prtStartcol = c And rang = prtStartrow Then
-                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(rang, c)), pr_font, Brushes.White, x + 2, y)
+                    If g_clstxtboxes.ASC_Matrix(gridrow, c) <> 0 Then
+                        If TransparentColor = True Or prtStartcol = c And gridrow = prtStartrow Then
+                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_font, Brushes.White, x + 2, y)
                         Else
-                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(rang, c)), pr_font, Brushes.Black, x + 2, y)
+                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_font, Brushes.Black, x + 2, y)
                         End If
-                        If TransparentColor = True Or prtStartcol = c And rang = prtStartrow Then
+                        If TransparentColor = True Or prtStartcol = c And gridrow = prtStartrow Then
                             ' Str puts a leading space before non-negative numbers. Shifting left
                             ' by 3 pixels makes room for multi-digit codes in the narrow box.
-                            g.DrawString(Str(g_clstxtboxes.ASC_Matrix(rang, c)), pr_fontsmall, Brushes.White, x - 3, y + boxheight + 2)
+                            g.DrawString(Str(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_fontsmall, Brushes.White, x - 3, y + boxheight + 2)
                         Else
-                            g.DrawString(Str(g_clstxtboxes.ASC_Matrix(rang, c)), pr_fontsmall, Brushes.Black, x - 3, y + boxheight + 2)
+                            g.DrawString(Str(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_fontsmall, Brushes.Black, x - 3, y + boxheight + 2)
                         End If
                     Else
                         g.DrawString(" ", pr_font, Brushes.Black, x + 2, y)
-                        g.DrawString(Str(g_clstxtboxes.ASC_Matrix(rang, c)), pr_fontsmall, Brushes.Black, x + 1, y + boxheight + 2)
+                        g.DrawString(Str(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_fontsmall, Brushes.Black, x + 1, y + boxheight + 2)
                     End If
                     c = c + 1
                     x = x + realhorzspacing + boxwidth
                 Next i
                 c = prtStartcol
                 If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
-                rang = rang + 1
+                gridrow = gridrow + 1
                 ' Moves past both boxes plus a 4 pixel gap. With boxheight 16 and realvertspacing
                 ' 2, that is 2 * (2 + 16) + 4 = 40 pixels per row.
                 y = y + realvertspacing + boxheight + realvertspacing + boxheight + 4
                 x = horizontal
-            Next cang
+            Next windowrow
             'First boxes innitial values
             horizontal = 24
             x = horizontal
@@ -218,21 +218,21 @@ Partial Public Class frm_Printsettings
             y = vertical
             c = prtEndcol
             If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
-            rang = prtEndrow
+            gridrow = prtEndrow
             ' Code view shows only three rows, so the window is clamped by 3. With LongestRow 50,
             ' it shows rows 47 to 49.
-            If rang >= g_clstxtboxes.LongestRow - 3 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 3)
+            If gridrow >= g_clstxtboxes.LongestRow - 3 Then gridrow = Math.Max(1, g_clstxtboxes.LongestRow - 3)
             'For Lower Box row display
-            For cang = 1 To Math.Min(6, 2 * g_clstxtboxes.LongestRow) Step 2
+            For windowrow = 1 To Math.Min(6, 2 * g_clstxtboxes.LongestRow) Step 2
                 For i = 1 To Math.Min(28, g_clstxtboxes.LongestColumn)
-                    g_clstxtboxes.Return_Color_Info(rang, c, blue, cell_red_color, cell_green_color, TransparentColor)
+                    g_clstxtboxes.Return_Color_Info(gridrow, c, cell_red_color, cell_green_color, cell_blue_color, TransparentColor)
                     If TransparentColor = False Then
-                        cell_background_color = Color.FromArgb(dimvalue, blue, cell_red_color, cell_green_color)
+                        cell_background_color = Color.FromArgb(dimvalue, cell_red_color, cell_green_color, cell_blue_color)
                     Else
                         cell_background_color = Color.FromArgb(dimvalue, 0, 0, 0)
                     End If
                     'If Cell Current then same color as FColor or Current Cntrl is it's back color change border
-                    If prtEndcol = c And rang = prtEndrow Then
+                    If prtEndcol = c And gridrow = prtEndrow Then
                         cell_background_color = Color.FromArgb(dimvalue, 128, 128, 128)
                     End If
                     brshSolid.Color = cell_background_color
@@ -241,30 +241,30 @@ Partial Public Class frm_Printsettings
                     'Set border to black
                     g.DrawRectangle(Pens.Black, New Rectangle(x, y, boxwidth, boxheight))
                     g.DrawRectangle(Pens.Black, New Rectangle(x, y + boxheight, boxwidth, boxheight))
-                    If g_clstxtboxes.ASC_Matrix(rang, c) <> 0 Then
-                        If TransparentColor = True Or prtEndcol = c And rang = prtEndrow Then
-                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(rang, c)), pr_font, Brushes.White, x + 2, y)
+                    If g_clstxtboxes.ASC_Matrix(gridrow, c) <> 0 Then
+                        If TransparentColor = True Or prtEndcol = c And gridrow = prtEndrow Then
+                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_font, Brushes.White, x + 2, y)
                         Else
-                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(rang, c)), pr_font, Brushes.Black, x + 2, y)
+                            g.DrawString(Chr(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_font, Brushes.Black, x + 2, y)
                         End If
-                        If TransparentColor = True Or prtEndcol = c And rang = prtEndrow Then
-                            g.DrawString(Str(g_clstxtboxes.ASC_Matrix(rang, c)), pr_fontsmall, Brushes.White, x - 3, y + boxheight + 2)
+                        If TransparentColor = True Or prtEndcol = c And gridrow = prtEndrow Then
+                            g.DrawString(Str(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_fontsmall, Brushes.White, x - 3, y + boxheight + 2)
                         Else
-                            g.DrawString(Str(g_clstxtboxes.ASC_Matrix(rang, c)), pr_fontsmall, Brushes.Black, x - 3, y + boxheight + 2)
+                            g.DrawString(Str(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_fontsmall, Brushes.Black, x - 3, y + boxheight + 2)
                         End If
                     Else
                         g.DrawString(" ", pr_font, Brushes.Black, x + 2, y)
-                        g.DrawString(Str(g_clstxtboxes.ASC_Matrix(rang, c)), pr_fontsmall, Brushes.Black, x + 1, y + boxheight + 2)
+                        g.DrawString(Str(g_clstxtboxes.ASC_Matrix(gridrow, c)), pr_fontsmall, Brushes.Black, x + 1, y + boxheight + 2)
                     End If
                     x = x + realhorzspacing + boxwidth
                     c = c + 1
                 Next i
                 c = prtEndcol
                 If c >= g_clstxtboxes.LongestColumn - 28 Then c = Math.Max(1, g_clstxtboxes.LongestColumn - 27)
-                rang = rang + 1
+                gridrow = gridrow + 1
                 y = y + realvertspacing + boxheight + realvertspacing + boxheight + 4
                 x = horizontal
-            Next cang
+            Next windowrow
             pr_font.Dispose()
             pr_fontsmall.Dispose()
             g.Dispose()
@@ -278,22 +278,22 @@ Partial Public Class frm_Printsettings
             vertical = 101
             y = vertical
             c = 1
-            rang = prtStartrow
-            If rang >= g_clstxtboxes.LongestRow - 6 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 6)
-            For cang = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
+            gridrow = prtStartrow
+            If gridrow >= g_clstxtboxes.LongestRow - 6 Then gridrow = Math.Max(1, g_clstxtboxes.LongestRow - 6)
+            For windowrow = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
                 chartxt = ""
                 ' Line view reads up to 60 columns from column 1 and ignores the column settings.
                 ' That is why Load hides the column controls in this mode.
                 For i = 1 To Math.Min(60, g_clstxtboxes.LongestColumn)
-                    If g_clstxtboxes.ASC_Matrix(rang, c) <> 0 Then
-                        chartxt = chartxt & Chr(g_clstxtboxes.ASC_Matrix(rang, c))
+                    If g_clstxtboxes.ASC_Matrix(gridrow, c) <> 0 Then
+                        chartxt = chartxt & Chr(g_clstxtboxes.ASC_Matrix(gridrow, c))
                     Else
                         chartxt = chartxt & " "
                     End If
                     c = c + 1
                 Next i
                 'If Lines just draw start box with gray background
-                If rang = prtStartrow Then
+                If gridrow = prtStartrow Then
                     cell_background_color = Color.FromArgb(dimvalue, 128, 128, 128)
                 Else
                     cell_background_color = g_clstxtboxes.GetCellsColor
@@ -307,30 +307,30 @@ Partial Public Class frm_Printsettings
                 g.DrawString(chartxt, pr_font, Brushes.Black, x + 2, y)
 
                 c = 1
-                rang = rang + 1
+                gridrow = gridrow + 1
                 y = y + realvertspacing + boxheight
                 x = horizontal
-            Next cang
+            Next windowrow
             horizontal = 24
             x = horizontal
             vertical = 301
             y = vertical
             c = 1
-            rang = prtEndrow
+            gridrow = prtEndrow
             ' Same six-row clamp as the character view, so the last line shown is LongestRow - 1.
-            If rang >= g_clstxtboxes.LongestRow - 6 Then rang = Math.Max(1, g_clstxtboxes.LongestRow - 6)
-            For cang = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
+            If gridrow >= g_clstxtboxes.LongestRow - 6 Then gridrow = Math.Max(1, g_clstxtboxes.LongestRow - 6)
+            For windowrow = 1 To Math.Min(6, g_clstxtboxes.LongestRow)
                 chartxt = ""
                 For i = 1 To Math.Min(60, g_clstxtboxes.LongestColumn)
-                    If g_clstxtboxes.ASC_Matrix(rang, c) <> 0 Then
-                        chartxt = chartxt & Chr(g_clstxtboxes.ASC_Matrix(rang, c))
+                    If g_clstxtboxes.ASC_Matrix(gridrow, c) <> 0 Then
+                        chartxt = chartxt & Chr(g_clstxtboxes.ASC_Matrix(gridrow, c))
                     Else
                         chartxt = chartxt & " "
                     End If
                     c = c + 1
                 Next i
                 'If Lines just draw start box with gray background
-                If rang = prtEndrow Then
+                If gridrow = prtEndrow Then
                     cell_background_color = Color.FromArgb(dimvalue, 128, 128, 128)
                 Else
                     cell_background_color = g_clstxtboxes.GetCellsColor
@@ -341,11 +341,11 @@ Partial Public Class frm_Printsettings
                 g.DrawRectangle(Pens.Black, x, y, 450, boxheight)
                 g.DrawString(chartxt, pr_font, Brushes.Black, x + 2, y)
                 c = 1
-                rang = rang + 1
+                gridrow = gridrow + 1
 
                 y = y + realvertspacing + boxheight
                 x = horizontal
-            Next cang
+            Next windowrow
             pr_font.Dispose()
             g.Dispose()
         End If

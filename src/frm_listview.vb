@@ -336,8 +336,8 @@ Public Class frm_ListView
                 ' Each line is written as 500, then one character code per line, then 800. For
                 ' example, "AB" becomes 500, 65, 66, 800.
                 outFile.WriteLine(CStr(500))
-                For Lko As Integer = 1 To Len(l_strData)
-                    outFile.WriteLine(CStr(Asc(Mid(l_strData, Lko, 1))))
+                For charpos As Integer = 1 To Len(l_strData)
+                    outFile.WriteLine(CStr(Asc(Mid(l_strData, charpos, 1))))
                 Next
                 outFile.WriteLine(CStr(800))
                 ProgressBar1.Value = CInt((l / UBound(g_clstxtboxes.LinesData)) * 100)

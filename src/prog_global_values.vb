@@ -122,18 +122,17 @@ Module prog_global_values
     ''' read.
     ''' </summary>
     Public Sub LoadIPR_File(ByVal crrfilename As String, ByVal filename As String, ByVal passprogress As ProgressBar)
-        Dim newfilename As String
+        Dim linetext As String
         Dim filereader As StreamReader
         Dim dataIn As String
         Dim overcount As Integer
         Dim cvtkey As Char
         Dim cvtfilepos As Integer
         'open file
-        newfilename = crrfilename
         ' The profile is a plain line-per-value file read strictly in sequence, so every read
         ' below must stay in the same order as the code that writes it. Adding, dropping or
         ' reordering one read shifts every later value.
-        filereader = New StreamReader(g_clsAppInfo.IPR + newfilename)
+        filereader = New StreamReader(g_clsAppInfo.IPR + crrfilename)
         dataIn = filereader.ReadLine
         g_clstxtboxes.LoadFile(filename)
         'NEED TO REDIM ARRAY
@@ -195,15 +194,15 @@ Module prog_global_values
             If g_clstxtboxes.RedimLinesData(CInt(dataIn)) = False Then
                 For overcount = 1 To UBound(g_clstxtboxes.LinesData)
                     'get info 
-                    newfilename = ""
+                    linetext = ""
                     dataIn = filereader.ReadLine
                     Do
                         dataIn = filereader.ReadLine
                         If CInt(dataIn) <> 800 Then
-                            newfilename = newfilename & Chr(CInt(dataIn))
+                            linetext = linetext & Chr(CInt(dataIn))
                         End If
                     Loop Until CInt(dataIn) = 800
-                    g_clstxtboxes.LinesData(overcount) = newfilename
+                    g_clstxtboxes.LinesData(overcount) = linetext
                     ' The bar shows the share of lines loaded; entry 5 of 20 gives 25.
                     passprogress.Value = CInt((CDbl(overcount) / CDbl(UBound(g_clstxtboxes.LinesData))) * 100)
                 Next overcount
