@@ -123,11 +123,11 @@ Public Class FrmFind
         cboFindText.Focus()
         btnFindNext.Enabled = False
         NoUpDwnFrom.Value = 1
-        NoUpDwnFrom.Maximum = Convert.ToDecimal(g_clstxtboxes.LongestColumn)
-        NoUpDwnTo.Maximum = Convert.ToDecimal(g_clstxtboxes.LongestColumn)
+        NoUpDwnFrom.Maximum = g_clstxtboxes.LongestColumn
+        NoUpDwnTo.Maximum = g_clstxtboxes.LongestColumn
         ' To is set last, after its Maximum, so its ValueChanged caps From at LongestColumn minus
         ' 1. This default pair is the one btnFind rejects as no range.
-        NoUpDwnTo.Value = Convert.ToDecimal(g_clstxtboxes.LongestColumn)
+        NoUpDwnTo.Value = g_clstxtboxes.LongestColumn
         FindValue = False
     End Sub
 

@@ -385,7 +385,7 @@ Public Class ProjectInfo
                 Head1.FontNames(lp) = "Arial"
                 ' These are the defaults for a form with no saved heading: all four headings use
                 ' Arial 8, plain, alignment 1.
-                Head1.FontSizes(lp) = CInt("8")
+                Head1.FontSizes(lp) = 8
                 Head1.FontBold(lp) = False
                 Head1.FontItalics(lp) = False
                 Head1.FontUnderline(lp) = False

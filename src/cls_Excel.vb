@@ -156,7 +156,6 @@ Public Class cls_Excel
                 ' rows this gives "A1:A50".
                 osheet(Me.current_sheet_pos).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Grid.Rows.Count))).Font.Size = Me.FontSizes(4)
                 osheet(Me.current_sheet_pos).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Grid.Rows.Count))).Font.Name = Me.FontNames(4)
-                osheet(Me.current_sheet_pos).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Grid.Rows.Count))).Font.Name = Me.FontNames(4)
             End If
 
         Next
@@ -285,7 +284,7 @@ err_:
         osheet(sheet_count).Select()
         'First Set Columnwidth and Font Sizes and Names
         For intColumn = 0 To Me.intMaximumColumn - 1
-            osheet(sheet_count).Range(Chr(65 + intColumn) & "1").ColumnWidth = ColumnLength(intColumn) * 1
+            osheet(sheet_count).Range(Chr(65 + intColumn) & "1").ColumnWidth = ColumnLength(intColumn)
             If Me.FontSizes(4) <> 0 Then 'only advanced formating if a font size is in the database from font styles
                 osheet(sheet_count).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Me.intMaximumRow))).Font.Size = Me.FontSizes(4)
                 osheet(sheet_count).Range(Chr(65 + intColumn) & "1" & ":" & Chr(65 + intColumn) & Trim(Str(Me.intMaximumRow))).Font.Name = Me.FontNames(4)

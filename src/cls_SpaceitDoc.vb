@@ -114,8 +114,8 @@ Public Class cls_SpaceitDoc
 
                     Else
 
-                        MatrixChar(Pages, LineNumber, Pos) = CChar(Chr(0))
-                        MatrixAscII(Pages, LineNumber, Pos) = CInt(0)
+                        MatrixChar(Pages, LineNumber, Pos) = Chr(0)
+                        MatrixAscII(Pages, LineNumber, Pos) = 0
 
                     End If
 

@@ -111,12 +111,12 @@ Public Class cls_Access
     ''' The field initializer has already created the array by this point.
     ''' </summary>
     Public Sub New()
-        Dim i As Int32 = &H0
+        Dim i As Int32 = 0
 
         Do
             anyOf(i) = Chr(i)
-            i += &H1
-        Loop While i <= &H1F
+            i += 1
+        Loop While i <= 31
     End Sub
 
     Public Sub AddColumnstoTable()
@@ -143,7 +143,7 @@ Public Class cls_Access
         ' Index 0 of the field arrays is never used. Columns are read from 1 up to the bound set
         ' through RedimDataTypes.
         For i = 1 To UBound(AccessFieldDataTypes)
-            MyAccessText &= "[" & RemoveSpaces(RemoveSpaces(AccessFieldHeadings(i))) & "]" & " "
+            MyAccessText &= "[" & RemoveSpaces(AccessFieldHeadings(i)) & "]" & " "
             ' The case values follow the order of ColumnTypes, from byteType = 0 to stringType =
             ' 7.
             Select Case AccessFieldDataTypes(i)

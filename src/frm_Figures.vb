@@ -100,7 +100,7 @@ Public Class frm_Figures
             Y_Pos(Counter) = e.Y.ToString
             ' Only Now.Millisecond (0 to 999) is kept, not the full time. Replay works only from
             ' the differences between neighbouring samples.
-            TimesMM(Counter) = Now.Millisecond.ToString
+            TimesMM(Counter) = Now.Millisecond
             Counter += 1
         End If
 

@@ -38,9 +38,6 @@ Public Class frm_Headings
         ReDim Fontnames(FontFamily.Families.Length - 1)
         For i As Integer = 0 To FontFamily.Families.Length - 1
             Fontnames(i) = FontFamily.Families(i).Name
-            Fontnames(i) = FontFamily.Families(i).Name
-            Fontnames(i) = FontFamily.Families(i).Name
-            Fontnames(i) = FontFamily.Families(i).Name
         Next
 
         ' The same installed family list goes into all four font combos. The combo text is free to

@@ -310,16 +310,16 @@ Public Class frm_ListView
             If Not IsNothing(g_clstxtboxes.Fieldnames) Then
                 ' 78281 precedes field data and 78280 marks its absence, so the reader can tell
                 ' the two layouts apart.
-                outFile.WriteLine(CStr(78281))
+                outFile.WriteLine(78281)
                 outFile.WriteLine(CStr(UBound(g_clstxtboxes.Fieldnames)))
                 ' Arrays are used from index 1; element 0 is never written.
                 For l = 1 To UBound(g_clstxtboxes.Fieldnames)
-                    outFile.WriteLine(CStr(g_clstxtboxes.Fieldnames(l)))
+                    outFile.WriteLine(g_clstxtboxes.Fieldnames(l))
                     outFile.WriteLine(g_clstxtboxes.Fielddatapos(1, l).ToString)
                     outFile.WriteLine(g_clstxtboxes.Fielddatapos(2, l).ToString)
                 Next l
             Else
-                outFile.WriteLine(CStr(78280))
+                outFile.WriteLine(78280)
             End If
 
             'write the sort key
@@ -335,11 +335,11 @@ Public Class frm_ListView
                 l_strData = g_clstxtboxes.LinesData(l)
                 ' Each line is written as 500, then one character code per line, then 800. For
                 ' example, "AB" becomes 500, 65, 66, 800.
-                outFile.WriteLine(CStr(500))
+                outFile.WriteLine(500)
                 For charpos As Integer = 1 To Len(l_strData)
                     outFile.WriteLine(CStr(Asc(Mid(l_strData, charpos, 1))))
                 Next
-                outFile.WriteLine(CStr(800))
+                outFile.WriteLine(800)
                 ProgressBar1.Value = CInt((l / UBound(g_clstxtboxes.LinesData)) * 100)
             Next l
 
@@ -350,9 +350,9 @@ Public Class frm_ListView
             If prog_global_values.g_clsExcel.ColumnHeadingsCreated = True Then
                 outFile.WriteLine(CStr(UBound(g_clsExcel.ExcelColumnDataTypes)))
                 For l = 1 To UBound(g_clsExcel.ExcelColumnDataTypes)
-                    outFile.WriteLine(CStr(g_clsExcel.ExcelColumnDataTypes(l)))
+                    outFile.WriteLine(g_clsExcel.ExcelColumnDataTypes(l))
                     outFile.WriteLine(CStr(g_clsExcel.ExcelColumnDecimalPlacesTypes(l)))
-                    outFile.WriteLine(CStr(g_clsExcel.ExcelColumnHeadings(l)))
+                    outFile.WriteLine(g_clsExcel.ExcelColumnHeadings(l))
                 Next
             End If
 
@@ -364,12 +364,12 @@ Public Class frm_ListView
                 For l = 1 To UBound(g_clsAccess.AccessFieldDataLenght)
                     outFile.WriteLine(CStr(g_clsAccess.AccessFieldDataLenght(l)))
                     outFile.WriteLine(CStr(g_clsAccess.AccessFieldDataTypes(l)))
-                    outFile.WriteLine(CStr(g_clsAccess.AccessFieldHeadings(l)))
+                    outFile.WriteLine(g_clsAccess.AccessFieldHeadings(l))
                 Next
 
                 outFile.WriteLine(CStr(prog_global_values.g_clsAccess.TableNameCreated))
                 If g_clsAccess.TableNameCreated = True Then
-                    outFile.WriteLine(CStr(g_clsAccess.dtable.TableName))
+                    outFile.WriteLine(g_clsAccess.dtable.TableName)
                     outFile.WriteLine(CStr(g_clsAccess.blnIdWanted))
                 End If
             End If
@@ -436,8 +436,6 @@ Public Class frm_ListView
         FileName = Trim(g_clsAppInfo.AddFileExtension(Me.txtFilename.Text, "IPR"))
         Fullfilename = Me.ListView1.Items.Item(Me.ListView1.FocusedItem.Index).SubItems(3).Text
         clswrite.randomfilename = g_clsAppInfo.IPR & "files.bin"
-
-        FileName = Trim(g_clsAppInfo.AddFileExtension(Me.txtFilename.Text, "IPR"))
 
         ' The profile's own record in files.bin is overwritten; after a sort the list position is
         ' no longer the record number.
