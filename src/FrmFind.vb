@@ -296,8 +296,8 @@ Public Class FrmFind
 
         ' Key codes 46 to 57 and 190 pass. Backspace (8) and the left and right arrows (37, 39)
         ' pass too. Every other key is suppressed, including keypad digits.
-        If (e.KeyValue <= 45 And Not e.KeyValue = 46) Or (e.KeyValue >= 58 And Not e.KeyValue = 190) Then
-            If e.KeyValue = 39 Or e.KeyValue = 37 Or e.KeyValue = 8 Then
+        If (e.KeyValue <= 45 And Not e.KeyValue = Keys.Delete) Or (e.KeyValue >= 58 And Not e.KeyValue = Keys.OemPeriod) Then
+            If e.KeyValue = Keys.Right Or e.KeyValue = Keys.Left Or e.KeyValue = Keys.Back Then
                 Label2.Text = "Type the value to find"
                 Label2.BackColor = Color.LightCyan
                 Label2.ForeColor = Color.Black

@@ -13,7 +13,7 @@ Public Class Frm_FieldsSettings
     Private m_txtBeginFieldName As String
     Private Sub Frm_FieldsSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim intcolumn As Integer
-        ' On first load, every column defaults to data type 7, the index of "String" in
+        ' On first load, every column defaults to stringType, the index of "String" in
         ' cboDataType, and its length is taken from its positions.
         If g_clsAccess.ColumnHeadingsCreated = False Then
             ReDim g_clsAccess.AccessFieldHeadings(UBound(g_clstxtboxes.Fieldnames))
@@ -23,7 +23,7 @@ Public Class Frm_FieldsSettings
             ' UBound + 1 copies index 0 as well; the loops only fill columns 1 to UBound.
             System.Array.Copy(g_clstxtboxes.Fieldnames, g_clsAccess.AccessFieldHeadings, UBound(g_clstxtboxes.Fieldnames) + 1)
             For intcolumn = 1 To UBound(g_clstxtboxes.Fieldnames)
-                g_clsAccess.AccessFieldDataTypes(intcolumn) = 7
+                g_clsAccess.AccessFieldDataTypes(intcolumn) = cls_Access.ColumnTypes.stringType
                 ' Fielddatapos(2) is one past the last character, so the length is end minus
                 ' start. Example: start 5, end 12 gives length 7 and End shows 11.
                 g_clsAccess.AccessFieldDataLenght(intcolumn) = (g_clstxtboxes.Fielddatapos(2, intcolumn) - g_clstxtboxes.Fielddatapos(1, intcolumn))
@@ -36,7 +36,7 @@ Public Class Frm_FieldsSettings
                 ReDim g_clsAccess.AccessFieldDataLenght(UBound(g_clstxtboxes.Fieldnames))
                 System.Array.Copy(g_clstxtboxes.Fieldnames, g_clsAccess.AccessFieldHeadings, UBound(g_clstxtboxes.Fieldnames) + 1)
                 For intcolumn = 1 To UBound(g_clstxtboxes.Fieldnames)
-                    g_clsAccess.AccessFieldDataTypes(intcolumn) = 7
+                    g_clsAccess.AccessFieldDataTypes(intcolumn) = cls_Access.ColumnTypes.stringType
                     g_clsAccess.AccessFieldDataLenght(intcolumn) = (g_clstxtboxes.Fielddatapos(2, intcolumn) - g_clstxtboxes.Fielddatapos(1, intcolumn))
                 Next
             End If

@@ -40,7 +40,7 @@ Public Class IconMenuItem
             '' length does not check for accelerator.
             Dim temp As Keys = CType(Shortcut, Keys)
             ' A tab separates the shortcut text from the item text.
-            tempText += Convert.ToChar(9) & TypeDescriptor.GetConverter(GetType(Keys)).ConvertToString(temp)
+            tempText += vbTab & TypeDescriptor.GetConverter(GetType(Keys)).ConvertToString(temp)
         End If
         Return tempText
     End Function
@@ -50,7 +50,7 @@ Public Class IconMenuItem
         If ShowShortcut And Shortcut <> Shortcut.None Then
             '' length does not check for accelerator.
             Dim temp As Keys = CType(Shortcut, Keys)
-            tempText += Convert.ToChar(9) & TypeDescriptor.GetConverter(GetType(Keys)).ConvertToString(temp)
+            tempText += vbTab & TypeDescriptor.GetConverter(GetType(Keys)).ConvertToString(temp)
         End If
         Return tempText & " ** DISABLED"
     End Function

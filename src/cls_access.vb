@@ -144,59 +144,57 @@ Public Class cls_Access
         ' through RedimDataTypes.
         For i = 1 To UBound(AccessFieldDataTypes)
             MyAccessText &= "[" & RemoveSpaces(AccessFieldHeadings(i)) & "]" & " "
-            ' The case values follow the order of ColumnTypes, from byteType = 0 to stringType =
-            ' 7.
             Select Case AccessFieldDataTypes(i)
-                Case 1
+                Case ColumnTypes.booleanType
                     dtable.Columns.Add(RemoveSpaces(AccessFieldHeadings(i)), GetType(Boolean))
                     If i = UBound(AccessFieldDataTypes) Then
                         MyAccessText &= "BIT"
                     Else
                         MyAccessText &= "BIT" & ", "
                     End If
-                Case 0
+                Case ColumnTypes.byteType
                     dtable.Columns.Add(RemoveSpaces(AccessFieldHeadings(i)), GetType(Byte))
                     If i = UBound(AccessFieldDataTypes) Then
                         MyAccessText &= "BYTE"
                     Else
                         MyAccessText &= "BYTE" & ", "
                     End If
-                Case 2
+                Case ColumnTypes.singleType
                     dtable.Columns.Add(RemoveSpaces(AccessFieldHeadings(i)), GetType(Single))
                     If i = UBound(AccessFieldDataTypes) Then
                         MyAccessText &= "SINGLE"
                     Else
                         MyAccessText &= "SINGLE" & ", "
                     End If
-                Case 3
+                Case ColumnTypes.integerType
                     dtable.Columns.Add(RemoveSpaces(AccessFieldHeadings(i)), GetType(Integer))
                     If i = UBound(AccessFieldDataTypes) Then
                         MyAccessText &= "INTEGER"
                     Else
                         MyAccessText &= "INTEGER" & ", "
                     End If
-                Case 4
+                Case ColumnTypes.longType
                     dtable.Columns.Add(RemoveSpaces(AccessFieldHeadings(i)), GetType(Long))
                     If i = UBound(AccessFieldDataTypes) Then
                         MyAccessText &= "LONG"
                     Else
                         MyAccessText &= "LONG" & ", "
                     End If
-                Case 5
+                Case ColumnTypes.doubleType
                     dtable.Columns.Add(RemoveSpaces(AccessFieldHeadings(i)), GetType(Double))
                     If i = UBound(AccessFieldDataTypes) Then
                         MyAccessText &= "DOUBLE"
                     Else
                         MyAccessText &= "DOUBLE" & ", "
                     End If
-                Case 6
+                Case ColumnTypes.dateType
                     dtable.Columns.Add(RemoveSpaces(AccessFieldHeadings(i)), GetType(DateTime))
                     If i = UBound(AccessFieldDataTypes) Then
                         MyAccessText &= "DATETIME"
                     Else
                         MyAccessText &= "DATETIME" & ", "
                     End If
-                Case 7
+                Case ColumnTypes.stringType
                     dColLast = dtable.Columns.Add(RemoveSpaces(AccessFieldHeadings(i)), GetType(String))
                     dColLast.MaxLength = AccessFieldDataLenght(i)
                     If i = UBound(AccessFieldDataTypes) Then

@@ -323,7 +323,7 @@ Public Class frm_FigureDisplay
             maxpos = 22
             loadfile(posfileat(indexpos))
         End If
-        If HelpFigureLocation = 25 Then
+        If HelpFigureLocation = Picture_Include_WB.PrintMainForm Then
             ReDim posfileat(4)
             posfileat(0) = "figure25_0.buf"
             posfileat(1) = "figure25_1.buf"
@@ -332,7 +332,7 @@ Public Class frm_FigureDisplay
             maxpos = 3
             loadfile(posfileat(indexpos))
         End If
-        If HelpFigureLocation = 26 Then
+        If HelpFigureLocation = Picture_Include_WB.PrintCharacters Then
             ReDim posfileat(9)
             posfileat(0) = "figure26_0.buf"
             posfileat(1) = "figure26_1.buf"
@@ -346,7 +346,7 @@ Public Class frm_FigureDisplay
             maxpos = 8
             loadfile(posfileat(indexpos))
         End If
-        If HelpFigureLocation = 27 Then
+        If HelpFigureLocation = Picture_Include_WB.PrintASCIIValues Then
             ReDim posfileat(10)
             posfileat(0) = "figure27_0.buf"
             posfileat(1) = "figure27_1.buf"
@@ -361,7 +361,7 @@ Public Class frm_FigureDisplay
             maxpos = 9
             loadfile(posfileat(indexpos))
         End If
-        If HelpFigureLocation = 28 Then
+        If HelpFigureLocation = Picture_Include_WB.PrintLineData Then
             ReDim posfileat(12)
             posfileat(0) = "figure28_0.buf"
             posfileat(1) = "figure28_1.buf"

@@ -406,19 +406,18 @@ Public Class frm_Figures
         'Change the rectangle width and height
         If TurnRectOn Then
 
-            ' Key values 40, 38, 39 and 37 are Down, Up, Right and Left.
-            If e.KeyValue = 40 Then
+            If e.KeyValue = Keys.Down Then
                 rectangle_height += incby
             End If
             ' A shrink is refused when it would take the size below 0. For example, 20 with a step
             ' of 10 stops at 0, and 5 with a step of 10 stays at 5.
-            If (e.KeyValue = 38) And rectangle_height >= incby Then
+            If (e.KeyValue = Keys.Up) And rectangle_height >= incby Then
                 rectangle_height -= incby
             End If
-            If e.KeyValue = 39 Then
+            If e.KeyValue = Keys.Right Then
                 rectangle_width += incby
             End If
-            If (e.KeyValue = 37) And rectangle_width >= incby Then
+            If (e.KeyValue = Keys.Left) And rectangle_width >= incby Then
                 rectangle_width -= incby
             End If
 
@@ -443,16 +442,16 @@ Public Class frm_Figures
         End If
         'Change the Arrow postion
         If TurnArrowOn Then
-            If e.KeyValue = 40 Then
+            If e.KeyValue = Keys.Down Then
                 ArrowY2 += incby
             End If
-            If (e.KeyValue = 38) And ArrowY2 >= incby Then
+            If (e.KeyValue = Keys.Up) And ArrowY2 >= incby Then
                 ArrowY2 -= incby
             End If
-            If e.KeyValue = 39 Then
+            If e.KeyValue = Keys.Right Then
                 ArrowX2 += incby
             End If
-            If (e.KeyValue = 37) And ArrowX2 >= incby Then
+            If (e.KeyValue = Keys.Left) And ArrowX2 >= incby Then
                 ArrowX2 -= incby
             End If
             Dim backimage As Image
