@@ -208,7 +208,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' <summary>
     ''' Assigning True sets WarningsOn, so warning colours show; False hides them.
     ''' </summary>
-    Public WriteOnly Property OffWarning() As Boolean
+    Public WriteOnly Property ShowWarnings() As Boolean
         Set(ByVal OnSetValue As Boolean)
             WarningsOn = OnSetValue
         End Set

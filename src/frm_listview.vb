@@ -261,23 +261,23 @@ Public Class frm_ListView
         Dim l As Integer
         Dim l_strData As String
         Dim clsWrite As New cls_WriteRandom
-        Dim choice As Boolean
+        Dim alreadysaved As Boolean
         Dim clsread As New cls_ReadRandom
-        Dim str1 As String
+        Dim profilename As String
         Dim outFile As StreamWriter
 
         clsread.randomfilename = g_clsAppInfo.IPR & "files.bin"
         If Not File.Exists(clsread.randomfilename) Then
-            choice = False
+            alreadysaved = False
         Else
-            ' choice is True when the name is already in the index, which blocks the save below.
-            choice = clsread.FindRecord(g_clsAppInfo.IPR & g_clsAppInfo.AddFileExtension(Me.txtFilename.Text, "IPR"))
+            ' alreadysaved is True when the name is already in the index, which blocks the save below.
+            alreadysaved = clsread.FindRecord(g_clsAppInfo.IPR & g_clsAppInfo.AddFileExtension(Me.txtFilename.Text, "IPR"))
         End If
 
-        If Len(Me.txtFilename.Text) <> 0 And choice = False Then 'save
+        If Len(Me.txtFilename.Text) <> 0 And alreadysaved = False Then 'save
             clsWrite.randomfilename = g_clsAppInfo.IPR & "files.bin"
-            str1 = g_clsAppInfo.AddFileExtension(Trim(Me.txtFilename.Text), "IPR")
-            clsWrite.record.FileName = str1
+            profilename = g_clsAppInfo.AddFileExtension(Trim(Me.txtFilename.Text), "IPR")
+            clsWrite.record.FileName = profilename
             clsWrite.record.Memo = Me.txtmemo.Text
             clsWrite.record.OrignalPathFileName = g_clstxtboxes.LoadPathandFilename
             ' The new record gets the next number after the rows currently listed.
@@ -287,7 +287,7 @@ Public Class frm_ListView
             'end of first pass to store the name and memo info for the listview menu load profiles
 
             'start of saving process of the textboxes for Autmatic Columns
-            outFile = New StreamWriter(g_clsAppInfo.IPR & str1)
+            outFile = New StreamWriter(g_clsAppInfo.IPR & profilename)
             'write the value for the longest columns variable
             outFile.WriteLine(g_clstxtboxes.LongestColumn)
 
