@@ -2939,8 +2939,8 @@ Imports System.Runtime.Serialization.Formatters.Soap
     ''' manual pair.
     ''' </summary>
     Public Sub Return_Color_Info(ByVal rowx As Integer, ByVal rowy As Integer, ByRef FCr As Integer, ByRef FCg As Integer, ByRef FCb As Integer, ByRef mandata As Boolean)
-        Dim boolwarnflag As Boolean
-        Dim colrowflag As Boolean
+        Dim ColumnMarked As Boolean
+        Dim RowMarked As Boolean
         Dim I1 As Integer
 
         mandata = False
@@ -2950,25 +2950,25 @@ Imports System.Runtime.Serialization.Formatters.Soap
             FCg = DColors.HighlightCol.G
             FCb = DColors.HighlightCol.B
 
-            boolwarnflag = True
+            ColumnMarked = True
         Else
             FCr = DColors.MainGrid.R
             FCg = DColors.MainGrid.G
             FCb = DColors.MainGrid.B
-            boolwarnflag = False
+            ColumnMarked = False
         End If
         If Over_Lay_Row_Pos(rowx) = 1 Then
             FCr = DColors.HighlightRow.R
             FCg = DColors.HighlightRow.G
             FCb = DColors.HighlightRow.B
-            colrowflag = True
+            RowMarked = True
         Else
-            colrowflag = False
+            RowMarked = False
         End If
 
 
         If WarningsOn Then
-            If Not colrowflag And Not boolwarnflag Then
+            If Not RowMarked And Not ColumnMarked Then
                 If Not ASC_Matrix(rowx, rowy) = 0 Then
                     If Not ASC_Matrix(rowx, rowy) = 10 And Not ASC_Matrix(rowx, rowy) = 32 And Not ASC_Matrix(rowx, rowy) = 13 Then
                         FCr = DColors.WarningColor.R
@@ -3003,29 +3003,29 @@ Imports System.Runtime.Serialization.Formatters.Soap
         Dim I2 As Integer
         Dim I3 As Integer
 
-        Dim BoolWarnFlag As Boolean
-        Dim ColRowFlag As Boolean
+        Dim ColumnMarked As Boolean
+        Dim RowMarked As Boolean
 
         For I2 = 1 To intNumberRows
             For I1 = 1 To intNumberCols
 
                 If Over_Lay_Columns_Pos(I1 + H_Bar.Value) = 1 Then
                     Char_TextBox(I2, I1).BackColor = DColors.HighlightCol
-                    BoolWarnFlag = True
+                    ColumnMarked = True
                 Else
-                    BoolWarnFlag = False
+                    ColumnMarked = False
                     Char_TextBox(I2, I1).BackColor = DColors.MainGrid
                 End If
                 If Over_Lay_Row_Pos(I2 + V_Bar.Value) = 1 Then
                     Char_TextBox(I2, I1).BackColor = DColors.HighlightRow
-                    ColRowFlag = True
+                    RowMarked = True
                 Else
-                    ColRowFlag = False
+                    RowMarked = False
                 End If
 
                 Char_TextBox(I2, I1).ForeColor = DColors.MainFont
                 If WarningsOn Then
-                    If Not ColRowFlag And Not BoolWarnFlag Then
+                    If Not RowMarked And Not ColumnMarked Then
                         If Not Len(Char_TextBox(I2, I1).Text) = 0 Then
                             If Not Asc(Char_TextBox(I2, I1).Text) = 10 And Not Asc(Char_TextBox(I2, I1).Text) = 32 And Not Asc(Char_TextBox(I2, I1).Text) = 13 And Not Asc(Char_TextBox(I2, I1).Text) = 0 Then
                                 Char_TextBox(I2, I1).BackColor = DColors.WarningColor
