@@ -2138,6 +2138,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
                 Display_Frm.Controls.Add(Char_TextBox(K_Row, J_Col)) 'add the frame to the form
                 AddHandler Char_TextBox(K_Row, J_Col).Enter, AddressOf CharTextEnter
                 AddHandler Char_TextBox(K_Row, J_Col).KeyDown, AddressOf CharTextKeyDown
+                AddHandler Char_TextBox(K_Row, J_Col).MouseUp, AddressOf CharTextMouseUp
 
             Next
 
@@ -2248,6 +2249,13 @@ Imports System.Runtime.Serialization.Formatters.Soap
             e.Handled = False
         End If
 
+    End Sub
+
+    ' Generic Mouse up event
+    Public Sub CharTextMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        ' A click can leave Mono's caret past the box's one character, and the box then throws
+        ' when its ForeColor changes, so the caret goes back before the character.
+        CType(sender, TextBox).SelectionStart = 0
     End Sub
 
     ' Generic Enter event

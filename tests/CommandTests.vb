@@ -101,6 +101,26 @@ Public Class CommandTests
         Assert.False(m_Main.mnuAutoColumnsManual.Enabled)
     End Sub
 
+    ''' <summary>
+    ''' Execute recolours the cells of a manual data column whichever point of them was clicked:
+    ''' a click just right of a "." puts Mono's caret past the character.
+    ''' </summary>
+    <Fact>
+    Public Sub ManualDataExecuteAfterAClickAnywhereInACell()
+        m_Main.LoadFile(TestFile("dots.txt", String.Concat(Enumerable.Repeat("a.b" & vbLf, 12))))
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        For row As Integer = 1 To 12
+            Dim click As New MouseEventArgs(MouseButtons.Left, 1, row - 1, 6, 0)
+            GetType(Control).GetMethod("OnMouseDown", flags).Invoke(g_clstxtboxes.Char_TextBox(row, 2), {click})
+            GetType(Control).GetMethod("OnMouseUp", flags).Invoke(g_clstxtboxes.Char_TextBox(row, 2), {click})
+        Next
+        g_clstxtboxes.Pos_X = 1
+        g_clstxtboxes.Pos_Y = 2
+        m_Main.mnuManualAdd.PerformClick()
+        m_Main.mnuManualExecute.PerformClick()
+        Assert.All(Enumerable.Range(1, 12), Sub(row) Assert.Equal(Color.White, g_clstxtboxes.Char_TextBox(row, 2).ForeColor))
+    End Sub
+
     <Fact>
     Public Sub DelimitedFileGetsItsFields()
         m_Main.LoadFile(TestFile("stock.txt", "Region,Item,Qty" & vbLf & "North,Widgets,12" & vbLf & "South,Gadgets,5" & vbLf))
