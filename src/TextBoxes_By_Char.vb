@@ -3640,8 +3640,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
 
             K = 1
 
-            ' The scan starts at row 0 and only stops after three matching rows, so at least three
-            ' rows must match.
+            ' The scan starts at row 0 and stops after three matching rows or past the last row.
             Do
                 If Asc(CHAR_Matrix(I4, PosManualData(ArrayIndex))) = Asc(CharManualData(ArrayIndex)) Then
 
@@ -3657,7 +3656,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
                 End If
 
                 I4 = I4 + 1
-            Loop Until K > 3
+            Loop Until K > 3 Or I4 > LongestRow
         End If
     End Sub
 
@@ -4142,8 +4141,8 @@ Imports System.Runtime.Serialization.Formatters.Soap
 
     ''' <summary>
     ''' Fills the strip with ColLength characters of field ColPos from successive rows without a row
-    ''' mark. The loop only stops once intNumberRows rows are filled, so at least that many unmarked
-    ''' rows must exist. Fielddatapos is read through prog_global_values.g_clstxtboxes.
+    ''' mark, until intNumberRows rows are filled or the file's last row is passed. Fielddatapos is
+    ''' read through prog_global_values.g_clstxtboxes.
     ''' </summary>
     Public Sub UpdateDisplayDataSettings(ByVal ColPos As Integer, ByVal ColLength As Integer)
         Dim I1 As Integer
@@ -4168,7 +4167,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
             End If
 
             I1 = I1 + 1
-        Loop Until L > intNumberRows
+        Loop Until L > intNumberRows Or I1 > LongestRow
 
     End Sub
 

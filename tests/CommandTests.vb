@@ -99,6 +99,19 @@ Public Class CommandTests
         m_Main.mnuManualClear.PerformClick()
         Assert.Equal(0, g_clstxtboxes.ManuelIndexCount)
         Assert.False(m_Main.mnuAutoColumnsManual.Enabled)
+
+        ' The first page number, which only the first row holds.
+        g_clstxtboxes.Pos_X = 1
+        g_clstxtboxes.Pos_Y = 57
+        m_Main.mnuManualAdd.PerformClick()
+        shown.Clear()
+        WhenDialogOpens(Sub(remove)
+                            shown.AddRange(g_clstxtboxes.CharManualDataTextBox.Cast(Of TextBox).Where(Function(box) box IsNot Nothing AndAlso box.BackColor = Color.Black).Select(Function(box) box.Text))
+                            CType(remove, frm_RemoveManData).btnRemove.PerformClick()
+                        End Sub)
+        m_Main.mnuManualRemove.PerformClick()
+        Assert.Equal({"1"}, shown)
+        Assert.Equal(0, g_clstxtboxes.ManuelIndexCount)
     End Sub
 
     ''' <summary>

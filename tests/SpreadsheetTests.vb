@@ -69,6 +69,19 @@ Public Class SpreadsheetTests
         m_Main.mnuDataSettings.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' A one-page file keeps 18 rows, fewer than the grid's 33: the window shows those.
+    ''' </summary>
+    <Fact>
+    Public Sub DataSettingsShowTheKeptRowsOfAShortFile()
+        m_Main.LoadFile(TestFile("page.txt", String.Join(vbLf, SalesRegister.Split(vbLf).Take(23))))
+        m_Main.mnuAutoRowsColumns.PerformClick()
+        Dim shown As String = ""
+        WhenDialogOpens(Sub(dialog) shown = String.Concat(g_clstxtboxes.CharDataSettingsTextBox.Cast(Of TextBox).Where(Function(box) box IsNot Nothing).Select(Function(box) box.Text)))
+        m_Main.mnuDataSettings.PerformClick()
+        Assert.Equal(String.Concat(g_clstxtboxes.LinesDataSortKey.Skip(1).OrderBy(Function(key) key).Select(Function(key) Left(g_clstxtboxes.Lines(key), 10))), shown)
+    End Sub
+
     <Fact>
     Public Sub ChosenDecimalPlacesOutlastAMoveToAnotherColumn()
         WhenDialogOpens(Sub(dialog)
