@@ -289,6 +289,7 @@ Public Class Form1
     Private Sub mnuGoto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGoto.Click
         Dim answer() As String = Split(InputBox("Row and column, as row,column:", "Go to Row and Column", g_clstxtboxes.Pos_X & "," & g_clstxtboxes.Pos_Y), ",")
         If UBound(answer) <> 1 OrElse Not IsNumeric(answer(0)) OrElse Not IsNumeric(answer(1)) Then Exit Sub
+        If CInt(answer(0)) < 1 OrElse CInt(answer(0)) > g_clstxtboxes.LongestRow OrElse CInt(answer(1)) < 1 OrElse CInt(answer(1)) > g_clstxtboxes.LongestColumn Then Exit Sub
         g_intGotoRow = CInt(answer(0))
         g_intGotoColumn = CInt(answer(1))
         g_clstxtboxes.GotoRowColumn(g_intGotoRow, g_intGotoColumn)

@@ -237,6 +237,17 @@ Public Class CommandTests
                         End Sub)
         m_Main.mnuGoto.PerformClick()
         Assert.Equal("82", g_clstxtboxes.Over_Lay_Row(g_clstxtboxes.Overlay_Row_Pos).Text)
+
+        ' Past the last row or the last column, as a malformed answer, changes nothing.
+        For Each outside As String In {"116,1", "1,60"}
+            WhenDialogOpens(Sub(ask)
+                                ask.Controls.OfType(Of TextBox).First.Text = outside
+                                ask.DialogResult = DialogResult.OK
+                            End Sub)
+            m_Main.mnuGoto.PerformClick()
+        Next
+        Assert.Equal(82, g_intGotoRow)
+        Assert.Equal("82", g_clstxtboxes.Over_Lay_Row(g_clstxtboxes.Overlay_Row_Pos).Text)
     End Sub
 
     ''' <summary>
