@@ -1403,7 +1403,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
                         End If
 
                     Else
-                        If Char_TextBox(I3, 1).Visible = False Then
+                        If Char_TextBox(I3, intNumberCols).Visible = False Then
                             For I2 = 1 To intNumberCols
                                 Char_TextBox(I3, I2).Visible = True
                             Next
@@ -1431,7 +1431,7 @@ Imports System.Runtime.Serialization.Formatters.Soap
                         End If
 
                     Else
-                        If Char_TextBox(I3, 1).Visible = False Then
+                        If Char_TextBox(I3, intNumberCols).Visible = False Then
                             For I2 = 1 To intNumberCols
                                 Char_TextBox(I3, I2).Visible = True
                             Next

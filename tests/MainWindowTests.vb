@@ -58,6 +58,12 @@ Public Class MainWindowTests
         s_Main.LoadFile(TestFile("register.txt", SalesRegister()))
         Assert.Equal("33", g_clstxtboxes.Over_Lay_Row(33).Text)
         Assert.Equal("45", g_clstxtboxes.Over_Lay_Columns(45).Text)
+
+        ' A wider file of fewer rows than the grid, in the rows the narrow file filled.
+        s_Main.LoadFile(TestFile("tiny.txt", "ab" & vbLf & "cd" & vbLf))
+        s_Main.LoadFile(TestFile("report.txt", Report))
+        Assert.True(g_clstxtboxes.Char_TextBox(1, 4).Visible)
+        Assert.Equal("R", g_clstxtboxes.Char_TextBox(1, 4).Text)
     End Sub
 
     <Fact>
